@@ -1,0 +1,30 @@
+''' <summary>
+''' Each button stores its choice in Tag and hides the form rather than closing it, so Tag stays
+''' readable afterwards. "Exit" marks a cancel, separate from the four alarm values.
+''' </summary>
+Public Class AlarmChoice
+    Private Sub BHV1Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BHV1Button.Click
+        Me.Tag = "Bhv1"
+        Me.Hide()
+    End Sub
+
+    Private Sub BHV2Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BHV2Button.Click
+        Me.Tag = "Bhv2"
+        Me.Hide()
+    End Sub
+
+    Private Sub BHV3Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BHV3Button.Click
+        Me.Tag = "Bhv3"
+        Me.Hide()
+    End Sub
+
+    Private Sub OnruimingButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OnruimingButton.Click
+        Me.Tag = "Ontruiming"
+        Me.Hide()
+    End Sub
+
+    Private Sub ExitButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitButton.Click
+        Me.Tag = "Exit"
+        Me.Hide()
+    End Sub
+End Class

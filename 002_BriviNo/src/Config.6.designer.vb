@@ -1,0 +1,53 @@
+Partial Class Config
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LTDescr3 As System.Windows.Forms.TextBox
+    Friend WithEvents LTDescr2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents LRGrp2 As System.Windows.Forms.RadioButton
+    Friend WithEvents LRGrp6 As System.Windows.Forms.RadioButton
+    Friend WithEvents LRGrp5 As System.Windows.Forms.RadioButton
+    Friend WithEvents LRGrp4 As System.Windows.Forms.RadioButton
+    Friend WithEvents LRGrp3 As System.Windows.Forms.RadioButton
+    Friend WithEvents LRGrp1 As System.Windows.Forms.RadioButton
+    Friend WithEvents Tijdpakker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents LestijdGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents LTDescr8 As System.Windows.Forms.TextBox
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents LTDescr7 As System.Windows.Forms.TextBox
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Public WithEvents ipClient1 As AxVCProX.AxvcproIpClientX
+    Friend WithEvents Systemlimits As System.Windows.Forms.GroupBox
+    Friend WithEvents MaxLT As System.Windows.Forms.ComboBox
+    Friend WithEvents MaxGrp As System.Windows.Forms.ComboBox
+    Friend WithEvents MaxAB As System.Windows.Forms.ComboBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Tcp1 As Dart.Sockets.Tcp
+    Friend WithEvents Server1 As Dart.Sockets.Server
+    Friend WithEvents RMLokalen As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents SelecteerKolomToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeselecteerKolomToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroepOmschrijving As System.Windows.Forms.GroupBox
+    Friend WithEvents GrpDescrpGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents RS232Grid As System.Windows.Forms.DataGridView
+    Friend WithEvents SerialPort1 As System.IO.Ports.SerialPort
+    Friend WithEvents SerialPort2 As System.IO.Ports.SerialPort
+    Friend WithEvents SerialTimer As System.Windows.Forms.Timer
+    Friend WithEvents SerialTimer2 As System.Windows.Forms.Timer
+    Friend WithEvents GrNrs As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents GrpDescr As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents GroupRadio As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents GroupSelected As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents SoundsGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents RMLestijd As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents LTKnippen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LTKopieren As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LTPlakken As System.Windows.Forms.ToolStripMenuItem
+End Class

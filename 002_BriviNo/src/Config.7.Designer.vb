@@ -1,0 +1,51 @@
+Partial Class Config
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LTWijzigen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IntervalToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LTIntervalCombo As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents ToolStripMenuItem7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DagKnippen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DagKopieren As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DagPlakken As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RMGrpCopy As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents GroupCopy1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupCopy2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupCopy3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupCopy4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupCopy5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupCopy6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupCopy7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupCopy8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents ToolStrip2 As System.Windows.Forms.ToolStrip
+    Friend WithEvents BackupButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents RestoreButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MyIPCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents lstConnections As System.Windows.Forms.ListBox
+    Friend WithEvents DataServerAbort As System.Windows.Forms.Button
+    Friend WithEvents DataServerStart As System.Windows.Forms.Button
+    Friend WithEvents lblStatus As System.Windows.Forms.Label
+    Friend WithEvents DataServerPort As System.Windows.Forms.TextBox
+    Friend WithEvents DataRecieveTxt As System.Windows.Forms.TextBox
+    Friend WithEvents lblPort As System.Windows.Forms.Label
+    Friend WithEvents ClrDataText As System.Windows.Forms.Button
+    Public WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents UserGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents LTTableGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents LTTableNr As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents LTTableActive As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents LTTableDiscryption As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents OtherSoundsGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents ReceiveTimer As System.Windows.Forms.Timer
+    Friend WithEvents SlavesInt2GroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckBoxInt2_14 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt2_02 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt2_13 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt2_01 As System.Windows.Forms.CheckBox
+End Class

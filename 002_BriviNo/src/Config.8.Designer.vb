@@ -1,0 +1,53 @@
+Partial Class Config
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents CheckBoxInt2_12 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt2_03 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt2_11 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt2_04 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt2_10 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt2_05 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt2_09 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt2_06 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt2_08 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt2_07 As System.Windows.Forms.CheckBox
+    Friend WithEvents SlavesInt1GroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckBoxInt1_14 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_13 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_12 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_11 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_10 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_09 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_08 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_07 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_06 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_05 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_04 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_03 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_02 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_01 As System.Windows.Forms.CheckBox
+    Friend WithEvents SerieleRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents NetwerkRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents LastDCFSynch As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents DCFActive As System.Windows.Forms.CheckBox
+    Friend WithEvents OpenFileDialog As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents VolumeControl As AxVCProX.AxvcproVolumeControlX
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents VoortoonCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents VoorToonActive As System.Windows.Forms.CheckBox
+    Friend WithEvents CallBackgroundWorker As System.ComponentModel.BackgroundWorker
+    Friend WithEvents CalVoortoonCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents CalVoorToonCheck As System.Windows.Forms.CheckBox
+    Friend WithEvents CalamiteitenBackgroundWorker As System.ComponentModel.BackgroundWorker
+    Friend WithEvents DataGridViewImageColumn1 As System.Windows.Forms.DataGridViewImageColumn
+    Friend WithEvents DataGridViewImageColumn2 As System.Windows.Forms.DataGridViewImageColumn
+    Friend WithEvents CLActive As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents CLDescription As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents CLIPAdres As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents CLDataPort As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Audioport As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents LestijdenBackgroundWorker As System.ComponentModel.BackgroundWorker
+End Class

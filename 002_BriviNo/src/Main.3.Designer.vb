@@ -1,0 +1,60 @@
+Partial Class Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents GroupPic9 As System.Windows.Forms.PictureBox
+    Friend WithEvents Groupnm3 As System.Windows.Forms.TextBox
+    Friend WithEvents Groupnm4 As System.Windows.Forms.TextBox
+    Friend WithEvents Groupnm5 As System.Windows.Forms.TextBox
+    Friend WithEvents Groupnm6 As System.Windows.Forms.TextBox
+    Friend WithEvents Groupnm7 As System.Windows.Forms.TextBox
+    Friend WithEvents Groupnm8 As System.Windows.Forms.TextBox
+    Friend WithEvents LokPic6 As System.Windows.Forms.PictureBox
+    Friend WithEvents GroupPic2 As System.Windows.Forms.PictureBox
+    Friend WithEvents GroupPic3 As System.Windows.Forms.PictureBox
+    Friend WithEvents GroupPic4 As System.Windows.Forms.PictureBox
+    Friend WithEvents GroupPic5 As System.Windows.Forms.PictureBox
+    Friend WithEvents GroupPic6 As System.Windows.Forms.PictureBox
+    Friend WithEvents GroupPic7 As System.Windows.Forms.PictureBox
+    Friend WithEvents LokPic15 As System.Windows.Forms.PictureBox
+    Friend WithEvents LokPic7 As System.Windows.Forms.PictureBox
+    Friend WithEvents GroupPic8 As System.Windows.Forms.PictureBox
+    Friend WithEvents LokPic13 As System.Windows.Forms.PictureBox
+    Friend WithEvents LokPic12 As System.Windows.Forms.PictureBox
+    Friend WithEvents LokPic11 As System.Windows.Forms.PictureBox
+    Friend WithEvents LokPic10 As System.Windows.Forms.PictureBox
+    Friend WithEvents LokPic9 As System.Windows.Forms.PictureBox
+    Friend WithEvents LokPic8 As System.Windows.Forms.PictureBox
+    Friend WithEvents LokPic4 As System.Windows.Forms.PictureBox
+    Friend WithEvents LokPic5 As System.Windows.Forms.PictureBox
+    Friend WithEvents LokPic3 As System.Windows.Forms.PictureBox
+    Friend WithEvents LokPic2 As System.Windows.Forms.PictureBox
+    Friend WithEvents LokPic1 As System.Windows.Forms.PictureBox
+    Friend WithEvents LokPic27 As System.Windows.Forms.PictureBox
+    Friend WithEvents Loknm16 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm17 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm21 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm18 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm19 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm20 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm22 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm23 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm24 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm25 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm28 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm26 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm29 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm27 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm1 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm2 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm3 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm30 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm5 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm4 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm6 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm7 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm8 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm9 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm10 As System.Windows.Forms.TextBox
+    Friend WithEvents Loknm12 As System.Windows.Forms.TextBox
+
+End Class

@@ -1,0 +1,55 @@
+Partial Class Config
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LRGrp3 As System.Windows.Forms.RadioButton
+    Friend WithEvents LRGrp1 As System.Windows.Forms.RadioButton
+    Friend WithEvents Tijdpakker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents LestijdGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents LTDescr8 As System.Windows.Forms.TextBox
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents LTDescr7 As System.Windows.Forms.TextBox
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents Tcp1 As Dart.Sockets.Tcp
+    Friend WithEvents RMLokalen As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents SelecteerKolomToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeselecteerKolomToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroepOmschrijving As System.Windows.Forms.GroupBox
+    Friend WithEvents GrpDescrpGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents RS232Grid As System.Windows.Forms.DataGridView
+    Friend WithEvents SerialPort2 As System.IO.Ports.SerialPort
+    Friend WithEvents SerialTimer As System.Windows.Forms.Timer
+    Friend WithEvents SerialTimer2 As System.Windows.Forms.Timer
+    Friend WithEvents GrNrs As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents GrpDescr As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents GroupRadio As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents GroupSelected As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents SoundsGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents RMLestijd As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents LTKnippen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LTKopieren As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LTPlakken As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LTWijzigen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IntervalToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LTIntervalCombo As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents ToolStripMenuItem7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DagKnippen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DagKopieren As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DagPlakken As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RMGrpCopy As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents GroupCopy1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupCopy2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupCopy3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupCopy4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupCopy5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupCopy6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupCopy7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupCopy8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents ToolStrip2 As System.Windows.Forms.ToolStrip
+    Friend WithEvents BackupButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents RestoreButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MyIPCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents lstConnections As System.Windows.Forms.ListBox
+End Class

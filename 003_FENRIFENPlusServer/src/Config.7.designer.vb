@@ -1,0 +1,55 @@
+Partial Class Config
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents DataServerAbort As System.Windows.Forms.Button
+    Friend WithEvents DataServerStart As System.Windows.Forms.Button
+    Friend WithEvents lblStatus As System.Windows.Forms.Label
+    Friend WithEvents DataServerPort As System.Windows.Forms.TextBox
+    Friend WithEvents DataRecieveTxt As System.Windows.Forms.TextBox
+    Friend WithEvents lblPort As System.Windows.Forms.Label
+    Friend WithEvents ClrDataText As System.Windows.Forms.Button
+    Public WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents UserGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents UserActive As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents FullName As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Password As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents LTTableGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents LTTableNr As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents LTTableActive As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents LTTableDiscryption As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents OtherSoundsGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents LTGrpNmb As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents SoundDescryption As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents SoundsCombo As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents SoundDirectory As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents PrePlay As System.Windows.Forms.DataGridViewImageColumn
+    Friend WithEvents ChangeDirectory As System.Windows.Forms.DataGridViewImageColumn
+    Friend WithEvents RS232Volume As DataGridViewPercentageColumn.DataGridViewPercentageColumn
+    Friend WithEvents NTPListBox As System.Windows.Forms.ListBox
+    Friend WithEvents NTPBackgroundWorker As System.ComponentModel.BackgroundWorker
+    Friend WithEvents SecondTimer As System.Windows.Forms.Timer
+    Friend WithEvents WatchdogBackgroundWorker As System.ComponentModel.BackgroundWorker
+    Friend WithEvents BackgroundLogSave As System.ComponentModel.BackgroundWorker
+    Friend WithEvents ReceiveBackground As System.ComponentModel.BackgroundWorker
+    Friend WithEvents Tcp2 As Dart.Sockets.Tcp
+    Friend WithEvents CLActive As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents CLDescription As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents CLIPAdres As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents CLDataPort As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Audioport As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents LastDCFSynch As System.Windows.Forms.Label
+    Friend WithEvents SlavesInt2GroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckBoxInt2_14 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt2_02 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt2_13 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt2_01 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt2_12 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt2_03 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt2_11 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt2_04 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt2_10 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt2_05 As System.Windows.Forms.CheckBox
+End Class

@@ -1,0 +1,56 @@
+Partial Class Config
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents CheckBoxInt2_09 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt2_06 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt2_08 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt2_07 As System.Windows.Forms.CheckBox
+    Friend WithEvents SlavesInt1GroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckBoxInt1_14 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_13 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_12 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_11 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_10 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_09 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_08 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_07 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_06 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_05 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_04 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_03 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_02 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxInt1_01 As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents DCFActive As System.Windows.Forms.CheckBox
+    Friend WithEvents SerieleRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents NetwerkRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents Test As System.Windows.Forms.TabPage
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents VolumeControl As AxVCProX.AxvcproVolumeControlX
+    Friend WithEvents LestijdenBackgroundWorker As System.ComponentModel.BackgroundWorker
+    Friend WithEvents OpenFileDialog As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents VoorToonActive As System.Windows.Forms.CheckBox
+    Friend WithEvents OtherSounddescription As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents OtherSoundCombo As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents OtherSoundDir As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents OtherSoundPlay As System.Windows.Forms.DataGridViewImageColumn
+    Friend WithEvents OtherSoundFolder As System.Windows.Forms.DataGridViewImageColumn
+    Friend WithEvents OtherSoundVolume As DataGridViewPercentageColumn.DataGridViewPercentageColumn
+    Friend WithEvents VoortoonCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents CallBackgroundWorker As System.ComponentModel.BackgroundWorker
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents CalVoortoonCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents CalVoorToonCheck As System.Windows.Forms.CheckBox
+    Friend WithEvents CalamiteitenBackgroundWorker As System.ComponentModel.BackgroundWorker
+    Friend WithEvents InputsTab As TabPage
+End Class
