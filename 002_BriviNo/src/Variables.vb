@@ -3,7 +3,7 @@ Imports System.Timers
 ''' <summary>
 ''' Module members are shared by every form and timer in the client.
 ''' </summary>
-Module Variables
+Public Module Variables
 
     Public MainBlink As Boolean
     Public DataDir As String
