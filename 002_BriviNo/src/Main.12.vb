@@ -177,7 +177,7 @@ Partial Public Class Main
         ' them too. Running this again would attach them twice.
         For Each ctrl As Object In Me.Controls
             If Strings.Left(ctrl.Name, 6) = "LokPic" Then
-                AddHandler CType(ctrl, Control).Click, AddressOf Loknm_Click
+                AddHandler CType(ctrl, Control).MouseClick, AddressOf Classroom_Click
             End If
 
             If Strings.Left(ctrl.Name, 8) = "GroupPic" Then

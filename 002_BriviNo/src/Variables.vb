@@ -115,4 +115,39 @@ Public Module Variables
     Public ThisFormClosing As Boolean = False
     Public ServerSoundcardTxt As String
     Public ClientSoundcardTxt As String
+
+    ' Server state: interface inputs, running announcements, queues to the interfaces, watchdog.
+    Public InputMask As String
+    Public InputMask2 As String
+    Public InputsInt1_NO_NC_Mask As String
+    Public InputsInt2_NO_NC_Mask As String
+    Public InputChanged1(16) As Boolean
+    Public InputChanged2(16) As Boolean
+    Public MusicOnBuf1 As String = ""
+    Public MusicOnBuf2 As String = ""
+    Public StilAlarmOn As Boolean
+    Public CalAlarmOn As Boolean
+    Public BHVAlarmOn As Boolean
+    Public LTOn As Boolean
+    Public PCCallOn As Boolean
+    Public ClientCall As Integer = -1
+    Public CallBuffer As String
+    Public CalamiteitenBuffer As String
+    Public ClientActiveTimer(3) As Integer
+    Public Ser1Queue As New Queue
+    Public Ser2Queue As New Queue
+    Public SendToAllBusy As Boolean
+    Public WatchdogCounter1 As Integer
+    Public WatchdogCounter2 As Integer
+    Public WatchdogCounter3 As Integer
+    Public WatchdogBlock As Boolean
+    Public StartSelftestPeriod As Boolean
+    Public DCFTimeDate As Date
+    Public MinuteChange As String
+    Public SoundCardCount As Integer
+    Public ComportCount As Integer
+    Public AllComPorts As String
+    Public ManualLT As Boolean
+    Public HolydayTable As New DataTable
+    Public CurrentNTP As String
 End Module
