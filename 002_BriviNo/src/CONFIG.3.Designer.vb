@@ -56,7 +56,7 @@ Partial Class Config
         DataGridViewCellStyle1.SelectionForeColor = System.Drawing.Color.Black
         Me.OtherSounddescription.DefaultCellStyle = DataGridViewCellStyle1
         Me.OtherSounddescription.HeaderText = "Omschrijving"
-        Me.OtherSounddescription.Name = "OtherSounddescription"
+        Me.OtherSounddescription.Name = "OtherSoundDescription"
         Me.OtherSounddescription.ReadOnly = True
         Me.OtherSounddescription.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
         Me.OtherSounddescription.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable

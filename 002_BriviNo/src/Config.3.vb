@@ -306,7 +306,7 @@ exitloop:
         End Try
     End Sub
 
-    Private Sub server1_Error(sender As Object, e As Dart.Sockets.ErrorEventArgs)
+    Private Sub server1_Error(sender As Object, e As Dart.Sockets.ErrorEventArgs) Handles Server1.Error
         Try
         Catch ex As Exception
         End Try

@@ -132,7 +132,7 @@ Partial Public Class Config
         Main.CallButton_Click(sender, Nothing)
     End Sub
 
-    Private Sub TimeserverTxt_TextChanged(sender As System.Object, e As System.EventArgs) Handles TimeserverTxt.TextChanged
+    Private Sub TimeserverTxt_TextChanged(sender As System.Object, e As System.EventArgs) Handles TimeserverTxt.TextChanged, LastSync.TextChanged
         Try
             ' The OK icon needs both a recorded sync and a time server entry.
             If LastSync.Text <> "N/A" _

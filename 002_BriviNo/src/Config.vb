@@ -52,9 +52,10 @@ Partial Public Class Config
     ''' </summary>
     Dim LTDagClipbord As String()           'Om dagen in te kopieren
     ''' <summary>
-    ''' Public and starts at 0, so any code holding a reference to this form can read or change it.
+    ''' Milliseconds SendTCPClient/SendTCPClient2 wait for the connect. Public, so any code holding a
+    ''' reference to this form can read or change it.
     ''' </summary>
-    Public ConnectTimeout As Integer
+    Public ConnectTimeout As Integer = 1000
 
     Public LTChanged As Boolean                         'Wordt true als er wijzigingen zijn aangebracht
     ''' <summary>

@@ -197,7 +197,7 @@ Partial Public Class Main
         End Try
     End Sub
 
-    Private Sub DeselectButton_Click(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub DeselectButton_Click(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DeselectButton.MouseClick
         ' The first click only starts DblClickTimer. A second click before it ticks counts as a
         ' double click and clears the yellow groups. If the timer ticks first, the single click
         ' clears the green selection instead.

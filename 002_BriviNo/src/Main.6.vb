@@ -273,7 +273,7 @@ Partial Public Class Main
         If My.Computer.FileSystem.FileExists(DataDir & "CL_Users.Dat") Then
             Try
                 TextLine = My.Computer.FileSystem.ReadAllText(DataDir & "CL_Users.Dat")
-                Dim DecryptedString = DecryptString128Bit(TextLine, "YOUR_ENCRYPTION_KEY")
+                Dim DecryptedString = DecryptString128Bit(TextLine, "Geheim")
                 My.Computer.FileSystem.WriteAllText(DataDir & "TempUsers.Dat", DecryptedString, False)
                 FileOpen(FF, DataDir & "TempUsers.Dat", OpenMode.Input)
                 Config.UserGrid.RowCount = 5

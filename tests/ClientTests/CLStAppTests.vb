@@ -8,9 +8,9 @@ Public Class CLStAppTests
         Dim form As New MainAutoRun
         Dim ip = Field(Of TextBox)(form, "IPTxt")
         ip.Text = "300.1.1.1"
-        Answering(Sub() Raise(ip, "OnLeave"))
+        Dim shownNow = Answering(Sub() Raise(ip, "OnLeave"))
         Assert.Equal(Color.Red, ip.BackColor)
-        Assert.Contains(Shown, Function(s) s.Contains("ongeldig server IP"))
+        Assert.Contains(shownNow, Function(s) s.Contains("ongeldig server IP"))
         ip.Text = "192.168.1.10"
         Raise(ip, "OnLeave")
         Assert.Equal(Color.White, ip.BackColor)
@@ -23,13 +23,13 @@ Public Class CLStAppTests
         Dim client = Field(Of TextBox)(form, "DataClientPort")
         port.Text = "65536"
         client.Text = "abc"
-        Answering(Sub()
-                      Raise(port, "OnLeave")
-                      Raise(client, "OnLeave")
-                  End Sub)
+        Dim shownNow = Answering(Sub()
+                                     Raise(port, "OnLeave")
+                                     Raise(client, "OnLeave")
+                                 End Sub)
         Assert.Equal(Color.Red, port.BackColor)
         Assert.Equal(Color.Red, client.BackColor)
-        Assert.Equal(2, Shown.Count)
+        Assert.Equal(2, shownNow.Count)
         Assert.False(form.IsIpValid("0.1.1.1"))
         Assert.True(form.IsPortValid(0))
     End Sub

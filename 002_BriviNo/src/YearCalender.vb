@@ -1,0 +1,57 @@
+' Stands in for the missing YearCalender form: the year calendar, a list of holiday periods
+' (description, from, to) on which no lesson bell rings. The client fills YearDateGrid cell by cell
+' from CL_Lestijden.Dat (dates as text in this PC's short date format); the server binds it to its
+' HolydayTable (Omschrijving, Van, Tot) and uses it through a class derived from this one.
+Public Class YearCalender
+
+    Public Sub New()
+        InitializeComponent()
+        ' Bound to the server's table, the designer columns take Omschrijving, Van and Tot by their
+        ' DataPropertyName; no further columns are generated.
+        YearDateGrid.AutoGenerateColumns = False
+    End Sub
+
+    ''' <summary>
+    ''' Sets LTBlockedToday when today lies in one of the periods (from and to included).
+    ''' </summary>
+    Public Sub TestBlocked()
+        Dim Blocked As Boolean = False
+        For Each Row As DataGridViewRow In YearDateGrid.Rows
+            If Not Row.IsNewRow AndAlso IsDate(Row.Cells(1).Value) AndAlso IsDate(Row.Cells(2).Value) Then
+                If CDate(Row.Cells(1).Value).Date <= Today And Today <= CDate(Row.Cells(2).Value).Date Then Blocked = True
+            End If
+        Next
+        LTBlockedToday = Blocked
+    End Sub
+
+    Private Sub YearCalender_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+        ' Periods are added in the grid's new row while the calendar is open. Closed, the grid has
+        ' no new row, so RowCount (saved with the lesson times) counts only the periods.
+        If Not Visible Then
+            YearDateGrid.EndEdit()
+            If YearDateGrid.DataSource IsNot Nothing Then BindingContext(YearDateGrid.DataSource).EndCurrentEdit()
+        End If
+        YearDateGrid.AllowUserToAddRows = Visible
+    End Sub
+
+    Private Sub YearDateGrid_DefaultValuesNeeded(sender As Object, e As DataGridViewRowEventArgs) Handles YearDateGrid.DefaultValuesNeeded
+        ' A new period starts as today, so it never has an empty date.
+        e.Row.Cells(1).Value = Today.ToShortDateString()
+        e.Row.Cells(2).Value = Today.ToShortDateString()
+    End Sub
+
+    Private Sub YearDateGrid_CellValidating(sender As Object, e As DataGridViewCellValidatingEventArgs) Handles YearDateGrid.CellValidating
+        ' From and to must be dates (the server reads them into date columns).
+        If (e.ColumnIndex = 1 Or e.ColumnIndex = 2) AndAlso Not YearDateGrid.Rows(e.RowIndex).IsNewRow AndAlso Not IsDate(e.FormattedValue) Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub YearDateGrid_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles YearDateGrid.CellClick
+        ' The server adds a trash can column (StatPic): a click on it removes that period.
+        If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 AndAlso YearDateGrid.Columns(e.ColumnIndex).Name = "StatPic" AndAlso Not YearDateGrid.Rows(e.RowIndex).IsNewRow Then
+            YearDateGrid.Rows.RemoveAt(e.RowIndex)
+        End If
+    End Sub
+
+End Class

@@ -1,0 +1,125 @@
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Drives the real forms the way a user's actions reach them: events raised on the controls
+''' (so the forms' own Handles clauses run), message boxes answered and recorded. The programs'
+''' forms live on one UI thread with a message loop (their timers tick there, and the default
+''' form instances belong to that thread); OnUi runs test code on it.
+''' </summary>
+Public Module UI
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    ''' <summary>Title and text of every message box closed so far.</summary>
+    Public Shown As New List(Of String)
+    ''' <summary>The answer given to the message boxes.</summary>
+    Public Answer As DialogResult = DialogResult.OK
+
+    Private Host As Form
+
+    Private Sub Start()
+        If Host IsNot Nothing Then Return
+        Dim ready As New ManualResetEvent(False)
+        Dim t As New Thread(Sub()
+                                Host = New Form
+                                Dim handle = Host.Handle
+                                Dim closer As New System.Windows.Forms.Timer With {.Interval = 100}
+                                AddHandler closer.Tick, Sub() CloseMessageBoxes()
+                                closer.Start()
+                                ready.Set()
+                                Application.Run()
+                            End Sub)
+        t.IsBackground = True
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        ready.WaitOne()
+    End Sub
+
+    Private Sub CloseMessageBoxes()
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.GetType().Name.Contains("MessageBox") Then
+                SyncLock Shown
+                    Shown.Add(f.Text & ": " & CStr(f.GetType().GetField("msgbox_text", Flags).GetValue(f)))
+                End SyncLock
+                f.DialogResult = Answer
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Runs an action on the UI thread and waits for it.</summary>
+    Public Sub OnUi(action As Action)
+        Start()
+        Dim failure As Exception = Nothing
+        Host.Invoke(New MethodInvoker(Sub()
+                                          Try
+                                              action()
+                                          Catch ex As Exception
+                                              failure = ex
+                                          End Try
+                                      End Sub))
+        If failure IsNot Nothing Then Throw New Exception("on the UI thread: " & failure.Message, failure)
+    End Sub
+
+    ''' <summary>Evaluates a function on the UI thread.</summary>
+    Public Function OnUi(Of T)(f As Func(Of T)) As T
+        Dim result As T
+        OnUi(Sub() result = f())
+        Return result
+    End Function
+
+    ''' <summary>Waits until a condition (read on the UI thread) holds; False after the timeout.</summary>
+    Public Function WaitFor(condition As Func(Of Boolean), Optional milliseconds As Integer = 10000) As Boolean
+        Dim stopAt = Date.Now.AddMilliseconds(milliseconds)
+        Do
+            If OnUi(condition) Then Return True
+            Thread.Sleep(50)
+        Loop While Date.Now < stopAt
+        Return False
+    End Function
+
+    ''' <summary>Lets the UI thread run its timers for a while.</summary>
+    Public Sub Pause(milliseconds As Integer)
+        Thread.Sleep(milliseconds)
+        OnUi(Sub() Application.DoEvents())
+    End Sub
+
+    ''' <summary>A control or field of a form by name (designer controls are Friend).</summary>
+    Public Function Field(Of T)(owner As Object, name As String) As T
+        Dim type = If(TypeOf owner Is Type, CType(owner, Type), owner.GetType())
+        Dim target = If(TypeOf owner Is Type, Nothing, owner)
+        Dim f = type.GetField("_" & name, Flags)
+        If f Is Nothing Then f = type.GetField(name, Flags)
+        Return CType(f.GetValue(target), T)
+    End Function
+
+    ''' <summary>Raises an event on a control through its protected On... method.</summary>
+    Public Sub Raise(target As Object, onMethod As String, Optional args As EventArgs = Nothing)
+        target.GetType().GetMethod(onMethod, Flags).Invoke(target, New Object() {If(args, EventArgs.Empty)})
+    End Sub
+
+    ''' <summary>Calls a (private) member of an object.</summary>
+    Public Function CallMember(owner As Object, name As String, ParamArray args() As Object) As Object
+        Return owner.GetType().GetMethod(name, Flags).Invoke(owner, args)
+    End Function
+
+    ''' <summary>
+    ''' Runs an action on the calling thread while message boxes are answered, and returns the
+    ''' ones it showed.
+    ''' </summary>
+    Public Function Answering(action As Action) As List(Of String)
+        Dim before As Integer = Shown.Count
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub() CloseMessageBoxes()
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+        Return Shown.Skip(before).ToList()
+    End Function
+End Module
