@@ -27,17 +27,38 @@ Public Class YearCalender
     Private Sub YearCalender_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         ' Periods are added in the grid's new row while the calendar is open. Closed, the grid has
         ' no new row, so RowCount (saved with the lesson times) counts only the periods.
-        If Not Visible Then
-            YearDateGrid.EndEdit()
-            If YearDateGrid.DataSource IsNot Nothing Then BindingContext(YearDateGrid.DataSource).EndCurrentEdit()
-        End If
         YearDateGrid.AllowUserToAddRows = Visible
     End Sub
 
-    Private Sub YearDateGrid_DefaultValuesNeeded(sender As Object, e As DataGridViewRowEventArgs) Handles YearDateGrid.DefaultValuesNeeded
-        ' A new period starts as today, so it never has an empty date.
-        e.Row.Cells(1).Value = Today.ToShortDateString()
-        e.Row.Cells(2).Value = Today.ToShortDateString()
+    Private Sub YearCalender_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        ' The user closes the calendar only with a from and a to date in every period (the server
+        ' reads them into date columns); empty rows are dropped.
+        If e.CloseReason <> CloseReason.UserClosing Then Exit Sub
+        If Not YearDateGrid.EndEdit() Then
+            e.Cancel = True
+            Exit Sub
+        End If
+        For Index As Integer = YearDateGrid.RowCount - 1 To 0 Step -1
+            Dim Row As DataGridViewRow = YearDateGrid.Rows(Index)
+            If Row.IsNewRow Then Continue For
+            If Trim(String.Concat(Row.Cells(0).Value, Row.Cells(1).Value, Row.Cells(2).Value)) = "" Then
+                RemovePeriod(Index)
+            ElseIf Not (IsDate(Row.Cells(1).Value) AndAlso IsDate(Row.Cells(2).Value)) Then
+                YearDateGrid.CurrentCell = Row.Cells(1)
+                MsgBox("Vul bij elke periode een datum in bij Van en Tot.", MsgBoxStyle.Exclamation)
+                e.Cancel = True
+                Exit Sub
+            End If
+        Next
+        If YearDateGrid.DataSource IsNot Nothing Then BindingContext(YearDateGrid.DataSource).EndCurrentEdit()
+    End Sub
+
+    Private Sub RemovePeriod(ByVal Index As Integer)
+        If YearDateGrid.DataSource Is Nothing Then
+            YearDateGrid.Rows.RemoveAt(Index)
+        Else
+            BindingContext(YearDateGrid.DataSource).RemoveAt(Index)
+        End If
     End Sub
 
     Private Sub YearDateGrid_CellValidating(sender As Object, e As DataGridViewCellValidatingEventArgs) Handles YearDateGrid.CellValidating
@@ -50,7 +71,7 @@ Public Class YearCalender
     Private Sub YearDateGrid_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles YearDateGrid.CellClick
         ' The server adds a trash can column (StatPic): a click on it removes that period.
         If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 AndAlso YearDateGrid.Columns(e.ColumnIndex).Name = "StatPic" AndAlso Not YearDateGrid.Rows(e.RowIndex).IsNewRow Then
-            YearDateGrid.Rows.RemoveAt(e.RowIndex)
+            RemovePeriod(e.RowIndex)
         End If
     End Sub
 

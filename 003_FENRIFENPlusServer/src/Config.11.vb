@@ -207,7 +207,9 @@ Partial Public Class Config
         host = Dns.GetHostEntry(Dns.GetHostName())
         For i = 0 To host.AddressList.Length - 1
             addr = host.AddressList(i)
+            If addr.AddressFamily = AddressFamily.InterNetwork Then MyIPCombo.Items.Add(addr.ToString)
         Next
+        If MyIPCombo.Items.Count > 0 Then MyIPCombo.SelectedIndex = 0
 
     End Sub
 

@@ -155,7 +155,7 @@ Partial Public Class Config
             End If
         End If
     End Sub
-    Private Sub MaxAB_SelectedIndexChanged(sender As Object, e As System.EventArgs)
+    Private Sub MaxAB_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles MaxAB.SelectedIndexChanged
         Dim x As Integer
         Dim z As Integer
         Dim y As Integer
@@ -202,7 +202,7 @@ Partial Public Class Config
 
         End Try
     End Sub
-    Private Sub MaxGrp_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub MaxGrp_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles MaxGrp.SelectedIndexChanged
         Dim x As Integer
 
         Try
@@ -223,7 +223,7 @@ Partial Public Class Config
         End Try
 
     End Sub
-    Private Sub MaxLT_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub MaxLT_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles MaxLT.SelectedIndexChanged
         Dim x As Integer
 
         If StartupFlag = True Then Exit Sub

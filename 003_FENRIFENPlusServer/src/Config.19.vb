@@ -535,7 +535,7 @@ Partial Public Class Config
 
                     End If
                     Dim StrA As String
-                    Dim strs3() As String = Split(s_Items(3), "TALNODEX")
+                    Dim strs3() As String = Split(s_Items(3), "HAGO")
                     If strs3(0) <> "" Then
                         SendToInt1(strs3(0))
                     Else
@@ -639,7 +639,7 @@ Partial Public Class Config
                         End If
                     End If
 
-                    Dim strs3() As String = Split(s_Items(6), "TALNODEX")
+                    Dim strs3() As String = Split(s_Items(6), "HAGO")
                     If strs3(0) <> "" Then
                         SendToInt1(strs3(0))
                     Else
@@ -756,7 +756,7 @@ Partial Public Class Config
                 End If
                 If s_Items(0) = "SetRadioRelays" Then
                     Dim Sings() As String
-                    Sings = Split(s_Items(3), "TALNODEX")
+                    Sings = Split(s_Items(3), "HAGO")
                     If Sings(0) <> "" Then
                         SendToInt1(Sings(0))
                         MusicOnBuf1 = Sings(0)

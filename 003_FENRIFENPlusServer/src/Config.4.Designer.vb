@@ -493,7 +493,8 @@ Partial Class Config
         '
         Me.SerialPort1.BaudRate = 38400
         Me.SerialPort1.PortName = "COM3"
-        Me.SerialPort1.ReceivedBytesThreshold = 416
+        ' Mono does not implement ReceivedBytesThreshold (NotImplementedException); it keeps its default there.
+        If Type.GetType("Mono.Runtime") Is Nothing Then Me.SerialPort1.ReceivedBytesThreshold = 416
         Me.SerialPort1.WriteBufferSize = 4096
         '
         'SerialPort2
