@@ -268,7 +268,7 @@ Partial Public Class Config
         Dim LameExe As New Process
         Dim ErrOut As String = Nothing
         LameExe.StartInfo.FileName = "Lame.exe"
-        LameExe.StartInfo.Arguments = " --nohist --preset medium " + Chr(34) + WavFile
+        LameExe.StartInfo.Arguments = " --nohist --preset medium " + Chr(34) + WavFile + Chr(34)
         LameExe.StartInfo.CreateNoWindow = True
         LameExe.StartInfo.UseShellExecute = False
         LameExe.StartInfo.RedirectStandardOutput = True

@@ -18,6 +18,8 @@ Partial Public Class Config
         While True
         Try
             If DemoMode = True Then
+                ' The timer still runs, so the watchdog's self-test counts it, as SerialTimer does.
+                If NetwStringQueue.Count <> 0 Then WatchdogCounter1 = 1
                 NetwStringQueue.Clear()
 
                 Exit While

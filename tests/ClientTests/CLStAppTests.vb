@@ -62,4 +62,79 @@ Public Class CLStAppTests
         CallMember(reread, "MainAutoRun_Activated", reread, EventArgs.Empty)
         Assert.Equal({"10.0.0.5", "42000", "c", "d", "e", "43000", "10.0.0.6"}, reread.LocalSettingList.ToArray())
     End Sub
+    ''' <summary>Shows the window as the program does (Load, then Activated) and waits for Load's end.</summary>
+    Private Shared Function Opened() As MainAutoRun
+        Dim form As MainAutoRun = Nothing
+        OnUi(Sub()
+                 form = New MainAutoRun
+                 form.Show()
+                 Raise(form, "OnActivated")
+             End Sub)
+        Return form
+    End Function
+
+    <Fact>
+    Public Sub CL1_OpenFillsFieldsFromRegistryAndLocalFile()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "cl1_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(dir)
+        IO.File.WriteAllText(IO.Path.Combine(dir, "CL_Lokaal.Dat"), """10.1.1.1"",""42000"",""c"",""d"",""e"",""43000"",""10.1.1.9""")
+        My.Computer.Registry.SetValue(RegKey, "DATADIR_CLIENT", dir)
+        My.Computer.Registry.SetValue(RegKey, "CLIENTDATA", "10.1.1.2:43001")
+        My.Computer.Registry.SetValue(RegKey, "SERVERDATA", "10.1.1.3:42001")
+        Dim form = Opened()
+        Assert.Equal(dir, OnUi(Function() Field(Of TextBox)(form, "DirTb").Text))
+        Assert.Equal("10.1.1.3", OnUi(Function() Field(Of TextBox)(form, "IPTxt").Text))
+        Assert.Equal("42001", OnUi(Function() Field(Of TextBox)(form, "PortTxt").Text))
+        Assert.Equal("43001", OnUi(Function() Field(Of TextBox)(form, "DataClientPort").Text))
+        ' The local file's client IP wins over the registry's; the list holds this PC's IPv4s.
+        Assert.Equal("10.1.1.9", OnUi(Function() Field(Of ComboBox)(form, "MyIPCombo").Text))
+        Assert.Contains("127.0.0.1", OnUi(Function() Field(Of ComboBox)(form, "MyIPCombo").Items.Cast(Of String)().ToList()))
+        OnUi(Sub() form.Close())
+    End Sub
+
+    <Fact>
+    Public Sub CL3_NewDirTakesChosenFolderCancelKeepsIt()
+        Dim chosen = IO.Path.GetTempPath().TrimEnd("/"c)
+        Dim texts = OnUi(Function()
+                             Dim form As New MainAutoRun
+                             Dim dialog = Field(Of FolderBrowserDialog)(form, "FolderBrowserDialog1")
+                             Dim dirTb = Field(Of TextBox)(form, "DirTb")
+                             Dim press = "okButton"
+                             ' The folder dialog is answered from a timer: the folder set, then OK or Cancel.
+                             Dim t As New Timer With {.Interval = 200}
+                             AddHandler t.Tick, Sub()
+                                                    If Application.OpenForms.Cast(Of Form)().Any(Function(f) f.Visible AndAlso f.Modal) Then
+                                                        dialog.SelectedPath = chosen
+                                                        Raise(Field(Of Button)(dialog, press), "OnClick")
+                                                    End If
+                                                End Sub
+                             t.Start()
+                             dirTb.Text = "/old"
+                             Raise(Field(Of Button)(form, "NewDir"), "OnClick")
+                             Dim afterOk = dirTb.Text
+                             press = "cancelButton"
+                             dirTb.Text = "/kept"
+                             Raise(Field(Of Button)(form, "NewDir"), "OnClick")
+                             t.Stop()
+                             Return {afterOk, dirTb.Text}
+                         End Function)
+        Assert.Equal({chosen, "/kept"}, texts)
+    End Sub
+
+    <Fact>
+    Public Sub CL5_LoadRunsAudioInstallerIntoRegLabel()
+        Dim form = Opened()
+        Assert.Equal("Audio module : Registratie gelukt", OnUi(Function() Field(Of Label)(form, "RegLabel").Text))
+        OnUi(Sub() form.Close())
+        ' Without the installer beside the program the label says so.
+        Dim exe = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MainAutoRun).Assembly.Location), "install_VCX.exe")
+        IO.File.Move(exe, exe & ".away")
+        Try
+            form = Opened()
+            Assert.Equal("Audio module : Registratie niet gelukt", OnUi(Function() Field(Of Label)(form, "RegLabel").Text))
+            OnUi(Sub() form.Close())
+        Finally
+            IO.File.Move(exe & ".away", exe)
+        End Try
+    End Sub
 End Class

@@ -7,8 +7,9 @@ Imports BriviNo
 ''' </summary>
 Public Module Client
     Public Const ServerIP As String = "127.0.0.1"
-    Public Const ServerPort As Integer = 42000
-    Public Const ClientPort As Integer = 43000
+    ' TEST_PORT_OFFSET lets two runs share a machine.
+    Public ReadOnly ServerPort As Integer = 42000 + CInt(Val(Environment.GetEnvironmentVariable("TEST_PORT_OFFSET")))
+    Public ReadOnly ClientPort As Integer = 43000 + CInt(Val(Environment.GetEnvironmentVariable("TEST_PORT_OFFSET")))
     Private Const RegKey As String = "HKEY_CLASSES_ROOT\SHP8Plus\Registration"
 
     Public Server As Peer
@@ -24,10 +25,29 @@ Public Module Client
             My.Computer.Registry.SetValue(RegKey, "CLIENTDATA", ServerIP & ":" & ClientPort)
             My.Computer.Registry.SetValue(RegKey, "INTERFACE_TYPE", "NETWERK")
             Server = New Peer(ServerIP, ServerPort)
+            AddCustomSound()
             OnUi(Sub() BriviNo.My.MyProject.Forms.Main.Show())
         End If
         Return OnUi(Function() BriviNo.My.MyProject.Forms.Main)
     End Function
+
+    ''' <summary>The custom sound the start converts (B24), in the program's folder.</summary>
+    Public ReadOnly CustomSound As String = IO.Path.Combine(Application.StartupPath, "Geluiden", "Aangepaste Geluiden", "test" & ClientPort & ".wav")
+
+    ' A 0.1 s silent wav for the start to convert, and Lame.exe (Debian's lame) in the working
+    ' folder, where the start finds it, as the README's start command links it beside the program.
+    Private Sub AddCustomSound()
+        For Each old In {".mp3", ".wavorg"}
+            IO.File.Delete(IO.Path.ChangeExtension(CustomSound, old))
+        Next
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(CustomSound))
+        Using w As New IO.BinaryWriter(IO.File.Create(CustomSound))
+            w.Write(Text.Encoding.ASCII.GetBytes("RIFF")) : w.Write(36 + 1600) : w.Write(Text.Encoding.ASCII.GetBytes("WAVEfmt "))
+            w.Write(16) : w.Write(CShort(1)) : w.Write(CShort(1)) : w.Write(8000) : w.Write(16000) : w.Write(CShort(2)) : w.Write(CShort(16))
+            w.Write(Text.Encoding.ASCII.GetBytes("data")) : w.Write(1600) : w.Write(New Byte(1599) {})
+        End Using
+        Process.Start("sh", "-c 'ln -sf ""$(command -v lame)"" Lame.exe'").WaitForExit()
+    End Sub
 
     ''' <summary>The client's settings form (default instance).</summary>
     Public Function Config() As Config
@@ -37,7 +57,7 @@ Public Module Client
 
     ''' <summary>Sends a server message to the client's data server.</summary>
     Public Sub FromServer(command As String, ParamArray args() As String)
-        Main()
-        Peer.Send(ServerIP, ClientPort, Peer.Message({command, ServerIP, CStr(ServerPort)}.Concat(args).ToArray()))
+        Dim ip = Config().MyIPCombo.Text
+        Peer.Send(ip, ClientPort, Peer.Message({command, ServerIP, CStr(ServerPort)}.Concat(args).ToArray()))
     End Sub
 End Module

@@ -26,7 +26,10 @@ Public Module UI
                                 Host = New Form
                                 Dim handle = Host.Handle
                                 Dim closer As New System.Windows.Forms.Timer With {.Interval = 100}
-                                AddHandler closer.Tick, Sub() CloseMessageBoxes()
+                                AddHandler closer.Tick, Sub()
+                                                            CloseMessageBoxes()
+                                                            AnswerDialogs()
+                                                        End Sub
                                 closer.Start()
                                 ready.Set()
                                 Application.Run()
@@ -47,6 +50,35 @@ Public Module UI
                 f.Close()
             End If
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Answers for the programs' own modal forms, in turn: {form type name, button name, On...
+    ''' method}. When such a form is open and visible, its button gets the event (a left click).
+    ''' </summary>
+    Public ReadOnly Dialogs As New Queue(Of String())
+
+    Private Sub AnswerDialogs()
+        SyncLock Dialogs
+            If Dialogs.Count = 0 Then Return
+            Dim d = Dialogs.Peek()
+            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                If f.Visible AndAlso f.Modal AndAlso f.GetType().Name = d(0) Then
+                    Dialogs.Dequeue()
+                    Raise(Field(Of Control)(f, d(1)), d(2), New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+                    Return
+                End If
+            Next
+        End SyncLock
+    End Sub
+
+    ''' <summary>Queues answers for the programs' own dialogs: (form, button, On... method) each.</summary>
+    Public Sub Reply(ParamArray answers()() As String)
+        SyncLock Dialogs
+            For Each a In answers
+                Dialogs.Enqueue(a)
+            Next
+        End SyncLock
     End Sub
 
     ''' <summary>Runs an action on the UI thread and waits for it.</summary>
