@@ -1,4 +1,4 @@
-' Stands in for the missing PlayMP3 module: plays one mp3 file (tones, pre-tones, previews) on a
+' The PlayMP3 module: plays one mp3 file (tones, pre-tones, previews) on a
 ' chosen sound card in its own BackgroundWorker, with NAudio. The looped alarm sound has its own
 ' player in PlayMP3_2, which shares the worker code below.
 Imports System.ComponentModel

@@ -1,4 +1,4 @@
-' Stands in for the missing PlayMP3_2 module: the second mp3 player, used for the looped alarm and
+' The PlayMP3_2 module: the second mp3 player, used for the looped alarm and
 ' input sounds so that they can run beside a tone of PlayMP3. The worker code is PlayMP3's.
 Imports System.ComponentModel
 

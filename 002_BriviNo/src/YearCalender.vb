@@ -1,4 +1,4 @@
-' Stands in for the missing YearCalender form: the year calendar, a list of holiday periods
+' The YearCalender form: the year calendar, a list of holiday periods
 ' (description, from, to) on which no lesson bell rings. The client fills YearDateGrid cell by cell
 ' from CL_Lestijden.Dat (dates as text in this PC's short date format); the server binds it to its
 ' HolydayTable (Omschrijving, Van, Tot) and uses it through a class derived from this one.

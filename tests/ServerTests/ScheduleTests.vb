@@ -1,0 +1,326 @@
+Imports FENRIFEN_Plus_Server
+Imports BriviNo.Variables
+
+''' <summary>
+''' Server jobs S11-S18: timetable bells, BlockSelect, interface messages, watchdog, service
+''' removal; and the rules they rest on. A listening client sits in ClientGrid
+''' row 3, an interface (network mode) in AudioStreamingGrid row 0.
+''' </summary>
+Public Class ScheduleTests
+    Implements IDisposable
+    Shared ReadOnly Off As Integer = CInt(Val(Environment.GetEnvironmentVariable("TEST_PORT_OFFSET")))
+    Const ClientIp As String = "127.0.0.9"
+    Shared ReadOnly ClientPort As Integer = 45000 + Off
+    Const IntIp As String = "127.0.0.12"
+    Shared ReadOnly IntPort As Integer = 44000 + Off
+    Shared ClientPeer, IntPeer As Peer
+
+    ''' <summary>Each test leaves the server as it started without a licence (S1 checks that).</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        DemoMode = True
+    End Sub
+
+    ''' <summary>The server past its licence check, with the test's client and interface wired in.</summary>
+    Private Shared Function Wired() As Config
+        Server.Behind()
+        Dim f = Server.Form()
+        If ClientPeer Is Nothing Then
+            ClientPeer = New Peer(ClientIp, ClientPort)
+            IntPeer = New Peer(IntIp, IntPort)
+        End If
+        OnUi(Sub()
+                 f.ClientGrid.Item("CLActive", 3).Value = True
+                 f.ClientGrid.Item("CLIPAdres", 3).Value = ClientIp
+                 f.ClientGrid.Item("CLDataPort", 3).Value = ClientPort.ToString
+                 ClientActiveTimer(3) = 100000
+                 f.NetwerkRadio.Checked = True
+                 f.AudioStreamingGrid.Item("AudioIntActive", 0).Value = True
+                 f.AudioStreamingGrid.Item("AudioIntIP", 0).Value = IntIp
+                 f.AudioStreamingGrid.Item("AudioIntDataPort", 0).Value = IntPort.ToString
+                 f.ShowABRows()
+                 ' The sound rows the lesson-time data gives (SoundsGrid rows 0-7).
+                 If f.SoundsGrid.RowCount < 8 Then f.SoundsGrid.RowCount = 8
+             End Sub)
+        Fresh()
+        SyncLock IntPeer.Messages
+            IntPeer.Messages.Clear()
+        End SyncLock
+        Return f
+    End Function
+
+    ''' <summary>Clears what the test's client has received.</summary>
+    Private Shared Sub Fresh()
+        SyncLock ClientPeer.Messages
+            ClientPeer.Messages.Clear()
+        End SyncLock
+    End Sub
+
+    ''' <summary>The arguments of the next message with that command to the test's client.</summary>
+    Private Shared Function Awaited(command As String, Optional milliseconds As Integer = 10000) As String
+        Dim m = ClientPeer.WaitFor(command, milliseconds)
+        Assert.True(m IsNot Nothing, command & " not received")
+        Return Args(m)
+    End Function
+
+    ''' <summary>Field 3 (the arguments) of a message.</summary>
+    Private Shared Function Args(message As String) As String
+        Return message.Split(ChrW(255))(3)
+    End Function
+
+    ''' <summary>An interface frame: "I", the hex pairs, their XOR, "O".</summary>
+    Private Shared Function Frame(pairs As String) As String
+        Dim x = 0
+        For i = 0 To pairs.Length - 2 Step 2
+            x = x Xor Convert.ToInt32(pairs.Substring(i, 2), 16)
+        Next
+        Return "I" & pairs & x.ToString("X2") & "O"
+    End Function
+
+    ''' <summary>An interface reply as it reaches the server's data server from the interface's IP.</summary>
+    Private Shared Sub FromInterface(f As Config, frameText As String)
+        Dim ip = OnUi(Function() f.MyIPCombo.Text)
+        Dim port = OnUi(Function() CInt(Val(f.DataServerPort.Text)))
+        Peer.Send(ip, port, IntPort.ToString & ":" & ChrW(254) & ChrW(254) & frameText, IntIp)
+    End Sub
+
+    ''' <summary>Monday 0 .. Sunday 6, as SecondTimer indexes LTGrp.</summary>
+    Private Shared Function DayIndex() As Integer
+        Return (Weekday(Now, FirstDayOfWeek.Sunday) + 5) Mod 7
+    End Function
+
+    ''' <summary>Zone 1 rings this minute and the next; Nothing clears it.</summary>
+    Private Shared Sub Timetable(f As Config, ring As Boolean)
+        OnUi(Sub()
+                 f.LTTableGrid.Item("LTTableActive", 0).Value = True
+                 LTGrp(1, DayIndex(), 0) = If(ring, Format(Now, "HH:mm"), Nothing)
+                 LTGrp(1, DayIndex(), 1) = If(ring, Format(Now.AddMinutes(1), "HH:mm"), Nothing)
+                 LTGrp(1, DayIndex(), 2) = Nothing
+                 MinuteChange = ""
+             End Sub)
+    End Sub
+
+    ''' <summary>Ends a running bell (its wait) and waits for the worker to finish.</summary>
+    Private Shared Sub StopBells(f As Config)
+        Assert.True(WaitFor(Function()
+                                LestijdCancel = True
+                                Return Not f.LestijdenBackgroundWorker.IsBusy
+                            End Function, 30000))
+    End Sub
+
+    <Fact>
+    Public Sub S11_BellsAtTimetableTimeAndManLT()
+        Dim f = Wired()
+        Timetable(f, True)
+        Dim bell = ClientPeer.WaitFor("LTList", 15000)
+        Timetable(f, False)
+        StopBells(f)
+        Assert.NotNull(bell)
+        Assert.StartsWith("1" & vbTab, Args(bell))
+        Fresh()
+        Server.FromClient("ManLT", "127.0.0.10", 43000, "LT2")
+        Dim manual = ClientPeer.WaitFor("LTList", 15000)
+        StopBells(f)
+        Dim parts = Args(manual).Split(ChrW(9))
+        Assert.Equal({"2", "True"}, {parts(0), parts(2)})
+    End Sub
+
+    Private Shared ReadOnly Property Calendar As YearCalender
+        Get
+            Return FENRIFEN_Plus_Server.My.MyProject.Forms.YearCalender
+        End Get
+    End Property
+
+    <Fact>
+    Public Sub S11_NoBellOnHolidayOrInDemoMode()
+        Dim f = Wired()
+        Dim row = OnUi(Function()
+                           ' As LoadLestijden binds it.
+                           If Calendar.YearDateGrid.DataSource Is Nothing Then Calendar.YearDateGrid.DataSource = HolydayTable
+                           Dim r = HolydayTable.NewRow
+                           r("Omschrijving") = "Test" : r("Van") = Today : r("Tot") = Today
+                           HolydayTable.Rows.Add(r)
+                           GetType(Config).GetField("SyncDayBlocked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(f, 0)
+                           Return r
+                       End Function)
+        Timetable(f, True)
+        Pause(3000)
+        Assert.True(OnUi(Function() LTBlockedToday))
+        OnUi(Sub()
+                 HolydayTable.Rows.Remove(row)
+                 Calendar.TestBlocked()
+                 DemoMode = True
+                 MinuteChange = ""
+             End Sub)
+        Pause(3000)
+        Timetable(f, False)
+        OnUi(Sub() DemoMode = False)
+        StopBells(f)
+        Assert.Empty(ClientPeer.Received("LTList"))
+    End Sub
+
+    <Fact>
+    Public Sub S12_BlockSelectSavedAndSentOn()
+        Dim f = Wired()
+        Dim visible = OnUi(Function()
+                               ' A room of interface 1, as ABData2.Dat gives it, when none is loaded.
+                               If f.LokalenGrid.Item(0, 0).Value Is Nothing Then f.LokalenGrid.Item(0, 0).Value = "1_00_01"
+                               f.ShowABRows()
+                               Return f.LokalenGrid.Rows.Cast(Of DataGridViewRow).Count(Function(r) r.Visible)
+                           End Function)
+        Dim boxes = "True" & vbTab & "False" & vbTab & "True" & vbTab & "False" & String.Concat(Enumerable.Repeat(vbTab & "False", 4 * visible - 4))
+        Dim file = IO.Path.Combine(Server.Folder, "ABData2.Dat")
+        Dim before = Now.AddSeconds(-1)
+        Server.FromClient("BlockSelect", "127.0.0.10", 43000, boxes)
+        Dim sent = Awaited("BlockSelect")
+        Server.FromClient("BlockSelect", "127.0.0.10", 43000, boxes.Replace("True", "False"))
+        Assert.StartsWith("1" & vbTab & "0" & vbTab & "1" & vbTab & "0" & vbTab, sent)
+        Assert.True(IO.File.GetLastWriteTime(file) > before)
+    End Sub
+
+    <Fact>
+    Public Sub S13_InterfaceInputsCardStatusAndBellFromInput()
+        Dim f = Wired()
+        OnUi(Sub()
+                 f.Int1InputsGrid.Item("Int1InputActive", 0).Value = True
+                 f.Int1InputsGrid.Item("Int1InputFunction", 0).Value = "Lestijd 3"
+                 InputsInt1_NO_NC_Mask = "00000000"
+                 InputMask = "0000000000000000"
+             End Sub)
+        ' Card status: slave 1 present (bit 2 of the little-endian 32-bit value).
+        FromInterface(f, Frame("0503010D0004000000"))
+        Assert.Equal("100000000000000", Awaited("CardStatus1"))
+        ' Inputs: input 1 closed.
+        FromInterface(f, Frame("050301010001000000"))
+        Assert.StartsWith("100000000", Awaited("InputsStat"))
+        Dim bell = Awaited("LTList", 15000)
+        StopBells(f)
+        Assert.StartsWith("3" & vbTab, bell)
+        FromInterface(f, Frame("050301010000000000"))
+        Assert.True(WaitFor(Function() InputMask = "0000000000000000"))
+    End Sub
+
+    <Fact>
+    Public Sub S13_MissingSlaveResetsInterfaceAndLogs()
+        Dim f = Wired()
+        Dim box = OnUi(Function() f.CheckBoxInt1_02)
+        Dim log = IO.Path.Combine(Server.Folder, "Log.txt")
+        Dim before = If(IO.File.Exists(log), IO.File.ReadAllText(log).Length, 0)
+        OnUi(Sub() box.Checked = True)
+        FromInterface(f, Frame("0503010D0004000000"))
+        Assert.True(WaitFor(Function() f.ConfigFoutTimer1.Enabled))
+        OnUi(Sub() Raise(f.ConfigFoutTimer1, "OnTick"))
+        OnUi(Sub() box.Checked = False)
+        FromInterface(f, Frame("0503010D0004000000"))
+        Assert.True(WaitFor(Function() IntPeer.Received("I0200FEFCO").Count > 0))
+        Assert.Contains("Config fout reset int. 1", IO.File.ReadAllText(log).Substring(before))
+        Assert.True(WaitFor(Function() Not f.ConfigFoutTimer1.Enabled))
+    End Sub
+
+    <Fact>
+    Public Sub S17_DiagnosticsButtonsSendInputRequestAndLedCommands()
+        Dim f = Wired()
+        OnUi(Sub()
+                 Raise(f.Button5, "OnClick")
+                 Raise(f.Button6, "OnClick")
+                 Raise(f.Button10, "OnClick")
+             End Sub)
+        Assert.True(WaitFor(Function() IntPeer.Messages.Count >= 4))
+        SyncLock IntPeer.Messages
+            Assert.Equal({"BLINKLED1", "BUSYLEDSOFF", "BUSYLEDSON", "I040001010004O"}, IntPeer.Messages.OrderBy(Function(m) m, StringComparer.Ordinal).ToArray())
+        End SyncLock
+    End Sub
+
+    <Fact>
+    Public Sub S14_ClockSyncAsksNtpAndSendsTimeStringAndDcfRequest()
+        Dim f = Wired()
+        Dim ntpIp = "127.0.0.13"
+        Dim instant = New DateTime(2024, 6, 15, 13, 5, 0, DateTimeKind.Utc)
+        ' A time server (SNTP on UDP 123) that answers one request with that instant.
+        Using udp As New Net.Sockets.UdpClient(New Net.IPEndPoint(Net.IPAddress.Parse(ntpIp), 123))
+            Dim answer As New Threading.Thread(Sub()
+                                                   Dim asker As New Net.IPEndPoint(Net.IPAddress.Any, 0)
+                                                   udp.Receive(asker)
+                                                   Dim reply(47) As Byte
+                                                   Dim secs = CUInt((instant - New DateTime(1900, 1, 1, 0, 0, 0, DateTimeKind.Utc)).TotalSeconds)
+                                                   Array.Copy(BitConverter.GetBytes(secs).Reverse().ToArray(), 0, reply, 40, 4)
+                                                   udp.Send(reply, 48, asker)
+                                               End Sub) With {.IsBackground = True}
+            answer.Start()
+            OnUi(Sub() f.NTPListBox.Items.Insert(0, ntpIp))
+            Try
+                Server.FromClient("ClockSync", "127.0.0.10", 43000)
+                Assert.True(WaitFor(Function() f.LastSync.Text = Format(instant.ToLocalTime(), "dd-MM-yy  HH:mm:ss")))
+                Assert.True(WaitFor(Function() ClientPeer.Received("TimeString").Any(Function(m) Args(m) = instant.ToLocalTime().ToString() And m.Split(ChrW(255))(4) = ntpIp)))
+            Finally
+                OnUi(Sub() f.NTPListBox.Items.Remove(ntpIp))
+            End Try
+        End Using
+        Server.FromClient("ClockSyncDCF", "127.0.0.10", 43000)
+        Assert.True(WaitFor(Function() f.LastDCFSynch.Text = "N/A"))
+    End Sub
+
+    <Fact>
+    Public Sub S15_MaxGrpShowsThatManyGroupColumns()
+        Dim f = Server.Form()
+        Dim shown = OnUi(Function()
+                             Dim old = f.MaxGrp.SelectedIndex
+                             f.MaxGrp.SelectedIndex = f.MaxGrp.Items.Cast(Of Object).ToList().FindIndex(Function(i) Val(i) = 2)
+                             Dim visible = f.LokalenGrid.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Name.StartsWith("Group") And c.Visible).Select(Function(c) c.Name).ToArray()
+                             f.MaxGrp.SelectedIndex = old
+                             Return visible
+                         End Function)
+        Assert.Equal({"Group1", "Group2"}, shown)
+    End Sub
+
+    <Fact>
+    Public Sub S16_WatchdogSelfTestReachesOwnServer()
+        Dim f = Server.Form()
+        ' With no traffic a pass finds counter 1 at zero and sends the self-test, which sets it again.
+        Assert.True(WaitFor(Function() WatchdogCounter1 = 0, 20000))
+        Assert.True(WaitFor(Function() WatchdogCounter1 = 1, 25000))
+        Assert.Contains("Communicatie test periode gestart", OnUi(Function() f.DataRecieveTxt.Text))
+    End Sub
+
+    <Fact>
+    Public Sub S18_ServiceRemovalRunsWhenProgramFileDeleted()
+        Dim f = Server.Form()
+        OnUi(Sub() Raise(f.FileSystemWatcher1, "OnDeleted", New IO.FileSystemEventArgs(IO.WatcherChangeTypes.Deleted, Server.Folder, "SHP8PlusServer.exe")))
+        Assert.True(OnUi(Function() f.Visible))
+    End Sub
+
+    <Fact>
+    Public Sub LicenceCheckRefusesAWrongRegCob()
+        Dim f = Server.Form()
+        Dim regCob = IO.Path.Combine(Server.Folder, "Reg.cob")
+        Dim key = "HKEY_CLASSES_ROOT\SHP8Plus\Registration"
+        Dim was = DemoMode
+        My.Computer.Registry.SetValue(key, "CDCODE", "ABCD-EFGH-IJKL-MNOP-QRST-UVWXY")
+        Try
+            Dim n = FreeFile()
+            FileOpen(n, regCob, OpenMode.Output)
+            Write(n, New String(StrReverse("1" & vbCr & New String("A"c, 29)).Select(Function(c) ChrW(255 - AscW(c))).ToArray()))
+            FileClose(n)
+            OnUi(Sub()
+                     DemoMode = False
+                     CallMember(f, "CheckRegistration")
+                 End Sub)
+            Assert.True(DemoMode)
+            Assert.False(LicenseActivated)
+        Finally
+            IO.File.Delete(regCob)
+            My.Computer.Registry.ClassesRoot.OpenSubKey("SHP8Plus\Registration", True).DeleteValue("CDCODE")
+            DemoMode = was
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RelayFrameChecksumAndDcfTimeDecoding()
+        Dim f = Server.Form()
+        Assert.Equal("I0503030B000907O", OnUi(Function() f.CalcChecksum(3, "9")))
+        Assert.Equal("I05FF030B00FF0DO", OnUi(Function() f.CalcChecksum(255, "511")))
+        ' Hour 13, minute 5, year 24, month 6, day 15.
+        Dim v = (13 << 23) Or (5 << 17) Or (24 << 12) Or (6 << 8) Or 15
+        Dim le = String.Concat(BitConverter.GetBytes(v).Select(Function(x) x.ToString("X2")))
+        Assert.Equal("24-06-15  13:05", OnUi(Function() f.DCFTimeConversion("I0503010E00" & le & "00O")))
+    End Sub
+End Class
