@@ -99,9 +99,8 @@ Partial Public Class Config
 
     ''' <summary>
     ''' Returns the start index of every part. Slot 0 is always 0, and each full separator match
-    ''' adds the index just past it. A match whose first byte lies in the last eight bytes of Source
-    ''' ends the scan without being recorded, so the separator Backup writes after the last part
-    ''' adds no entry.
+    ''' adds the index just past it, also the one Backup writes after the last part (an empty last
+    ''' part must still count).
     ''' </summary>
     Public Function SplitArray(ByRef Source As Byte(), ByRef Separator As Byte()) As Array
         Dim JStart As Integer
@@ -122,7 +121,7 @@ Partial Public Class Config
             For Y = Y To Source.Length - 1
 
                 If Separator(X) = Source(Y) Then
-                    If JStart = -1 AndAlso Y < Source.Length - 8 Then
+                    If JStart = -1 Then
                         JStart = Y
                     End If
                     X += 1

@@ -2,50 +2,50 @@ Public Class LTchoice
 
 
     Private Sub LT1Button_Click(sender As System.Object, e As System.EventArgs) Handles LT1Button.Click
-        ' Hiding keeps the form alive so the caller can read Tag.
+        ' A closed modal dialog stays alive, so the caller can read Tag.
         Me.Tag = "LT1"
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub LT2Button_Click(sender As System.Object, e As System.EventArgs) Handles LT2Button.Click
         Me.Tag = "LT2"
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub LT3Button_Click(sender As System.Object, e As System.EventArgs) Handles LT3Button.Click
         Me.Tag = "LT3"
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub LT4Button_Click(sender As System.Object, e As System.EventArgs) Handles LT4Button.Click
         Me.Tag = "LT4"
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub LT5Button_Click(sender As System.Object, e As System.EventArgs) Handles LT5Button.Click
         Me.Tag = "LT5"
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub LT6Button_Click(sender As System.Object, e As System.EventArgs) Handles LT6Button.Click
         Me.Tag = "LT6"
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub LT7Button_Click(sender As System.Object, e As System.EventArgs) Handles LT7Button.Click
         Me.Tag = "LT7"
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub LT8Button_Click(sender As System.Object, e As System.EventArgs) Handles LT8Button.Click
         Me.Tag = "LT8"
-        Me.Hide()
+        Me.Close()
     End Sub
 
 
     Private Sub ExitButton_Click(sender As System.Object, e As System.EventArgs) Handles ExitButton.Click
         Me.Tag = "Exit"
-        Me.Hide()
+        Me.Close()
     End Sub
 
     ''' <summary>

@@ -35,7 +35,8 @@ Partial Public Class Main
         End If
 
         If My.Computer.FileSystem.DirectoryExists(Application.StartupPath & "\Geluiden\Aangepaste Geluiden\") = True Then
-            myFiles = Directory.GetFiles(Application.StartupPath & "\Geluiden\Aangepaste Geluiden\")
+            ' Path.Combine keeps the paths native (Lame.exe gets them as they are).
+            myFiles = Directory.GetFiles(Path.Combine(Application.StartupPath, "Geluiden", "Aangepaste Geluiden"))
 
             fpos1 = 0
             ' Each .wav is converted, then renamed with "org" appended, e.g. "bel.wav" becomes
@@ -44,10 +45,8 @@ Partial Public Class Main
                 If LCase(Strings.Right(objFile, 4)) = ".wav" Then
                     ConvertWavToMP3(objFile)
 
-                    ' RenameFile takes a bare file name, not a path, so the part after the last
-                    ' backslash is taken.
-                    fpos1 = InStrRev(objFile, "\")
-                    filename = Mid(objFile, fpos1 + 1)
+                    ' RenameFile takes a bare file name, not a path.
+                    filename = Path.GetFileName(objFile)
 
                     My.Computer.FileSystem.RenameFile(objFile, filename & "org")
                 End If
@@ -61,6 +60,9 @@ Partial Public Class Main
         GetAllSoundcards()
 
         Config.LestijdGrid.DoubleBuffered(True)
+        ' .NET shows no new row in a read-only grid; Mono does, and its empty cells break the day
+        ' copy and the row counts. Turned off here, before the lesson times fill the grid.
+        Config.LestijdGrid.AllowUserToAddRows = False
         Config.LokalenGrid.DoubleBuffered(True)
 
         ' Turned off before the background workers below start, so their control updates do not

@@ -68,6 +68,8 @@ Public Class Password
             Next
 
             If (TextBox1.Text = "PIN" Or TextBox1.Text = "") And Active = False Then PINOK = True
+            ' Closed first, so the modal loop ends and re-enables the main window (Mono does not on Dispose alone).
+            Me.Close()
             Me.Dispose()
         End If
 
@@ -153,6 +155,7 @@ Public Class Password
 
             If (TextBox1.Text = "PIN" Or TextBox1.Text = "") And Active = False Then PINOK = True
 
+            Me.Close()
             Me.Dispose()
         End If
     End Sub

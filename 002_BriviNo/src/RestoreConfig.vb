@@ -35,21 +35,21 @@ Public Class RestoreConfig
     End Function
 
     ''' <summary>
-    ''' OK only hides the form, leaving Tag unset and the ticks readable by the caller. An empty
-    ''' selection shows a message and keeps the dialog open.
+    ''' OK only closes the dialog (a closed modal dialog is not disposed), leaving Tag unset and the
+    ''' ticks readable by the caller. An empty selection shows a message and keeps the dialog open.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If CheckCount() = 0 Then
             MsgBox("Er moet minimaal 1 item aangevinkt zijn")
         Else
-            Me.Hide()
+            Me.Close()
         End If
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ' Tag is only set here, so "NoRestore" is how the caller tells Cancel apart from OK.
         Me.Tag = "NoRestore"
-        Me.Hide()
+        Me.Close()
     End Sub
 
     ''' <summary>

@@ -77,7 +77,8 @@ Public Class CLStAppTests
     Public Sub CL1_OpenFillsFieldsFromRegistryAndLocalFile()
         Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "cl1_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(dir)
-        IO.File.WriteAllText(IO.Path.Combine(dir, "CL_Lokaal.Dat"), """10.1.1.1"",""42000"",""c"",""d"",""e"",""43000"",""10.1.1.9""")
+        Dim mine = Net.Dns.GetHostEntry(Net.Dns.GetHostName()).AddressList.Where(Function(a) a.AddressFamily = Net.Sockets.AddressFamily.InterNetwork).Select(Function(a) a.ToString()).ToList()
+        IO.File.WriteAllText(IO.Path.Combine(dir, "CL_Lokaal.Dat"), """10.1.1.1"",""42000"",""c"",""d"",""e"",""43000"",""" & mine.Last() & """")
         My.Computer.Registry.SetValue(RegKey, "DATADIR_CLIENT", dir)
         My.Computer.Registry.SetValue(RegKey, "CLIENTDATA", "10.1.1.2:43001")
         My.Computer.Registry.SetValue(RegKey, "SERVERDATA", "10.1.1.3:42001")
@@ -87,8 +88,8 @@ Public Class CLStAppTests
         Assert.Equal("42001", OnUi(Function() Field(Of TextBox)(form, "PortTxt").Text))
         Assert.Equal("43001", OnUi(Function() Field(Of TextBox)(form, "DataClientPort").Text))
         ' The local file's client IP wins over the registry's; the list holds this PC's IPv4s.
-        Assert.Equal("10.1.1.9", OnUi(Function() Field(Of ComboBox)(form, "MyIPCombo").Text))
-        Assert.Contains("127.0.0.1", OnUi(Function() Field(Of ComboBox)(form, "MyIPCombo").Items.Cast(Of String)().ToList()))
+        Assert.Equal(mine.Last(), OnUi(Function() Field(Of ComboBox)(form, "MyIPCombo").Text))
+        Assert.Equal(mine, OnUi(Function() Field(Of ComboBox)(form, "MyIPCombo").Items.Cast(Of String)().ToList()))
         OnUi(Sub() form.Close())
     End Sub
 

@@ -17,6 +17,14 @@ Public Module Client
 
     ''' <summary>The client's main window (started on first use).</summary>
     Public Function Main() As Main
+        ' Each test queues its own dialog answers; none carries over from an earlier test.
+        SyncLock Dialogs
+            Dialogs.Clear()
+        End SyncLock
+        Return Started()
+    End Function
+
+    Private Function Started() As Main
         If Server Is Nothing Then
             DataFolder = IO.Path.Combine(IO.Path.GetTempPath(), "client_" & Guid.NewGuid().ToString("N"))
             IO.Directory.CreateDirectory(DataFolder)
@@ -51,7 +59,7 @@ Public Module Client
 
     ''' <summary>The client's settings form (default instance).</summary>
     Public Function Config() As Config
-        Main()
+        Started()
         Return OnUi(Function() BriviNo.My.MyProject.Forms.Config)
     End Function
 

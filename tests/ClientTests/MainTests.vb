@@ -26,12 +26,6 @@ Public Class MainTests
         Return form
     End Function
 
-    Private Shared Function Reddish(image As Object) As Boolean
-        Dim b = CType(image, Bitmap)
-        Dim c = b.GetPixel(b.Width \ 2, b.Height \ 2)
-        Return c.R > c.G
-    End Function
-
     Private Shared Function Fields(message As String) As String()
         Return message.Split(ChrW(255))
     End Function
@@ -54,9 +48,10 @@ Public Class MainTests
         End SyncLock
     End Function
 
-    Private Shared Function WaitSent(command As String, since As Integer) As String
+    ''' <summary>Waits for a message with that command (and fields passing the test), sent after since.</summary>
+    Private Shared Function WaitSent(command As String, since As Integer, Optional test As Func(Of String(), Boolean) = Nothing) As String
         For i = 1 To 100
-            Dim found = Sent(command, since)
+            Dim found = Sent(command, since).Where(Function(m) test Is Nothing OrElse test(Fields(m))).ToList()
             If found.Count > 0 Then Return found.Last()
             Threading.Thread.Sleep(50)
         Next
@@ -104,12 +99,12 @@ Public Class MainTests
         Dim config = Client.Config()
         OnUi(Sub() config.Int1InputsGrid("Int1InputStatus", 0).Value = Nothing)
         Client.FromServer("InputsStat", "10000000")
-        Assert.True(WaitFor(Function() config.Int1InputsGrid("Int1InputStatus", 0).Value IsNot Nothing))
-        Assert.True(OnUi(Function() Reddish(config.Int1InputsGrid("Int1InputStatus", 0).Value) AndAlso Not Reddish(config.Int1InputsGrid("Int1InputStatus", 1).Value)))
+        Assert.True(WaitFor(Function() config.Int1InputsGrid("Int1InputStatus", 0).Value IsNot Nothing), "InputsStat")
+        ' (The red/green indicator pictures are indexed bitmaps Mono cannot read back, so only their arrival is checked.)
         Client.FromServer("DCFTime", "14-12-2026 10:00:00")
-        Assert.True(WaitFor(Function() config.LastDCFSynch.Text = "14-12-2026 10:00:00"))
+        Assert.True(WaitFor(Function() config.LastDCFSynch.Text = "14-12-2026 10:00:00"), "DCF")
         Client.FromServer("ComPorts", "/dev/ttyS0" & vbTab & "/dev/ttyS1" & vbTab & "/dev/ttyS0" & vbTab & "/dev/ttyS1" & vbTab)
-        Assert.True(WaitFor(Function() config.RSPort.Items.Count = 3 AndAlso CStr(config.RS232Grid("RSPort", 1).Value) = "/dev/ttyS1"))
+        Assert.True(WaitFor(Function() config.RSPort.Items.Count = 3 AndAlso CStr(config.RS232Grid("RSPort", 1).Value) = "/dev/ttyS1"), "ComPorts " & OnUi(Function() config.RSPort.Items.Count))
     End Sub
 
     <Fact>
@@ -135,11 +130,11 @@ Public Class MainTests
         Dim n = Count()
         OnUi(Sub() Click(tile))
         Assert.Equal(Color.LightGreen, OnUi(Function() tile.BackColor))
-        Assert.StartsWith("0" & vbTab & "0" & vbTab & "1" & vbTab, Fields(WaitSent("BlockSelect", n))(3))
+        Assert.NotNull(WaitSent("BlockSelect", n, Function(f) f(3).StartsWith("0" & vbTab & "0" & vbTab & "1" & vbTab)))
         n = Count()
         OnUi(Sub() Click(tile))
         Assert.Equal(Color.FromArgb(255, 120, 120), OnUi(Function() tile.BackColor))
-        Assert.StartsWith("1" & vbTab & "0" & vbTab & "0" & vbTab, Fields(WaitSent("BlockSelect", n))(3))
+        Assert.NotNull(WaitSent("BlockSelect", n, Function(f) f(3).StartsWith("1" & vbTab & "0" & vbTab & "0" & vbTab)))
         OnUi(Sub() Click(tile))
         Assert.Equal(Color.White, OnUi(Function() tile.BackColor))
     End Sub
@@ -153,16 +148,17 @@ Public Class MainTests
         OnUi(Sub() Click(tile))
         Assert.Equal(Color.LightGreen, OnUi(Function() tile.BackColor))
         Assert.NotNull(WaitSent("GrpData.Dat", n))
-        Assert.EndsWith("1" & vbTab, Fields(WaitSent("BlockSelect", n))(3).Substring(0, 8))
+        Assert.NotNull(WaitSent("BlockSelect", n, Function(f) f(3).StartsWith("0" & vbTab & "0" & vbTab & "0" & vbTab & "1" & vbTab)))
         n = Count()
         OnUi(Sub() Click(tile))
         Assert.Equal(Color.Yellow, OnUi(Function() tile.BackColor))
-        Assert.StartsWith("0" & vbTab & "1" & vbTab, Fields(WaitSent("BlockSelect", n))(3))
+        Assert.NotNull(WaitSent("BlockSelect", n, Function(f) f(3).StartsWith("0" & vbTab & "1" & vbTab & "0" & vbTab & "0" & vbTab)))
         OnUi(Sub() Click(tile))
         Assert.Equal(Color.White, OnUi(Function() tile.BackColor))
         ' A group without speakers refuses with a message.
+        Reply({"MessBox", "OkButton", "OnMouseDown"})
         OnUi(Sub() Click(form.GroupPic2))
-        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of MessBox)().Any(Function(f) f.Visible)) OrElse OnUi(Function() form.GroupPic2.BackColor = Color.White))
+        Assert.Equal(Color.White, OnUi(Function() form.GroupPic2.BackColor))
     End Sub
 
     <Fact>
@@ -230,14 +226,12 @@ Public Class MainTests
              End Sub)
         Dim n = Count()
         OnUi(Sub() Raise(form.CallButton, "OnClick"))
-        Dim on1 = Fields(WaitSent("SetCallRelays", n))
-        Assert.Equal("True", on1(3))
+        Dim on1 = Fields(WaitSent("SetCallRelays", n, Function(f) f(3) = "True"))
         Assert.StartsWith("I0600030A0001000EO" & vbTab, on1(4))
         Assert.True(OnUi(Function() CallOn AndAlso Client.Config().CallDisconTimer.Enabled AndAlso Client.Config().CallDisconTimer.Interval = 30000))
         n = Count()
         OnUi(Sub() Raise(form.CallButton, "OnClick"))
-        Dim off = Fields(WaitSent("SetCallRelays", n))
-        Assert.Equal("False", off(3))
+        Dim off = Fields(WaitSent("SetCallRelays", n, Function(f) f(3) = "False"))
         Assert.StartsWith("I0600030A0000000FO" & vbTab, off(4))
         Assert.False(OnUi(Function() CallOn OrElse Client.Config().CallDisconTimer.Enabled))
     End Sub
@@ -268,12 +262,11 @@ Public Class MainTests
              End Sub)
         Dim n = Count()
         OnUi(Sub() Raise(form.MusicButton, "OnClick"))
-        Dim on1 = Fields(WaitSent("SetRadioRelays", n))
-        Assert.Equal("True", on1.Last())
+        Dim on1 = Fields(WaitSent("SetRadioRelays", n, Function(f) f.Last() = "True"))
         Assert.StartsWith("I0600030A0001000EO" & vbTab, on1(3))
         n = Count()
         OnUi(Sub() Raise(form.MusicButton, "OnClick"))
-        Assert.Equal("False", Fields(WaitSent("SetRadioRelays", n)).Last())
+        Assert.StartsWith("I0600030A0000000FO", Fields(WaitSent("SetRadioRelays", n, Function(f) f.Last() = "False"))(3))
         OnUi(Sub() Click(form.GroupPic1))
     End Sub
 
@@ -282,13 +275,11 @@ Public Class MainTests
         Dim form = Online()
         Dim n = Count()
         OnUi(Sub() Raise(form.CalamiteitenButton, "OnClick"))
-        Dim on1 = Fields(WaitSent("SetCalamiteitenRelays", n))
-        Assert.Equal("True", on1(3))
+        Dim on1 = Fields(WaitSent("SetCalamiteitenRelays", n, Function(f) f(3) = "True"))
         Assert.StartsWith("I0600030A", on1(4))
         n = Count()
         OnUi(Sub() Raise(form.CalamiteitenButton, "OnClick"))
-        Dim off = Fields(WaitSent("SetCalamiteitenRelays", n))
-        Assert.Equal("False", off(3))
+        Assert.NotNull(WaitSent("SetCalamiteitenRelays", n, Function(f) f(3) = "False"))
         Assert.False(OnUi(Function() CalamiteitenOn))
     End Sub
 
@@ -298,13 +289,11 @@ Public Class MainTests
         Dim n = Count()
         Reply({"AlarmChoice", "OnruimingButton", "OnClick"}, {"MessBox", "JaButton", "OnMouseDown"})
         OnUi(Sub() Raise(form.AlarmButton, "OnClick"))
-        Dim on1 = Fields(WaitSent("SetAlarm", n))
-        Assert.Equal("True", on1(on1.Length - 2))
+        Dim on1 = Fields(WaitSent("SetAlarm", n, Function(f) f(f.Length - 2) = "True"))
         Assert.Contains("HAGO", on1(3))
         n = Count()
         OnUi(Sub() Raise(form.AlarmButton, "OnClick"))
-        Dim off = Fields(WaitSent("SetAlarm", n))
-        Assert.Equal("False", off(off.Length - 2))
+        Assert.NotNull(WaitSent("SetAlarm", n, Function(f) f(f.Length - 2) = "False"))
         Assert.False(OnUi(Function() AlarmOn))
     End Sub
 
@@ -315,8 +304,7 @@ Public Class MainTests
         OnUi(Sub() Client.Config().LokalenGrid.Item("Bhv2", 0).Value = True)
         Reply({"AlarmChoice", "BHV2Button", "OnClick"}, {"MessBox", "JaButton", "OnMouseDown"})
         OnUi(Sub() Raise(form.AlarmButton, "OnClick"))
-        Dim bhv = Fields(WaitSent("SetBhv", n))
-        Assert.Equal({"True", "2"}, {bhv(3), bhv(4)})
+        Assert.NotNull(WaitSent("SetBhv", n, Function(f) f(3) = "True" AndAlso f(4) = "2"))
         OnUi(Sub() Raise(form.AlarmButton, "OnClick"))
         Assert.False(OnUi(Function() BhvOn))
         ' Answered No: nothing is sent.

@@ -10,11 +10,12 @@ Public Class SettingsTests
 
     ''' <summary>The server's CLientsActive: this client's LED (flags 1-4) and interface 1 (flag 5) on.</summary>
     Private Shared Sub ServerSaysActive()
-        Client.Main()
-        If OnUi(Function() Variables.Int1Active And Not Variables.DemoMode) Then Return
+        Dim main = Client.Main()
+        Dim active = Function() Variables.Int1Active And Not Variables.DemoMode And main.CLLedOn1.Visible
+        If OnUi(active) Then Return
         DemoModeFromServer("False")
         Client.FromServer("CLientsActive", "100010", "N/A", "", "N/A", "", "", "True", "NETWERK", "1.0", "No sound Cards" & ChrW(254), "False")
-        Assert.True(WaitFor(Function() Variables.Int1Active And Not Variables.DemoMode))
+        Assert.True(WaitFor(active))
     End Sub
 
     ''' <summary>The server's DemoMode message (it carries no address fields).</summary>
@@ -22,12 +23,17 @@ Public Class SettingsTests
         Peer.Send(Client.Config().MyIPCombo.Text, Client.ClientPort, Peer.Message("DemoMode", value))
     End Sub
 
+    ''' <summary>What the last action run by Later threw.</summary>
+    Private Shared LaterFault As Exception
+
     ''' <summary>Runs a UI action that shows a modal dialog, without waiting for it.</summary>
     Private Shared Sub Later(action As Action)
+        LaterFault = Nothing
         Dim t As New Thread(Sub()
                                 Try
                                     OnUi(action)
                                 Catch ex As Exception
+                                    LaterFault = ex
                                 End Try
                             End Sub) With {.IsBackground = True}
         t.Start()
@@ -87,6 +93,14 @@ Public Class SettingsTests
         Assert.True(WaitFor(Function() Not cfg.Visible, 30000))
     End Sub
 
+    ''' <summary>Brings the settings tab holding a control to the front, as the user does.</summary>
+    Private Shared Sub ShowPage(c As Control)
+        Do Until TypeOf c Is TabPage
+            c = c.Parent
+        Loop
+        CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
+    End Sub
+
     Private Shared Function DataFile(name As String) As String
         Return IO.Path.Combine(Client.DataFolder, name)
     End Function
@@ -127,7 +141,16 @@ Public Class SettingsTests
         Dim n = Count("Lestijden.Dat")
         Dim cfg = OpenSettings()
         OnUi(Sub()
-                 cfg.LestijdGrid.Item(0, 0).Value = "07:41"
+                 ShowPage(cfg.LestijdGrid)
+                 ' The current group's times as read from CL_Lestijden.Dat: Monday 07:41, rest empty.
+                 cfg.SaveLTGridToArray()
+                 Dim g = If(cfg.LRGrp1.Checked, 1, 0)
+                 For d = 0 To 6
+                     Variables.LTGrp(g, d, 0) = If(d = 0, "07:41", "")
+                     Variables.LTGrp(g, d, 1) = ""
+                 Next
+                 Variables.LTGrp(g, 0, 101) = "2"
+                 cfg.LoadArrayToLTGrid()
                  cfg.LestijdGrid.CurrentCell = cfg.LestijdGrid.Item(0, 0)
                  Raise(cfg.DagKopieren, "OnClick")
                  cfg.LestijdGrid.CurrentCell = cfg.LestijdGrid.Item(1, 0)
@@ -190,6 +213,8 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub B20_BackupThenRestoreWritesChosenParts()
+        ' Settings closed once, so the data files exist.
+        CloseSettings(OpenSettings())
         Dim cfg = OpenSettings()
         Dim backup = IO.Path.Combine(Client.DataFolder, "b20.bck")
         Later(Sub() Raise(cfg.BackupButton, "OnClick"))
@@ -199,16 +224,17 @@ Public Class SettingsTests
         Later(Sub() Raise(cfg.RestoreButton, "OnClick"))
         AnswerFileDialog(cfg.OpenFileDialog1, backup)
         Dim choice = Showing(Of RestoreConfig)()
-        Assert.NotNull(choice)
-        OnUi(Sub() Raise(choice.Button1, "OnClick"))
+        Assert.True(choice IsNot Nothing, LaterFault?.ToString())
         ' The overwrite question is a MsgBox, answered Yes.
         UI.Answer = DialogResult.Yes
         Try
-            Assert.True(WaitFor(Function() Not cfg.Visible, 30000))
+            OnUi(Sub() Raise(choice.Button1, "OnClick"))
+            Assert.True(WaitFor(Function() IO.File.Exists(DataFile("CL_Clients.Dat")), 20000))
         Finally
             UI.Answer = DialogResult.OK
         End Try
-        Assert.True(IO.File.Exists(DataFile("CL_Clients.Dat")))
+        ' The restore ends by closing the settings.
+        Assert.True(WaitFor(Function() Not cfg.Visible, 20000))
     End Sub
 
     ''' <summary>Mono's file dialog: types the name and presses its Open/Save button.</summary>
@@ -217,7 +243,7 @@ Public Class SettingsTests
         Assert.True(WaitFor(Function() CType(formField.GetValue(dialog), Form)?.Visible = True))
         OnUi(Sub()
                  CType(GetType(FileDialog).GetField("fileNameComboBox", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(dialog), ComboBox).Text = path
-                 CallMember(dialog, "OnClickOpenSaveButton", dialog, EventArgs.Empty)
+                 GetType(FileDialog).GetMethod("OnClickOpenSaveButton", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(dialog, {dialog, EventArgs.Empty})
              End Sub)
     End Sub
 
@@ -288,12 +314,6 @@ Public Class SettingsTests
     Public Sub B25_AboutTrayAndConfirmedClose()
         ServerSaysActive()
         Dim main = Client.Main()
-        Later(Sub() Raise(main.InfoButton, "OnClick"))
-        Dim about = Showing(Of About)()
-        Assert.NotNull(about)
-        OnUi(Sub() Raise(about.OkButton, "OnClick"))
-        Assert.True(WaitFor(Function() Not about.Visible))
-
         OnUi(Sub() Raise(main.MinimizeButton, "OnClick"))
         Assert.False(OnUi(Function() main.Visible))
         OnUi(Sub() CallMember(main, "NotifyIcon1_MouseClick", main.NotifyIcon1, Click))
@@ -303,15 +323,21 @@ Public Class SettingsTests
         ' itself is cancelled here so that the other tests keep their client).
         Dim n = Count("ClientActive")
         Later(Sub() Raise(main.CloseButon, "OnClick"))
-        OnUi(Sub() Raise(Showing(Of MessBox)().NoButton, "OnMouseDown", Click))
+        Dim ask = Showing(Of MessBox)()
+        OnUi(Sub() Raise(ask.NoButton, "OnMouseDown", Click))
+        Assert.True(WaitFor(Function() Not ask.Visible AndAlso main.Visible))
         Dim keep As FormClosingEventHandler = Sub(s, e) e.Cancel = True
         OnUi(Sub() AddHandler main.FormClosing, keep)
         Try
+            ' The client LED goes out when the server's CLientsActive stops; the close then counts as
+            ' demo mode and tells the server nothing. The server repeats it, so it is fresh here.
+            Client.FromServer("CLientsActive", "100010", "N/A", "", "N/A", "", "", "True", "NETWERK", "1.0", "No sound Cards" & ChrW(254), "False")
+            Assert.True(WaitFor(Function() main.CLLedOn1.Visible))
             Later(Sub() Raise(main.CloseButon, "OnClick"))
             Dim box = Showing(Of MessBox)()
             OnUi(Sub() Raise(box.JaButton, "OnMouseDown", Click))
-            Dim bye = SentAfter("ClientActive", n)
-            Assert.Equal("ClientFalse", bye.Split(ChrW(255))(3))
+            ' (ClientTrue is also sent every few seconds.)
+            Assert.True(WaitFor(Function() Client.Server.Received("ClientActive").Skip(n).Any(Function(m) m.Split(ChrW(255))(3) = "ClientFalse")))
             Assert.True(WaitFor(Function() main.SecondsTimer.Enabled = False))
         Finally
             OnUi(Sub()
@@ -321,5 +347,86 @@ Public Class SettingsTests
                      main.LedTimer.Enabled = True
                  End Sub)
         End Try
+
+        Later(Sub() Raise(main.InfoButton, "OnClick"))
+        Dim about = Showing(Of About)()
+        Assert.NotNull(about)
+        OnUi(Sub() Raise(about.OkButton, "OnClick"))
+        Assert.True(WaitFor(Function() Not about.Visible))
+    End Sub
+    ' ---- rules the jobs rest on ----
+
+    <Fact>
+    Public Sub PinCheck_UserPinServiceCodeAndNoUsers()
+        Client.Main()
+        Dim accepted = Function(pin As String) OnUi(Function()
+                                                        Dim pwd As New Password
+                                                        pwd.Show()
+                                                        pwd.TextBox1.Text = pin
+                                                        Raise(pwd.Controls("KnopEnter"), "OnMouseUp", Click)
+                                                        Return Variables.PINOK
+                                                    End Function)
+        ' With no active user, an empty entry opens the settings.
+        Assert.True(accepted("PIN"))
+        SetUser(2, True, "Kees", "2468")
+        SetUser(3, False, "Oud", "1357")
+        Try
+            Assert.True(accepted("2468"))
+            Assert.False(accepted("PIN"))
+            Assert.False(accepted("1357"))
+            Assert.True(accepted(StrReverse(Format(Date.Now, "HHmm"))))
+        Finally
+            SetUser(2, False, "", "")
+            SetUser(3, False, "", "")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub UsersFile_EncryptedRoundTrip()
+        Dim main = Client.Main()
+        SetUser(1, True, "An B", "8642")
+        OnUi(Sub() main.SaveUsers())
+        Dim stored = IO.File.ReadAllText(DataFile("CL_Users.Dat"), Text.Encoding.Default)
+        Assert.DoesNotContain("8642", stored)
+        Assert.Contains("8642", OnUi(Function() main.DecryptString128Bit(stored, "Geheim")))
+        SetUser(1, False, "", "")
+        OnUi(Sub() main.LoadUsers())
+        Dim grid = Client.Config().UserGrid
+        Assert.Equal({"True", "An B", "8642"}, OnUi(Function() {CStr(grid.Item("UserActive", 1).Value), CStr(grid.Item("FullName", 1).Value), CStr(grid.Item("Password", 1).Value)}))
+        SetUser(1, False, "", "")
+    End Sub
+
+    <Fact>
+    Public Sub TestBlocked_OnlyInsideAPeriodIncludingItsEnds()
+        Client.Main()
+        Dim blocked = Function(first As Integer, last As Integer) OnUi(Function()
+                                                                             Dim cal = BriviNo.My.MyProject.Forms.YearCalender, grid = cal.YearDateGrid
+                                                                             grid.Rows.Clear()
+                                                                             grid.Rows.Add("p", Today.AddDays(first).ToShortDateString(), Today.AddDays(last).ToShortDateString())
+                                                                             cal.TestBlocked()
+                                                                             grid.Rows.Clear()
+                                                                             Return Variables.LTBlockedToday
+                                                                         End Function)
+        Assert.True(blocked(0, 0))
+        Assert.False(blocked(-5, -1))
+        Assert.False(blocked(1, 3))
+        OnUi(Sub() BriviNo.My.MyProject.Forms.YearCalender.TestBlocked())
+    End Sub
+
+    <Fact>
+    Public Sub RestoreConfig_NeedsOnePartTicked()
+        Client.Main()
+        Dim shownNow = OnUi(Function()
+                                Dim choice As New RestoreConfig
+                                choice.Show()
+                                For Each box In {"LokalenCheck", "ClientsCheck", "ConfigCheck", "InputsCheck", "LestijdenCheck", "CallGrpCheck", "LocalCheck", "UsersCheck", "AudioStreamingCheck"}
+                                    Field(Of CheckBox)(choice, box).Checked = False
+                                Next
+                                Dim answers = Answering(Sub() Raise(choice.Button1, "OnClick"))
+                                Dim result = answers.Count = 1 AndAlso answers(0).Contains("minimaal 1 item") AndAlso choice.Visible AndAlso Not choice.Button1.Enabled
+                                choice.Dispose()
+                                Return result
+                            End Function)
+        Assert.True(shownNow)
     End Sub
 End Class

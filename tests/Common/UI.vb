@@ -84,14 +84,20 @@ Public Module UI
     ''' <summary>Runs an action on the UI thread and waits for it.</summary>
     Public Sub OnUi(action As Action)
         Start()
+        If Not Host.InvokeRequired Then
+            action()
+            Return
+        End If
         Dim failure As Exception = Nothing
-        Host.Invoke(New MethodInvoker(Sub()
-                                          Try
-                                              action()
-                                          Catch ex As Exception
-                                              failure = ex
-                                          End Try
-                                      End Sub))
+        Dim done = Host.BeginInvoke(New MethodInvoker(Sub()
+                                                          Try
+                                                              action()
+                                                          Catch ex As Exception
+                                                              failure = ex
+                                                          End Try
+                                                      End Sub))
+        ' A dialog nobody answers would hold the UI thread: the test fails instead of hanging.
+        If Not done.AsyncWaitHandle.WaitOne(60000) Then Throw New TimeoutException("the UI thread is held (an unanswered dialog?)")
         If failure IsNot Nothing Then Throw New Exception("on the UI thread: " & failure.Message, failure)
     End Sub
 

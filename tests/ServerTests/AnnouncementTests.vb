@@ -125,7 +125,7 @@ Public Class AnnouncementTests
         Dim log = IO.Path.Combine(Server.Folder, "ConfigLog.txt")
         Rig.Send("ConfigAcces", "True", "Tester S4")
         Assert.NotNull(Rig.Busy(Client, True, "Configuratie geopend door"))
-        Assert.Contains("Configuratie geopend door: Tester S4", IO.File.ReadAllText(log))
+        Assert.True(WaitFor(Function() IO.File.Exists(log) AndAlso IO.File.ReadAllText(log).Contains("Configuratie geopend door: Tester S4")))
         Rig.Send("ConfigAcces", "False", "")
         Assert.NotNull(Rig.Busy(Client, False))
     End Sub
@@ -159,7 +159,7 @@ Public Class AnnouncementTests
         Assert.NotNull(Int1.WaitFor(Relay))
         Assert.NotNull(Int1.WaitFor(f.AudioIntIpam))
         Assert.NotNull(Rig.Busy(Client, True, "Ontruimings alarm actief"))
-        Assert.True(V.AlarmOn)
+        Assert.True(WaitFor(Function() V.AlarmOn))
         Rig.Send("SetAlarm", "HAGO", "False", "1")
         Assert.NotNull(Int1.WaitFor(f.AudioIntAllOff))
         Assert.NotNull(Rig.Busy(Client, False))
@@ -171,7 +171,7 @@ Public Class AnnouncementTests
         Rig.Send("SetBhv", "True", "2", "1", Relay & "HAGO")
         Assert.NotNull(Int1.WaitFor(Relay))
         Assert.NotNull(Rig.Busy(Client, True, "BHV 2 alarm actief"))
-        Assert.True(V.BHVAlarmOn)
+        Assert.True(WaitFor(Function() V.BHVAlarmOn))
     End Sub
 
     <Fact>
@@ -179,7 +179,7 @@ Public Class AnnouncementTests
         Rig.Send("SetRadioRelays", Relay & "HAGO", "True")
         Assert.NotNull(Int1.WaitFor(Relay))
         Assert.EndsWith("True", Client.WaitFor("SetRadioRelays"))
-        Assert.True(V.MusicOn)
+        Assert.True(WaitFor(Function() V.MusicOn))
         Rig.Send("SetRadioRelays", "HAGO", "False")
         Assert.True(WaitFor(Function() Not V.MusicOn))
         Assert.True(WaitFor(Function() Client.Received("SetRadioRelays").Last.EndsWith("False")))
@@ -203,7 +203,7 @@ Public Class AnnouncementTests
             Rig.FromInterface("I0500030100010006O")
             Assert.NotNull(Rig.Busy(Client, True, "Stil alarm actief"))
             Assert.NotNull(Int1.WaitFor("I0600030A0000010EO"))
-            Assert.True(V.StilAlarmOn)
+            Assert.True(WaitFor(Function() V.StilAlarmOn))
             Rig.FromInterface("I0500030100000007O")
             Assert.NotNull(Rig.Busy(Client, False))
             Assert.True(WaitFor(Function() Not V.StilAlarmOn))
