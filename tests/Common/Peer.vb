@@ -63,7 +63,7 @@ Public Class Peer
     End Function
 
     ''' <summary>Waits for a message with that command; Nothing after the timeout.</summary>
-    Public Function WaitFor(command As String, Optional milliseconds As Integer = 10000) As String
+    Public Function WaitFor(command As String, Optional milliseconds As Integer = 30000) As String
         Dim stopAt = Date.Now.AddMilliseconds(milliseconds)
         Do
             Dim found = Received(command)

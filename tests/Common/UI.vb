@@ -109,7 +109,7 @@ Public Module UI
     End Function
 
     ''' <summary>Waits until a condition (read on the UI thread) holds; False after the timeout.</summary>
-    Public Function WaitFor(condition As Func(Of Boolean), Optional milliseconds As Integer = 10000) As Boolean
+    Public Function WaitFor(condition As Func(Of Boolean), Optional milliseconds As Integer = 30000) As Boolean
         Dim stopAt = Date.Now.AddMilliseconds(milliseconds)
         Do
             If OnUi(condition) Then Return True

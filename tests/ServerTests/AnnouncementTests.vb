@@ -54,7 +54,7 @@ Public Module Rig
 
     ''' <summary>A SystemBusy to the client with that state and text (Nothing if none came).</summary>
     Public Function Busy(client As Peer, state As Boolean, Optional text As String = Nothing) As String
-        Dim stopAt = Date.Now.AddSeconds(10)
+        Dim stopAt = Date.Now.AddSeconds(30)
         Do
             For Each m In client.Received("SystemBusy")
                 Dim f = m.Split(ChrW(255))

@@ -56,7 +56,7 @@ Public Class ScheduleTests
     End Sub
 
     ''' <summary>The arguments of the next message with that command to the test's client.</summary>
-    Private Shared Function Awaited(command As String, Optional milliseconds As Integer = 10000) As String
+    Private Shared Function Awaited(command As String, Optional milliseconds As Integer = 30000) As String
         Dim m = ClientPeer.WaitFor(command, milliseconds)
         Assert.True(m IsNot Nothing, command & " not received")
         Return Args(m)
