@@ -83,11 +83,10 @@ Partial Public Class Config
     End Function
 
     ''' <summary>
-    ''' Binary digits of the value, without leading zeros (32 digits, two's complement, when
-    ''' negative).
+    ''' Binary digits of the value, without leading zeros: the client's conversion.
     ''' </summary>
     Public Function IntToBin(ByVal intValue As Integer) As String
-        Return Convert.ToString(intValue, 2)
+        Return BriviNo.Main.IntToBin(intValue)
     End Function
 
     Public Function BinToDec(ByVal ans As String) As Double

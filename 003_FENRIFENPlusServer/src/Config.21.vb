@@ -105,9 +105,6 @@ Partial Public Class Config
         LokalenGrid.Columns.Add(column)
     End Sub
 
-    Private Sub DataRecieveTxt_TextChanged(sender As Object, e As EventArgs) Handles DataRecieveTxt.TextChanged
-    End Sub
-
     Private Sub LokalenGrid_CellMouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles LokalenGrid.CellMouseUp
         If e.ColumnIndex = -1 Then Exit Sub
         Dim DataType As Type = LokalenGrid.Columns(e.ColumnIndex).GetType()
@@ -178,10 +175,6 @@ Partial Public Class Config
         LokalenGrid.EditMode = DataGridViewEditMode.EditOnKeystroke
         LokalenGrid.EndEdit()
         LokalenGrid.EditMode = DataGridViewEditMode.EditOnEnter
-    End Sub
-
-    Private Sub GrpDescrpGrid_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles GrpDescrpGrid.CellValueChanged
-        ' The client shows the names on its group tiles; the server has no tiles to update.
     End Sub
 
     Private Sub GrpDescrpGrid_EditingControlShowing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles GrpDescrpGrid.EditingControlShowing
@@ -324,21 +317,13 @@ Partial Public Class Config
     End Sub
 
     Private Sub LTKnippen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LTKnippen.Click
-        Dim OKDeleted As Boolean
         If LestijdGrid.Item(LestijdGrid.CurrentCell.ColumnIndex, LestijdGrid.CurrentCell.RowIndex).Value = "" Then
             My.Computer.Clipboard.Clear()
             Exit Sub
         End If
         My.Computer.Clipboard.SetText(LestijdGrid.Item(LestijdGrid.CurrentCell.ColumnIndex, LestijdGrid.CurrentCell.RowIndex).Value)
         LestijdGrid.Item(LestijdGrid.CurrentCell.ColumnIndex, LestijdGrid.CurrentCell.RowIndex).Value = ""
-        ' One row is dropped when the row above the last is blank in every column.
-        If LestijdGrid.RowCount > 1 Then
-            OKDeleted = False
-            For i As Integer = 0 To LestijdGrid.ColumnCount - 1
-                If LestijdGrid.Item(i, LestijdGrid.RowCount - 2).Value <> "" Then OKDeleted = True
-            Next
-            If OKDeleted = False Then LestijdGrid.RowCount -= 1
-        End If
+        ' SorteerLT drops the empty rows at the end.
         SorteerLT()
     End Sub
 
