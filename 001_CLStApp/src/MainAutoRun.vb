@@ -4,6 +4,7 @@ Imports System.Text.RegularExpressions
 Public Class MainAutoRun
     Private TempLokaal(30) As Object
     Private Datadir As String
+    Private FieldsLoaded As Boolean 'Set once MainAutoRun_Activated has filled the fields
     Public LocalSettingList As New List(Of String) 'StartLocalSettings array 
     '-------------------------------------------------------------------------------
     'Function name   : WaitDoevents()
@@ -166,6 +167,9 @@ Public Class MainAutoRun
 
         DirTb.Text = FolderBrowserDialog1.SelectedPath
         DirTb.SelectionLength = 0
+        ' OK saves CL_Lokaal.Dat in the chosen folder, so its settings are read from there.
+        Datadir = DirTb.Text & "\"
+        GetLocalSettings()
     End Sub
 
     Private Sub DirTb_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DirTb.KeyDown
@@ -173,11 +177,14 @@ Public Class MainAutoRun
     End Sub
 
     ''' <summary>
-    ''' Runs on every activation, not once, so fields are reloaded whenever the form regains focus.
+    ''' Fills the fields at the first activation only, so a folder chosen or a value typed is kept
+    ''' when the form regains focus (after the folder dialog or a message box).
     ''' </summary>
     Private Sub MainAutoRun_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Dim RegStr As String = ""
         Dim SplitArr As Object() = Nothing
+        If FieldsLoaded Then Exit Sub
+        FieldsLoaded = True
 
         RegStr = My.Computer.Registry.GetValue("HKEY_CLASSES_ROOT\SHP8Plus\Registration", "DATADIR_CLIENT", Nothing)
         ' Comparing a string with Nothing is also true for an empty string, so a missing or empty

@@ -94,32 +94,44 @@ Public Class CLStAppTests
     End Sub
 
     <Fact>
-    Public Sub CL3_NewDirTakesChosenFolderCancelKeepsIt()
-        Dim chosen = IO.Path.GetTempPath().TrimEnd("/"c)
-        Dim texts = OnUi(Function()
-                             Dim form As New MainAutoRun
-                             Dim dialog = Field(Of FolderBrowserDialog)(form, "FolderBrowserDialog1")
-                             Dim dirTb = Field(Of TextBox)(form, "DirTb")
-                             Dim press = "okButton"
-                             ' The folder dialog is answered from a timer: the folder set, then OK or Cancel.
-                             Dim t As New Timer With {.Interval = 200}
-                             AddHandler t.Tick, Sub()
-                                                    If Application.OpenForms.Cast(Of Form)().Any(Function(f) f.Visible AndAlso f.Modal) Then
-                                                        dialog.SelectedPath = chosen
-                                                        Raise(Field(Of Button)(dialog, press), "OnClick")
-                                                    End If
-                                                End Sub
-                             t.Start()
-                             dirTb.Text = "/old"
-                             Raise(Field(Of Button)(form, "NewDir"), "OnClick")
-                             Dim afterOk = dirTb.Text
-                             press = "cancelButton"
-                             dirTb.Text = "/kept"
-                             Raise(Field(Of Button)(form, "NewDir"), "OnClick")
-                             t.Stop()
-                             Return {afterOk, dirTb.Text}
-                         End Function)
-        Assert.Equal({chosen, "/kept"}, texts)
+    Public Sub CL3_ChosenFolderKeptAndSavedTo()
+        Dim folders = {"cl3_old_", "cl3_new_"}.Select(Function(p) IO.Path.Combine(IO.Path.GetTempPath(), p & Guid.NewGuid().ToString("N"))).ToArray()
+        For Each f In folders
+            IO.Directory.CreateDirectory(f)
+            IO.File.WriteAllText(IO.Path.Combine(f, "CL_Lokaal.Dat"), """10.1.1.1"",""42000"",""c"",""d"",""e"",""43000"",""10.1.1.9""")
+        Next
+        My.Computer.Registry.SetValue(RegKey, "DATADIR_CLIENT", folders(0))
+        Dim form = Opened()
+        Dim dirTb = Field(Of TextBox)(form, "DirTb")
+        Dim choose = Sub(press As String)
+                         OnUi(Sub()
+                                  Dim dialog = Field(Of FolderBrowserDialog)(form, "FolderBrowserDialog1")
+                                  ' The folder dialog is answered from a timer: the folder set, then OK or Cancel.
+                                  Dim t As New Timer With {.Interval = 200}
+                                  AddHandler t.Tick, Sub()
+                                                         If Application.OpenForms.Cast(Of Form)().Any(Function(f) f.Visible AndAlso f.Modal) Then
+                                                             dialog.SelectedPath = folders(1)
+                                                             Raise(Field(Of Button)(dialog, press), "OnClick")
+                                                         End If
+                                                     End Sub
+                                  t.Start()
+                                  Raise(Field(Of Button)(form, "NewDir"), "OnClick")
+                                  t.Stop()
+                                  ' The window is activated again after the dialog (and after a message box).
+                                  Raise(form, "OnActivated")
+                              End Sub)
+                     End Sub
+        choose("okButton")
+        Assert.Equal(folders(1), OnUi(Function() dirTb.Text))
+        choose("cancelButton")
+        Assert.Equal(folders(1), OnUi(Function() dirTb.Text))
+        OnUi(Sub()
+                 Field(Of TextBox)(form, "IPTxt").Text = "10.2.2.2"
+                 CallMember(form, "OKButton_Click", form, EventArgs.Empty)
+             End Sub)
+        Assert.Contains("10.2.2.2", IO.File.ReadAllText(IO.Path.Combine(folders(1), "CL_Lokaal.Dat")))
+        Assert.DoesNotContain("10.2.2.2", IO.File.ReadAllText(IO.Path.Combine(folders(0), "CL_Lokaal.Dat")))
+        Assert.Equal(folders(1), My.Computer.Registry.GetValue(RegKey, "DATADIR_CLIENT", ""))
     End Sub
 
     <Fact>
