@@ -12,6 +12,16 @@ Partial Public Class Config
         ClockSync(MainServerIP.Text, MainServerPort.Text)
     End Sub
 
+    Private Sub MaxAB_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles MaxAB.SelectedIndexChanged
+        ' Another room limit rebuilds the room rows as the start does, then the rows shown and the
+        ' tiles; the room list is saved when the settings close.
+        If StartupFlag = True Then Exit Sub
+        Main.BuildABRows()
+        ABChanged = True
+        Main.ShowABRows()
+        Main.SetLokDisplay()
+    End Sub
+
     Public Sub MaxGrp_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles MaxGrp.SelectedIndexChanged
         Dim x As Integer
 

@@ -37,16 +37,18 @@ Partial Public Class Config
     End Sub
 
     Private Sub Tijdpakker_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Tijdpakker.KeyPress
-        ' Hiding the focused picker moves focus away, so Enter stores the time through
-        ' Tijdpakker_LostFocus.
+        ' The focus moves to the grid before the picker is hidden, so Enter stores the time through
+        ' Tijdpakker_LostFocus (Mono raises no LostFocus when the focused picker is hidden).
         If e.KeyChar = ChrW(13) Then
             e.Handled = True
+            LestijdGrid.Focus()
             Tijdpakker.Visible = False
         End If
         If e.KeyChar = ChrW(27) Then
             e.Handled = True
             ' EscFlag tells Tijdpakker_LostFocus to drop the entry instead of storing it.
             EscFlag = True
+            LestijdGrid.Focus()
             Tijdpakker.Visible = False
         End If
     End Sub
@@ -115,13 +117,13 @@ Partial Public Class Config
         Tijdpakker.Visible = True
         ' An empty cell below a filled one is prefilled with the previous time plus the minutes in
         ' LTIntervalCombo, and Val gives 0 for non-numeric text. Example: previous "08:30" with
-        ' interval 50 gives 09:20. Today's date is prefixed only so the text converts to a
-        ' DateTime.
+        ' interval 50 gives 09:20. The time is added to today's date, which reads the same in any
+        ' culture.
         If LestijdGrid.CurrentCell.RowIndex > 0 And LestijdGrid.Item(LestijdGrid.CurrentCell.ColumnIndex, LestijdGrid.CurrentCell.RowIndex).Value = "" Then
             'When this Lestijd is empty make the following lestijd + lesinterval
-            NextRecord = Format(DateTime.Now, "dd-MM-yy ") + LestijdGrid.Item(LestijdGrid.CurrentCell.ColumnIndex, LestijdGrid.CurrentCell.RowIndex - 1).Value
+            NextRecord = DateTime.Today.Add(TimeSpan.Parse(LestijdGrid.Item(LestijdGrid.CurrentCell.ColumnIndex, LestijdGrid.CurrentCell.RowIndex - 1).Value))
             NextRecord = NextRecord.AddMinutes(Val(LTIntervalCombo.Text))
-            Tijdpakker.Text = NextRecord
+            Tijdpakker.Value = NextRecord
         End If
         ' Focus must come before SendKeys, otherwise the Left key goes to the grid.
         Tijdpakker.Focus()
@@ -272,8 +274,9 @@ Partial Public Class Config
     Private Sub DagKopieren_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DagKopieren.Click
         Dim AllCellEmpty As Boolean
         AllCellEmpty = True
+        ' Trim gives "" for a cell without a value, such as the grid's new row.
         For i As Integer = 0 To LestijdGrid.RowCount - 1
-            If Trim(LestijdGrid.Item(LestijdGrid.CurrentCell.ColumnIndex, i).Value.ToString) <> "" Then
+            If Trim(LestijdGrid.Item(LestijdGrid.CurrentCell.ColumnIndex, i).Value) <> "" Then
                 AllCellEmpty = False
             End If
         Next

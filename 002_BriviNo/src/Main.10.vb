@@ -129,6 +129,11 @@ Partial Public Class Main
                     End If
                 End If
                 SecondsTimer.Enabled = True
+                ' Under Mono the check box in cell (0,0) of these EditOnEnter grids is in edit mode
+                ' since the rows were made, holding False; ended with a commit when the form opens
+                ' or closes, that would replace the loaded value. The stale edit is dropped.
+                Config.ClientGrid.CancelEdit()
+                Config.UserGrid.CancelEdit()
                 Config.ShowDialog()
             End If
         Catch ex As Exception

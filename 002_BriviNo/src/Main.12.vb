@@ -60,9 +60,6 @@ Partial Public Class Main
         GetAllSoundcards()
 
         Config.LestijdGrid.DoubleBuffered(True)
-        ' .NET shows no new row in a read-only grid; Mono does, and its empty cells break the day
-        ' copy and the row counts. Turned off here, before the lesson times fill the grid.
-        Config.LestijdGrid.AllowUserToAddRows = False
         Config.LokalenGrid.DoubleBuffered(True)
 
         ' Turned off before the background workers below start, so their control updates do not
@@ -323,52 +320,9 @@ Partial Public Class Main
             Config.LTTableGrid.Item("LTTableNr", GroepRow).Value = (GroepRow + 1).ToString
         Next
 
-        ' Rows include the inserted VTR rows. Up to 120 units there is one (1_00_9), above that a
-        ' second (2_00_9). E.g. MaxAB 120 gives 121 rows ending at 1_14_8, and MaxAB 240 gives all
-        ' 242.
-        If Val(Config.MaxAB.Text) < 121 Then
-            Config.LokalenGrid.RowCount = Val(Config.MaxAB.Text) + 1
-        Else
-            Config.LokalenGrid.RowCount = Val(Config.MaxAB.Text) + 2
-        End If
-
+        BuildABRows()
         Dim Ngrp As Integer
         Dim wa As Integer
-        Dim wb As Integer
-        Dim wc As Integer
-
-        Ngrp = 0
-
-        ' Numbers read set_block_unit, e.g. "1_03_5". Exit For leaves only the inner loop, but
-        ' every later inner pass stops at once, so no row past RowCount is written there.
-        For wa = 1 To 2
-            For wb = 0 To 14
-                For wc = 1 To 8
-
-                    If Ngrp = Config.LokalenGrid.RowCount Then
-                        Exit For
-                    End If
-
-                    Config.LokalenGrid.Item("NrCol", Ngrp).Value = wa.ToString & "_" & Format(Val(wb), "00") & "_" & wc.ToString
-                    Ngrp = Ngrp + 1
-
-                    ' After unit 8 of block 00 in each set, an extra unit 9 row is inserted for
-                    ' VTR.
-                    If wa = 1 And wb = 0 And wc = 8 Then
-                        Config.LokalenGrid.Item("NrCol", Ngrp).Value = wa.ToString & "_" & Format(Val(wb), "00") & "_" & (wc + 1).ToString
-                        Config.LokalenGrid.Item("DescriptionCol", Ngrp).Value = "VTR"
-                        Ngrp = Ngrp + 1
-                    End If
-
-                    If wa = 2 And wb = 0 And wc = 8 Then
-                        Config.LokalenGrid.Item("NrCol", Ngrp).Value = wa.ToString & "_" & Format(Val(wb), "00") & "_" & (wc + 1).ToString
-                        Config.LokalenGrid.Item("DescriptionCol", Ngrp).Value = "VTR"
-                        Ngrp = Ngrp + 1
-                    End If
-
-                Next
-            Next
-        Next
 
         ' This pass overwrites every description with the row number, including the VTR set above.
         ' Rows ending in 9 get VTR back; only the inserted rows can end in 9, since wc stops at 8.
@@ -743,5 +697,58 @@ Partial Public Class Main
 
         YearCalender.TestBlocked()
 
+    End Sub
+
+    ''' <summary>
+    ''' Sets the room rows for the room limit (Config.MaxAB) and numbers them set_block_unit, with
+    ''' the VTR rows; at start and when another limit is chosen.
+    ''' </summary>
+    Public Sub BuildABRows()
+        ' Rows include the inserted VTR rows. Up to 120 units there is one (1_00_9), above that a
+        ' second (2_00_9). E.g. MaxAB 120 gives 121 rows ending at 1_14_8, and MaxAB 240 gives all
+        ' 242.
+        If Val(Config.MaxAB.Text) < 121 Then
+            Config.LokalenGrid.RowCount = Val(Config.MaxAB.Text) + 1
+        Else
+            Config.LokalenGrid.RowCount = Val(Config.MaxAB.Text) + 2
+        End If
+
+        Dim Ngrp As Integer
+        Dim wa As Integer
+        Dim wb As Integer
+        Dim wc As Integer
+
+        Ngrp = 0
+
+        ' Numbers read set_block_unit, e.g. "1_03_5". Exit For leaves only the inner loop, but
+        ' every later inner pass stops at once, so no row past RowCount is written there.
+        For wa = 1 To 2
+            For wb = 0 To 14
+                For wc = 1 To 8
+
+                    If Ngrp = Config.LokalenGrid.RowCount Then
+                        Exit For
+                    End If
+
+                    Config.LokalenGrid.Item("NrCol", Ngrp).Value = wa.ToString & "_" & Format(Val(wb), "00") & "_" & wc.ToString
+                    Ngrp = Ngrp + 1
+
+                    ' After unit 8 of block 00 in each set, an extra unit 9 row is inserted for
+                    ' VTR.
+                    If wa = 1 And wb = 0 And wc = 8 Then
+                        Config.LokalenGrid.Item("NrCol", Ngrp).Value = wa.ToString & "_" & Format(Val(wb), "00") & "_" & (wc + 1).ToString
+                        Config.LokalenGrid.Item("DescriptionCol", Ngrp).Value = "VTR"
+                        Ngrp = Ngrp + 1
+                    End If
+
+                    If wa = 2 And wb = 0 And wc = 8 Then
+                        Config.LokalenGrid.Item("NrCol", Ngrp).Value = wa.ToString & "_" & Format(Val(wb), "00") & "_" & (wc + 1).ToString
+                        Config.LokalenGrid.Item("DescriptionCol", Ngrp).Value = "VTR"
+                        Ngrp = Ngrp + 1
+                    End If
+
+                Next
+            Next
+        Next
     End Sub
 End Class

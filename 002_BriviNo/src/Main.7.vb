@@ -41,7 +41,9 @@ Partial Public Class Main
         Try
             s = My.Computer.FileSystem.ReadAllText(DataDir & "CL_Users.Dat")
             ds = EncryptString128Bit(s, "Geheim")
-            My.Computer.FileSystem.WriteAllText(DataDir & "CL_Users.Dat", ds, False)
+            ' The encrypted text is plain ASCII; written without a byte-order mark it reaches the server
+            ' byte for byte.
+            My.Computer.FileSystem.WriteAllText(DataDir & "CL_Users.Dat", ds, False, System.Text.Encoding.ASCII)
 
 
             s = "Users.Dat" & Chr(255) & Config.MyIPCombo.Text & Chr(255) & Config.DataServerPort.Text & Chr(255)

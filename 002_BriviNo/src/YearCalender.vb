@@ -61,6 +61,13 @@ Public Class YearCalender
         End If
     End Sub
 
+    Private Sub YearDateGrid_Changed(sender As Object, e As EventArgs) Handles YearDateGrid.CellValueChanged, YearDateGrid.RowsRemoved
+        ' A period added, changed or removed by the user marks the client's lesson times changed,
+        ' so that closing the settings saves and sends the periods with them (CL_Lestijden.Dat).
+        ' The server's grid is bound to its HolydayTable and is not saved this way.
+        If Visible AndAlso YearDateGrid.DataSource Is Nothing Then Config.LTChanged = True
+    End Sub
+
     Private Sub YearDateGrid_CellValidating(sender As Object, e As DataGridViewCellValidatingEventArgs) Handles YearDateGrid.CellValidating
         ' From and to must be dates (the server reads them into date columns).
         If (e.ColumnIndex = 1 Or e.ColumnIndex = 2) AndAlso Not YearDateGrid.Rows(e.RowIndex).IsNewRow AndAlso Not IsDate(e.FormattedValue) Then

@@ -137,30 +137,73 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub B15_DayCopiedAndPastedIsPushed()
+    Public Sub B14_RoomLimitRebuildsRows()
+        Dim cfg = OpenSettings()
+        Dim names = OnUi(Function() Enumerable.Range(0, cfg.LokalenGrid.RowCount).Select(Function(r) cfg.LokalenGrid.Item("DescriptionCol", r).Value).ToList())
+        Dim rows = Function() OnUi(Function() Enumerable.Range(0, cfg.LokalenGrid.RowCount).Select(Function(r) CStr(cfg.LokalenGrid.Item("NrCol", r).Value)).ToList())
+        Try
+            OnUi(Sub() cfg.MaxAB.SelectedItem = "16")
+            ' 16 rooms and the VTR row 1_00_9.
+            Assert.Equal({"1_00_1", "1_00_8", "1_00_9", "1_01_1", "1_01_8"}, rows().Where(Function(r, i) {0, 7, 8, 9, 16}.Contains(i)).ToArray())
+            Assert.Equal(17, rows().Count)
+            OnUi(Sub() cfg.MaxAB.SelectedItem = "240")
+            Assert.Equal({242, "2_14_8"}, {CObj(rows().Count), rows().Last()})
+        Finally
+            OnUi(Sub()
+                     For r = 0 To names.Count - 1
+                         cfg.LokalenGrid.Item("DescriptionCol", r).Value = names(r)
+                     Next
+                 End Sub)
+            CloseSettings(cfg)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub B15_TimesEnteredCutPastedAndDayCopiedAreSaved()
         Dim n = Count("Lestijden.Dat")
         Dim cfg = OpenSettings()
+        Dim grid = cfg.LestijdGrid, picker = Field(Of DateTimePicker)(cfg, "Tijdpakker")
+        Dim cell = Function(col As Integer, row As Integer) OnUi(Function() CStr(grid.Item(col, row).Value))
         OnUi(Sub()
-                 ShowPage(cfg.LestijdGrid)
-                 ' The current group's times as read from CL_Lestijden.Dat: Monday 07:41, rest empty.
-                 cfg.SaveLTGridToArray()
-                 Dim g = If(cfg.LRGrp1.Checked, 1, 0)
+                 ShowPage(grid)
+                 ' Group 8, emptied: Monday 08:30 entered with Return, 09:20 (the interval) with a click.
+                 Raise(cfg.LRGrp8, "OnMouseDown", Click)
                  For d = 0 To 6
-                     Variables.LTGrp(g, d, 0) = If(d = 0, "07:41", "")
-                     Variables.LTGrp(g, d, 1) = ""
+                     Variables.LTGrp(8, d, 0) = ""
                  Next
-                 Variables.LTGrp(g, 0, 101) = "2"
+                 Variables.LTGrp(8, 0, 101) = "1"
                  cfg.LoadArrayToLTGrid()
-                 cfg.LestijdGrid.CurrentCell = cfg.LestijdGrid.Item(0, 0)
+                 cfg.LTIntervalCombo.Text = "50"
+                 grid.Focus()
+                 grid.CurrentCell = grid.Item(0, 0)
+                 Raise(grid, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                 picker.Value = Today.AddHours(8.5)
+                 Raise(picker, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+             End Sub)
+        Assert.Equal("08:30", cell(0, 0))
+        OnUi(Sub()
+                 grid.CurrentCell = grid.Item(0, 1)
+                 Raise(grid, "OnCellMouseDoubleClick", New DataGridViewCellMouseEventArgs(0, 1, 1, 1, Click))
+             End Sub)
+        Assert.Equal("09:20", OnUi(Function() picker.Text))
+        OnUi(Sub() grid.Focus())
+        Assert.Equal({"08:30", "09:20"}, {cell(0, 0), cell(0, 1)})
+        ' 08:30 cut from Monday and pasted on Tuesday; Tuesday copied to Wednesday.
+        OnUi(Sub()
+                 grid.CurrentCell = grid.Item(0, 0)
+                 Raise(cfg.LTKnippen, "OnClick")
+                 grid.CurrentCell = grid.Item(1, 0)
+                 Raise(cfg.LTPlakken, "OnClick")
                  Raise(cfg.DagKopieren, "OnClick")
-                 cfg.LestijdGrid.CurrentCell = cfg.LestijdGrid.Item(1, 0)
+                 grid.CurrentCell = grid.Item(2, 0)
                  Raise(cfg.DagPlakken, "OnClick")
              End Sub)
-        Assert.Equal("07:41", OnUi(Function() CStr(cfg.LestijdGrid.Item(1, 0).Value)))
+        Assert.Equal({"09:20", "08:30", "08:30"}, {cell(0, 0), cell(1, 0), cell(2, 0)})
         CloseSettings(cfg)
         Dim pushed = SentAfter("Lestijden.Dat", n)
         Assert.NotNull(pushed)
-        Assert.True(pushed.Split({"07:41"}, StringSplitOptions.None).Length > 2)
+        Assert.True(pushed.Split({"08:30"}, StringSplitOptions.None).Length > 2)
+        Assert.Contains("09:20", IO.File.ReadAllText(DataFile("CL_Lestijden.Dat")))
     End Sub
 
     <Fact>
@@ -202,7 +245,23 @@ Public Class SettingsTests
     <Fact>
     Public Sub B19_CloseSavesAndPushesDataFiles()
         Dim before = {"Config.Dat", "Clients.Dat", "AudioStreaming.Dat", "Inputs.Dat", "ConfigAcces"}.Select(Function(c) Count(c)).ToArray()
-        CloseSettings(OpenSettings())
+        ' This client's own row and the first user are active (check boxes in column 0 of their
+        ' grids) and stay so: opening and closing the settings leaves them as they were.
+        Dim cfg = Client.Config()
+        OnUi(Sub()
+                 cfg.ClientGrid.Item("CLActive", 0).Value = True
+                 cfg.ClientGrid.Item("CLIPAdres", 0).Value = cfg.MyIPCombo.Text
+                 cfg.ClientGrid.Item("CLDataPort", 0).Value = cfg.DataServerPort.Text
+             End Sub)
+        SetUser(0, True, "Jan B19", "")
+        Try
+            CloseSettings(OpenSettings())
+            Assert.Equal({True, True}, OnUi(Function() {CBool(cfg.ClientGrid.Item("CLActive", 0).Value), CBool(cfg.UserGrid.Item("UserActive", 0).Value)}))
+            Assert.StartsWith("4,#TRUE#", IO.File.ReadAllText(DataFile("CL_Clients.Dat")))
+        Finally
+            SetUser(0, False, "", "")
+            OnUi(Sub() cfg.ClientGrid.Item("CLIPAdres", 0).Value = "")
+        End Try
         Assert.NotNull(SentAfter("Config.Dat", before(0)))
         Assert.NotNull(SentAfter("Clients.Dat", before(1)))
         Assert.NotNull(SentAfter("AudioStreaming.Dat", before(2)))
@@ -248,21 +307,35 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub B21_HolidayPeriodBlocksLessonTimesToday()
-        Dim cfg = Client.Config()
+    Public Sub B21_HolidayPeriodsSavedAndBlockLessonTimesToday()
+        Dim n = Count("Lestijden.Dat")
+        Dim cfg = OpenSettings()
         Later(Sub() Raise(cfg.YearcalenderButton, "OnClick"))
         Dim cal = Showing(Of YearCalender)()
         Assert.NotNull(cal)
+        ' Typed into the new row, cell by cell: one period holding today, one later.
         OnUi(Sub()
-                 cal.YearDateGrid.Rows.Add("B21", Today.AddDays(-1).ToShortDateString(), Today.AddDays(1).ToShortDateString())
+                 For Each period In {New Object() {"Kerst B21", Today, Today.AddDays(1)}, New Object() {"Voorjaar B21", Today.AddDays(60), Today.AddDays(64)}}
+                     Dim row = cal.YearDateGrid.NewRowIndex
+                     For col = 0 To 2
+                         cal.YearDateGrid.CurrentCell = cal.YearDateGrid.Item(col, row)
+                         cal.YearDateGrid.BeginEdit(True)
+                         cal.YearDateGrid.EditingControl.Text = If(col = 0, CStr(period(col)), CDate(period(col)).ToString("yyyy-MM-dd"))
+                         cal.YearDateGrid.EndEdit()
+                     Next
+                 Next
                  cal.Close()
              End Sub)
         Try
             Assert.True(WaitFor(Function() Variables.LTBlockedToday))
+            CloseSettings(cfg)
+            Assert.Contains("Voorjaar B21", SentAfter("Lestijden.Dat", n))
+            Assert.Contains("Kerst B21", IO.File.ReadAllText(DataFile("CL_Lestijden.Dat")))
         Finally
             OnUi(Sub()
                      cal.YearDateGrid.Rows.Clear()
                      cal.TestBlocked()
+                     Client.Main().SaveLestijden()
                  End Sub)
         End Try
     End Sub
@@ -382,17 +455,18 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub UsersFile_EncryptedRoundTrip()
-        Dim main = Client.Main()
+    Public Sub UsersFile_EncryptedAndReadBackAfterTheServer()
+        Dim main = Client.Main(), n = Count("Users.Dat")
         SetUser(1, True, "An B", "8642")
         OnUi(Sub() main.SaveUsers())
-        Dim stored = IO.File.ReadAllText(DataFile("CL_Users.Dat"), Text.Encoding.Default)
-        Assert.DoesNotContain("8642", stored)
-        Assert.Contains("8642", OnUi(Function() main.DecryptString128Bit(stored, "Geheim")))
+        Assert.DoesNotContain("8642", IO.File.ReadAllText(DataFile("CL_Users.Dat"), Text.Encoding.Default))
+        ' The server keeps the file as it came and sends it back to the clients (at their start).
+        Dim pushed = SentAfter("Users.Dat", n).Split(ChrW(255))(3)
         SetUser(1, False, "", "")
-        OnUi(Sub() main.LoadUsers())
+        Client.FromServer("Users.Dat", pushed)
         Dim grid = Client.Config().UserGrid
-        Assert.Equal({"True", "An B", "8642"}, OnUi(Function() {CStr(grid.Item("UserActive", 1).Value), CStr(grid.Item("FullName", 1).Value), CStr(grid.Item("Password", 1).Value)}))
+        Assert.True(WaitFor(Function() CStr(grid.Item("Password", 1).Value) = "8642"))
+        Assert.Equal({"True", "An B"}, OnUi(Function() {CStr(grid.Item("UserActive", 1).Value), CStr(grid.Item("FullName", 1).Value)}))
         SetUser(1, False, "", "")
     End Sub
 
