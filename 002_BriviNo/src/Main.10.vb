@@ -135,6 +135,9 @@ Partial Public Class Main
                 Config.ClientGrid.CancelEdit()
                 Config.UserGrid.CancelEdit()
                 Config.ShowDialog()
+                ' Under Mono this window is disabled while the settings are open, so the button
+                ' texts set on closing came out empty; they are set again now it is enabled.
+                Config.SetButtonText()
             End If
         Catch ex As Exception
             SecondsTimer.Enabled = True

@@ -258,6 +258,8 @@ Public Class SettingsTests
             CloseSettings(OpenSettings())
             Assert.Equal({True, True}, OnUi(Function() {CBool(cfg.ClientGrid.Item("CLActive", 0).Value), CBool(cfg.UserGrid.Item("UserActive", 0).Value)}))
             Assert.StartsWith("4,#TRUE#", IO.File.ReadAllText(DataFile("CL_Clients.Dat")))
+            ' The main window shows the lesson-time groups' names again.
+            Assert.True(WaitFor(Function() Client.Main().LTGroupButton1.Text = CStr(cfg.LTTableGrid.Item("LTTableDiscryption", 0).Value)))
         Finally
             SetUser(0, False, "", "")
             OnUi(Sub() cfg.ClientGrid.Item("CLIPAdres", 0).Value = "")
