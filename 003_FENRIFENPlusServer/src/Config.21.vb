@@ -51,6 +51,22 @@ Partial Public Class Config
         PlayMP3.InitializeBackgroundWorker()
         PlayMP3_2.InitializeBackgroundWorker_2()
 
+        ' The tone lists, filled as the client fills them (Toon 1-10, Voortoon, Alarm 1-3;
+        ' OtherSoundCombo starts with an empty entry), before LoadConfig reads the saved names. The
+        ' "S" commands send a tone's position in these lists.
+        OtherSoundCombo.Items.Add("")
+        For Toon As Integer = 0 To 13
+            If Toon < 10 Then
+                SoundsCombo.Items.Add("Toon " & (Toon + 1).ToString)
+            ElseIf Toon = 10 Then
+                SoundsCombo.Items.Add("Voortoon")
+            Else
+                SoundsCombo.Items.Add("Alarm " & (Toon - 10).ToString)
+            End If
+            OtherSoundCombo.Items.Add(SoundsCombo.Items(Toon))
+        Next
+        ToonDescription.AddRange({"440Hz 2sec", "440Hz 3sec", "440Hz 4sec", "440Hz 5sec", "Gong 2 tone HL", "Gong 4 tone HL", "Gong 4 tone LH", "Gong 2 toons", "Gong 4 toons", "Gong 4 LH", "NS", "SlowWhoop", "BHV alarm", "Cis Gis Alarm"})
+
         ' Rows the code reads whether or not a data file was loaded; the loaders set them again
         ' from their files. LoadInputs sets one mask character per input, which Mid cannot add to
         ' a shorter mask.

@@ -124,6 +124,28 @@ Public Class ScheduleTests
         Assert.Equal({"2", "True"}, {parts(0), parts(2)})
     End Sub
 
+    <Fact>
+    Public Sub S15_ChosenToneGivesItsDescriptionAndItsNumberInTheBell()
+        Dim f = Wired()
+        OnUi(Sub()
+                 ' Lesson time 2's tone, chosen in the sounds grid as a user picks it.
+                 f.SoundsGrid.Item("RS232Volume", 1).Value = 0.5
+                 f.SoundsGrid.CurrentCell = f.SoundsGrid.Item("SoundsCombo", 1)
+                 f.SoundsGrid.BeginEdit(False)
+                 CType(f.SoundsGrid.EditingControl, ComboBox).SelectedIndex = 2
+                 f.SoundsGrid.EndEdit()
+             End Sub)
+        Assert.Equal("440Hz 4sec", OnUi(Function() f.SoundsGrid.Item("SoundDescryption", 1).Value))
+        ' A card status makes interface 1 active, so the bell sends it the tone; the first
+        ' minute pass after the start (which empties the lesson-time queue) is over.
+        FromInterface(f, Frame("0503010D0004000000"))
+        Assert.True(WaitFor(Function() Int1Active And MinuteChange <> ""))
+        Server.FromClient("ManLT", "127.0.0.10", 43000, "LT2")
+        Dim tone = IntPeer.WaitFor("S0030500", 15000)
+        StopBells(f)
+        Assert.NotNull(tone)
+    End Sub
+
     Private Shared ReadOnly Property Calendar As YearCalender
         Get
             Return FENRIFEN_Plus_Server.My.MyProject.Forms.YearCalender
