@@ -50,6 +50,8 @@ Partial Public Class Config
         GetAllSoundcards()
         PlayMP3.InitializeBackgroundWorker()
         PlayMP3_2.InitializeBackgroundWorker_2()
+        ' The end of the tone that the lesson-time worker plays ends its wait.
+        AddHandler PlayMP3.MP3BackgroundWorker.RunWorkerCompleted, AddressOf PlayAudio_DonePlayEvent
 
         ' The tone lists, filled as the client fills them (Toon 1-10, Voortoon, Alarm 1-3;
         ' OtherSoundCombo starts with an empty entry), before LoadConfig reads the saved names. The

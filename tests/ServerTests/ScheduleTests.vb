@@ -88,13 +88,15 @@ Public Class ScheduleTests
         Return (Weekday(Now, FirstDayOfWeek.Sunday) + 5) Mod 7
     End Function
 
-    ''' <summary>Zone 1 rings this minute and the next; Nothing clears it.</summary>
+    ''' <summary>Zones 1 and 2 ring this minute and the next; Nothing clears them.</summary>
     Private Shared Sub Timetable(f As Config, ring As Boolean)
         OnUi(Sub()
-                 f.LTTableGrid.Item("LTTableActive", 0).Value = True
-                 LTGrp(1, DayIndex(), 0) = If(ring, Format(Now, "HH:mm"), Nothing)
-                 LTGrp(1, DayIndex(), 1) = If(ring, Format(Now.AddMinutes(1), "HH:mm"), Nothing)
-                 LTGrp(1, DayIndex(), 2) = Nothing
+                 For Zone = 1 To 2
+                     f.LTTableGrid.Item("LTTableActive", Zone - 1).Value = True
+                     LTGrp(Zone, DayIndex(), 0) = If(ring, Format(Now, "HH:mm"), Nothing)
+                     LTGrp(Zone, DayIndex(), 1) = If(ring, Format(Now.AddMinutes(1), "HH:mm"), Nothing)
+                     LTGrp(Zone, DayIndex(), 2) = Nothing
+                 Next
                  MinuteChange = ""
              End Sub)
     End Sub
@@ -111,11 +113,13 @@ Public Class ScheduleTests
     Public Sub S11_BellsAtTimetableTimeAndManLT()
         Dim f = Wired()
         Timetable(f, True)
-        Dim bell = ClientPeer.WaitFor("LTList", 15000)
+        ' Each bell ends with its tone, so both zones ring in turn and the run ends by itself.
+        Dim second = WaitFor(Function() ClientPeer.Received("LTList").Count = 2, 20000)
         Timetable(f, False)
+        Dim ended = WaitFor(Function() Not f.LestijdenBackgroundWorker.IsBusy, 15000)
         StopBells(f)
-        Assert.NotNull(bell)
-        Assert.StartsWith("1" & vbTab, Args(bell))
+        Assert.True(second And ended)
+        Assert.Equal({"1", "2"}, ClientPeer.Received("LTList").Select(Function(m) Args(m).Split(ChrW(9))(0)).ToArray())
         Fresh()
         Server.FromClient("ManLT", "127.0.0.10", 43000, "LT2")
         Dim manual = ClientPeer.WaitFor("LTList", 15000)
