@@ -541,8 +541,9 @@ Partial Public Class Config
     End Sub
 
     ''' <summary>
-    ''' Decodes the packed 32-bit time into "yy-MM-dd  HH:mm", with no seconds. Bytes arrive least
-    ''' significant first, as in the slave message. Returns Nothing when a field cannot be parsed.
+    ''' Decodes the packed 32-bit time into "yyyy-MM-dd HH:mm", with no seconds, which converts to
+    ''' the frame's date in any culture. Bytes arrive least significant first, as in the slave
+    ''' message. Returns Nothing when a field cannot be parsed.
     ''' </summary>
     Public Function DCFTimeConversion(ByVal Value As String) As String
         Try
@@ -581,7 +582,7 @@ Partial Public Class Config
             DCFDay = Convert.ToInt16(Mid(TimeString, 25, 8), 2)
             DCFHour = Convert.ToInt16(Mid(TimeString, 5, 5), 2)
             DCFMinute = Convert.ToInt16(Mid(TimeString, 10, 6), 2)
-            DCFTimeConversion = Format(DCFYear, "00") + "-" + Format(DCFMonth, "00") + "-" + Format(DCFDay, "00") + "  " + Format(DCFHour, "00") + ":" + Format(DCFMinute, "00")
+            DCFTimeConversion = Format(2000 + DCFYear, "0000") + "-" + Format(DCFMonth, "00") + "-" + Format(DCFDay, "00") + " " + Format(DCFHour, "00") + ":" + Format(DCFMinute, "00")
         Catch ex As Exception
             Exit Function
         End Try

@@ -257,7 +257,7 @@ Public Class ScheduleTests
     End Sub
 
     <Fact>
-    Public Sub S14_ClockSyncAsksNtpAndSendsTimeStringAndDcfRequest()
+    Public Sub S14_ClockSyncFromNtpAndDcfFrameSendsTimeString()
         Dim f = Wired()
         Dim ntpIp = "127.0.0.13"
         Dim instant = New DateTime(2024, 6, 15, 13, 5, 0, DateTimeKind.Utc)
@@ -283,6 +283,15 @@ Public Class ScheduleTests
         End Using
         Server.FromClient("ClockSyncDCF", "127.0.0.10", 43000)
         Assert.True(WaitFor(Function() f.LastDCFSynch.Text = "N/A"))
+        ' A DCF time frame (14-12-26 13:05) then sets the clock and goes to the clients.
+        OnUi(Sub() f.DCFActive.Checked = True)
+        FromInterface(f, Frame("0503010E001AEC8A06"))
+        Try
+            Assert.True(WaitFor(Function() f.LastDCFSynch.Text = "26-12-14  13:05:00"))
+            Assert.True(WaitFor(Function() ClientPeer.Received("TimeString").Any(Function(m) m.EndsWith("26-12-14  13:05:00"))))
+        Finally
+            OnUi(Sub() f.DCFActive.Checked = False)
+        End Try
     End Sub
 
     <Fact>
@@ -347,6 +356,7 @@ Public Class ScheduleTests
         ' Hour 13, minute 5, year 24, month 6, day 15.
         Dim v = (13 << 23) Or (5 << 17) Or (24 << 12) Or (6 << 8) Or 15
         Dim le = String.Concat(BitConverter.GetBytes(v).Select(Function(x) x.ToString("X2")))
-        Assert.Equal("24-06-15  13:05", OnUi(Function() f.DCFTimeConversion("I0503010E00" & le & "00O")))
+        ' As SerialTimer assigns it to a Date.
+        Assert.Equal(#6/15/2024 1:05:00 PM#, CDate(OnUi(Function() f.DCFTimeConversion("I0503010E00" & le & "00O"))))
     End Sub
 End Class
