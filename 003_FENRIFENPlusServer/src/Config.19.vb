@@ -678,6 +678,13 @@ Partial Public Class Config
                             PlayaudioLoopFile = Application.StartupPath + "\Geluiden\" + OtherSoundsGrid.Item("OtherSoundCombo", CInt(s_Items(4)) + 4).Value + ".mp3"
                             PlayMP3_2.PlayerMP3_2(PlayaudioLoopFile, SoundCardsCombo.SelectedIndex, StandardGain, True)
                         End If
+                    Else
+                        ' BHV off ends the alarm as SetAlarm False does.
+                        SendToInt1(AudioIntAllOff)
+                        SendToInt2(AudioIntAllOff)
+                        SendBusy(False, "", "")
+                        BHVAlarmOn = False
+                        PlayMP3_2.PlayerMP3Stop_2()
                     End If
 
                     If NetwStringQueue.Count > 0 Then

@@ -167,11 +167,24 @@ Public Class AnnouncementTests
     End Sub
 
     <Fact>
-    Public Sub S8_BhvAlarmSendsRelaysAndBusy()
+    Public Sub S8_BhvAlarmOnWithItsToneAndOff()
+        Dim f = Server.Form()
+        OnUi(Sub()
+                 ' BHV 2's row, as Config.Dat gives it.
+                 If f.OtherSoundsGrid.RowCount < 8 Then f.OtherSoundsGrid.RowCount = 8
+                 f.OtherSoundsGrid.Item("OtherSoundCombo", 6).Value = "Alarm 2"
+                 f.OtherSoundsGrid.Item("OtherSoundVolume", 6).Value = 0.5
+             End Sub)
         Rig.Send("SetBhv", "True", "2", "1", Relay & "HAGO")
         Assert.NotNull(Int1.WaitFor(Relay))
         Assert.NotNull(Rig.Busy(Client, True, "BHV 2 alarm actief"))
+        ' BHV 2's tone is OtherSoundCombo item 13 (after the empty first item).
+        Assert.NotNull(Int1.WaitFor("S0130502"))
         Assert.True(WaitFor(Function() V.BHVAlarmOn))
+        Rig.Send("SetBhv", "False", "2", "1", "HAGO")
+        Assert.NotNull(Int1.WaitFor(f.AudioIntAllOff))
+        Assert.NotNull(Rig.Busy(Client, False))
+        Assert.True(WaitFor(Function() Not V.BHVAlarmOn))
     End Sub
 
     <Fact>
