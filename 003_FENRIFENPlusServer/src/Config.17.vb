@@ -165,8 +165,8 @@ Partial Public Class Config
             ' handlers do not rebuild anything then.
             If StartupFlag = True Then Exit Sub
 
-            ' Room rows are numbered as interface-group-position, e.g. 1-03-5. Format
-            ' zero-pads the middle part.
+            ' Room rows are numbered as interface_group_position from group 00, e.g. 1_03_5, as
+            ' the client numbers them. Format zero-pads the middle part.
             If Val(MaxAB.Text) < 121 Then
                 ' Row counts include an extra row for each inserted "VTR" entry. Beyond 120
                 ' rooms a second one is needed.
@@ -177,20 +177,20 @@ Partial Public Class Config
 
             x = 0
             For z = 1 To 2
-                For y = 1 To 15
+                For y = 0 To 14
                     For w = 1 To 8
                         If x = LokalenGrid.RowCount Then Exit Sub
-                        LokalenGrid.Item("NrCol", x).Value = (z.ToString & "-" & Format(Val(y), "00") & "-" & w.ToString)
+                        LokalenGrid.Item("NrCol", x).Value = (z.ToString & "_" & Format(Val(y), "00") & "_" & w.ToString)
                         x = x + 1
-                        ' After position 8 of group 01 on each interface, a "VTR" row numbered
-                        ' -9 is inserted.
-                        If z = 1 And y = 1 And w = 8 Then
-                            LokalenGrid.Item("NrCol", x).Value = (z.ToString & "-" & Format(Val(y), "00") & "-" & (w + 1).ToString)
+                        ' After position 8 of group 00 on each interface, a "VTR" row numbered
+                        ' _9 is inserted.
+                        If z = 1 And y = 0 And w = 8 Then
+                            LokalenGrid.Item("NrCol", x).Value = (z.ToString & "_" & Format(Val(y), "00") & "_" & (w + 1).ToString)
                             LokalenGrid.Item("DescriptionCol", x).Value = "VTR"
                             x = x + 1
                         End If
-                        If z = 2 And y = 1 And w = 8 Then
-                            LokalenGrid.Item("NrCol", x).Value = (z.ToString & "-" & Format(Val(y), "00") & "-" & (w + 1).ToString)
+                        If z = 2 And y = 0 And w = 8 Then
+                            LokalenGrid.Item("NrCol", x).Value = (z.ToString & "_" & Format(Val(y), "00") & "_" & (w + 1).ToString)
                             LokalenGrid.Item("DescriptionCol", x).Value = "VTR"
                             x = x + 1
                         End If

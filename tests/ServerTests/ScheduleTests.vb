@@ -308,6 +308,19 @@ Public Class ScheduleTests
     End Sub
 
     <Fact>
+    Public Sub S15_MaxABNumbersRoomsAsTheClient()
+        Dim f = Server.Form()
+        Dim numbers = OnUi(Function()
+                               Dim old = f.MaxAB.Text
+                               f.MaxAB.SelectedIndex = f.MaxAB.Items.IndexOf("16")
+                               Dim nrs = {0, 8, 9}.Select(Function(r) CStr(f.LokalenGrid.Item("NrCol", r).Value)).ToArray()
+                               f.MaxAB.SelectedIndex = f.MaxAB.Items.IndexOf(old)
+                               Return nrs
+                           End Function)
+        Assert.Equal({"1_00_1", "1_00_9", "1_01_1"}, numbers)
+    End Sub
+
+    <Fact>
     Public Sub S16_WatchdogSelfTestReachesOwnServer()
         Dim f = Server.Form()
         ' With no traffic a pass finds counter 1 at zero and sends the self-test, which sets it again.
