@@ -33,9 +33,9 @@ Partial Public Class Main
             If My.Computer.FileSystem.FileExists(DataDir & "CL_GrpData.Dat") Then
                 FileOpen(FNum, DataDir & "CL_GrpData.Dat", OpenMode.Input, OpenAccess.Default, OpenShare.Shared)
                 Input(FNum, Temp)
-                ' this is max grp + 1
+                ' this is max grp
                 Config.GrpDescrpGrid.RowCount = Val(Temp)
-                Config.MaxAB.Text = Temp
+                Config.MaxGrp.Text = Temp
                 ' Cells are read row by row, every column of each row, in the order SaveGroups
                 ' writes them. A change in the grid's column count shifts every later field.
                 For a = 0 To Config.GrpDescrpGrid.RowCount - 1

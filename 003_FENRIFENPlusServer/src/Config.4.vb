@@ -310,8 +310,8 @@ Partial Public Class Config
             ' ---------- Get the data.
             Input(F, c)
             GrpDescrpGrid.RowCount = Val(c)
-            ' The saved row count also sets MaxAB.
-            MaxAB.Text = c
+            ' The saved row count also sets MaxGrp (not the room limit MaxAB).
+            MaxGrp.Text = c
             For A = 0 To GrpDescrpGrid.RowCount - 1
                 For B = 0 To GrpDescrpGrid.Columns.Count - 1
                     Input(F, c)

@@ -121,6 +121,23 @@ Public Class AnnouncementTests
     End Sub
 
     <Fact>
+    Public Sub S3_GroupsPushSetsMaxGrpAndKeepsTheRoomLimit()
+        Dim f = Server.Form()
+        Dim text = OnUi(Function()
+                            f.MaxGrp.Text = "2"
+                            Dim s = "15" & vbCrLf
+                            For r = 0 To 14
+                                s &= String.Join(",", Enumerable.Range(0, 4).Select(Function(c) """" & CStr(f.GrpDescrpGrid.Item(c, r).Value) & """")) & vbCrLf
+                            Next
+                            Return s
+                        End Function)
+        Dim rooms = OnUi(Function() f.MaxAB.Text)
+        Rig.Send("GrpData.Dat", text)
+        Assert.True(WaitFor(Function() f.MaxGrp.Text = "15"))
+        Assert.Equal(rooms, OnUi(Function() f.MaxAB.Text))
+    End Sub
+
+    <Fact>
     Public Sub S4_ConfigAccesSetsSystemBusyAndLogs()
         Dim log = IO.Path.Combine(Server.Folder, "ConfigLog.txt")
         Rig.Send("ConfigAcces", "True", "Tester S4")
