@@ -217,7 +217,8 @@ Public Class ScheduleTests
         Assert.Equal("100000000000000", Awaited("CardStatus1"))
         ' Inputs: input 1 closed.
         FromInterface(f, Frame("050301010001000000"))
-        Assert.StartsWith("100000000", Awaited("InputsStat"))
+        ' The periodic client update may send the state from before the frame first.
+        Assert.True(WaitFor(Function() ClientPeer.Received("InputsStat").Any(Function(m) Args(m).StartsWith("100000000"))))
         Dim bell = Awaited("LTList", 15000)
         StopBells(f)
         Assert.StartsWith("3" & vbTab, bell)
