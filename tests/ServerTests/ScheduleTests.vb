@@ -88,13 +88,15 @@ Public Class ScheduleTests
         Return (Weekday(Now, FirstDayOfWeek.Sunday) + 5) Mod 7
     End Function
 
-    ''' <summary>Zone 1 rings this minute and the next; Nothing clears it.</summary>
+    ''' <summary>Zones 1 and 2 ring this minute and the next; Nothing clears them.</summary>
     Private Shared Sub Timetable(f As Config, ring As Boolean)
         OnUi(Sub()
-                 f.LTTableGrid.Item("LTTableActive", 0).Value = True
-                 LTGrp(1, DayIndex(), 0) = If(ring, Format(Now, "HH:mm"), Nothing)
-                 LTGrp(1, DayIndex(), 1) = If(ring, Format(Now.AddMinutes(1), "HH:mm"), Nothing)
-                 LTGrp(1, DayIndex(), 2) = Nothing
+                 For Zone = 1 To 2
+                     f.LTTableGrid.Item("LTTableActive", Zone - 1).Value = True
+                     LTGrp(Zone, DayIndex(), 0) = If(ring, Format(Now, "HH:mm"), Nothing)
+                     LTGrp(Zone, DayIndex(), 1) = If(ring, Format(Now.AddMinutes(1), "HH:mm"), Nothing)
+                     LTGrp(Zone, DayIndex(), 2) = Nothing
+                 Next
                  MinuteChange = ""
              End Sub)
     End Sub
@@ -111,17 +113,41 @@ Public Class ScheduleTests
     Public Sub S11_BellsAtTimetableTimeAndManLT()
         Dim f = Wired()
         Timetable(f, True)
-        Dim bell = ClientPeer.WaitFor("LTList", 15000)
+        ' Each bell ends with its tone, so both zones ring in turn and the run ends by itself.
+        Dim second = WaitFor(Function() ClientPeer.Received("LTList").Count = 2, 20000)
         Timetable(f, False)
+        Dim ended = WaitFor(Function() Not f.LestijdenBackgroundWorker.IsBusy, 15000)
         StopBells(f)
-        Assert.NotNull(bell)
-        Assert.StartsWith("1" & vbTab, Args(bell))
+        Assert.True(second And ended)
+        Assert.Equal({"1", "2"}, ClientPeer.Received("LTList").Select(Function(m) Args(m).Split(ChrW(9))(0)).ToArray())
         Fresh()
         Server.FromClient("ManLT", "127.0.0.10", 43000, "LT2")
         Dim manual = ClientPeer.WaitFor("LTList", 15000)
         StopBells(f)
         Dim parts = Args(manual).Split(ChrW(9))
         Assert.Equal({"2", "True"}, {parts(0), parts(2)})
+    End Sub
+
+    <Fact>
+    Public Sub S15_ChosenToneGivesItsDescriptionAndItsNumberInTheBell()
+        Dim f = Wired()
+        OnUi(Sub()
+                 ' Lesson time 2's tone, chosen in the sounds grid as a user picks it.
+                 f.SoundsGrid.Item("RS232Volume", 1).Value = 0.5
+                 f.SoundsGrid.CurrentCell = f.SoundsGrid.Item("SoundsCombo", 1)
+                 f.SoundsGrid.BeginEdit(False)
+                 CType(f.SoundsGrid.EditingControl, ComboBox).SelectedIndex = 2
+                 f.SoundsGrid.EndEdit()
+             End Sub)
+        Assert.Equal("440Hz 4sec", OnUi(Function() f.SoundsGrid.Item("SoundDescryption", 1).Value))
+        ' A card status makes interface 1 active, so the bell sends it the tone; the first
+        ' minute pass after the start (which empties the lesson-time queue) is over.
+        FromInterface(f, Frame("0503010D0004000000"))
+        Assert.True(WaitFor(Function() Int1Active And MinuteChange <> ""))
+        Server.FromClient("ManLT", "127.0.0.10", 43000, "LT2")
+        Dim tone = IntPeer.WaitFor("S0030500", 15000)
+        StopBells(f)
+        Assert.NotNull(tone)
     End Sub
 
     Private Shared ReadOnly Property Calendar As YearCalender
@@ -191,7 +217,8 @@ Public Class ScheduleTests
         Assert.Equal("100000000000000", Awaited("CardStatus1"))
         ' Inputs: input 1 closed.
         FromInterface(f, Frame("050301010001000000"))
-        Assert.StartsWith("100000000", Awaited("InputsStat"))
+        ' The periodic client update may send the state from before the frame first.
+        Assert.True(WaitFor(Function() ClientPeer.Received("InputsStat").Any(Function(m) Args(m).StartsWith("100000000"))))
         Dim bell = Awaited("LTList", 15000)
         StopBells(f)
         Assert.StartsWith("3" & vbTab, bell)
@@ -231,7 +258,7 @@ Public Class ScheduleTests
     End Sub
 
     <Fact>
-    Public Sub S14_ClockSyncAsksNtpAndSendsTimeStringAndDcfRequest()
+    Public Sub S14_ClockSyncFromNtpAndDcfFrameSendsTimeString()
         Dim f = Wired()
         Dim ntpIp = "127.0.0.13"
         Dim instant = New DateTime(2024, 6, 15, 13, 5, 0, DateTimeKind.Utc)
@@ -257,6 +284,15 @@ Public Class ScheduleTests
         End Using
         Server.FromClient("ClockSyncDCF", "127.0.0.10", 43000)
         Assert.True(WaitFor(Function() f.LastDCFSynch.Text = "N/A"))
+        ' A DCF time frame (14-12-26 13:05) then sets the clock and goes to the clients.
+        OnUi(Sub() f.DCFActive.Checked = True)
+        FromInterface(f, Frame("0503010E001AEC8A06"))
+        Try
+            Assert.True(WaitFor(Function() f.LastDCFSynch.Text = "26-12-14  13:05:00"))
+            Assert.True(WaitFor(Function() ClientPeer.Received("TimeString").Any(Function(m) m.EndsWith("26-12-14  13:05:00"))))
+        Finally
+            OnUi(Sub() f.DCFActive.Checked = False)
+        End Try
     End Sub
 
     <Fact>
@@ -270,6 +306,19 @@ Public Class ScheduleTests
                              Return visible
                          End Function)
         Assert.Equal({"Group1", "Group2"}, shown)
+    End Sub
+
+    <Fact>
+    Public Sub S15_MaxABNumbersRoomsAsTheClient()
+        Dim f = Server.Form()
+        Dim numbers = OnUi(Function()
+                               Dim old = f.MaxAB.Text
+                               f.MaxAB.SelectedIndex = f.MaxAB.Items.IndexOf("16")
+                               Dim nrs = {0, 8, 9}.Select(Function(r) CStr(f.LokalenGrid.Item("NrCol", r).Value)).ToArray()
+                               f.MaxAB.SelectedIndex = f.MaxAB.Items.IndexOf(old)
+                               Return nrs
+                           End Function)
+        Assert.Equal({"1_00_1", "1_00_9", "1_01_1"}, numbers)
     End Sub
 
     <Fact>
@@ -321,6 +370,7 @@ Public Class ScheduleTests
         ' Hour 13, minute 5, year 24, month 6, day 15.
         Dim v = (13 << 23) Or (5 << 17) Or (24 << 12) Or (6 << 8) Or 15
         Dim le = String.Concat(BitConverter.GetBytes(v).Select(Function(x) x.ToString("X2")))
-        Assert.Equal("24-06-15  13:05", OnUi(Function() f.DCFTimeConversion("I0503010E00" & le & "00O")))
+        ' As SerialTimer assigns it to a Date.
+        Assert.Equal(#6/15/2024 1:05:00 PM#, CDate(OnUi(Function() f.DCFTimeConversion("I0503010E00" & le & "00O"))))
     End Sub
 End Class
