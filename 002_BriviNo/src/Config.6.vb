@@ -225,6 +225,9 @@ Partial Public Class Config
 
         If (DirectCast(sender, DataGridView).CurrentCell.ColumnIndex = 2) Then
             tb.PasswordChar = Chr(151)
+            ' The editor starts with the PIN itself, not the mask shown in the cell: Mono commits an
+            ' edit in which nothing was typed, and the PIN then stays as it was.
+            tb.Text = DirectCast(sender, DataGridView).CurrentCell.Value
         Else
             ' The editor is shared between columns, so the mask is cleared again outside column 2.
             tb.PasswordChar = Char.MinValue

@@ -380,11 +380,12 @@ Partial Public Class Config
                         End If
 
                         If DCFActive.Checked = True Then
-                            LastDCFSynch.Text = Format(CDate(Fields(3)), "dd-MM-yy  HH:mm:ss")
+                            ' The server sends its DCF time as Dutch "dd-MM-yy  HH:mm:ss" text.
+                            LastDCFSynch.Text = Format(Date.Parse(Fields(3), dtfi), "dd-MM-yy  HH:mm:ss")
 
                             If MainServerIP.Text <> MyIPCombo.Text Then
                                 If ClientClockSync.Checked = True Then
-                                    Dim d As Date = CDate(Fields(3))
+                                    Dim d As Date = Date.Parse(Fields(3), dtfi)
                                     Today = d
                                     TimeOfDay = d
                                 End If

@@ -104,6 +104,8 @@ Partial Public Class Main
         sender.height = ConfigButtonLocatie(1)
         sender.left = ConfigButtonLocatie(2)
         sender.top = ConfigButtonLocatie(3)
+        ' Not opened inside SecondsTimer's tick, so the keep-alive goes on while they are open.
+        If ClickedInTick(AddressOf ConfigButton_Click, sender, e) Then Exit Sub
         If SystemBusy Then Exit Sub
         Dim userok As Boolean = False
         PasswordUser = Nothing

@@ -142,6 +142,8 @@ Partial Public Class Main
         If AlarmOn Or CalamiteitenOn Then Exit Sub
 
         LTchoice.ShowDialog()
+        ' As after the settings: texts set while the dialog was open came out empty.
+        Config.SetButtonText()
         If LTchoice.Tag = "Exit" Then Exit Sub 'user clicked escape
 
         Config.SendManLT(Config.MainServerIP.Text, CInt(Config.MainServerPort.Text), LTchoice.Tag)

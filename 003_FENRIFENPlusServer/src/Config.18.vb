@@ -341,6 +341,8 @@ NextPoll2:
     End Sub
 
     Private Sub YearcalenderButton_Click(sender As Object, e As EventArgs) Handles YearcalenderButton.Click
+        ' Not opened inside a timer's tick, so the bells and the watchdog go on while it is open.
+        If ClickedInTick(AddressOf YearcalenderButton_Click, sender, e) Then Exit Sub
         YearCalender.ShowDialog()
     End Sub
 

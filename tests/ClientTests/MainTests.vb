@@ -320,7 +320,13 @@ Public Class MainTests
         Dim form = Online()
         Dim n = Count()
         Reply({"LTchoice", "LT3Button", "OnClick"})
+        ' The lesson-time group buttons' texts, set again while the dialog is open (a settings
+        ' push), show once it closes.
+        Dim update As EventHandler = Sub() Client.Config().SetButtonText()
+        OnUi(Sub() AddHandler BriviNo.My.MyProject.Forms.LTchoice.Shown, update)
         OnUi(Sub() Raise(form.ManLtButton, "OnClick"))
+        OnUi(Sub() RemoveHandler BriviNo.My.MyProject.Forms.LTchoice.Shown, update)
+        Assert.Equal(OnUi(Function() Client.Config().LTTableGrid.Item("LTTableDiscryption", 0).Value), OnUi(Function() form.LTGroupButton1.Text))
         Assert.Equal("LT3", Fields(WaitSent("ManLT", n))(3))
         n = Count()
         Reply({"LTchoice", "ExitButton", "OnClick"})

@@ -228,6 +228,16 @@ Public Class SettingsTests
         CloseSettings(cfg)
         Assert.NotNull(SentAfter("Users.Dat", n))
         Assert.DoesNotContain("97531", IO.File.ReadAllText(DataFile("CL_Users.Dat"), Text.Encoding.Default))
+        ' A click on the PIN cell with nothing typed, then on another cell, leaves the PIN as it was.
+        cfg = OpenSettings()
+        OnUi(Sub()
+                 ShowPage(cfg.UserGrid)
+                 cfg.UserGrid.CurrentCell = cfg.UserGrid.Item("Password", 4)
+                 Raise(cfg.UserGrid, "OnCellMouseUp", New DataGridViewCellMouseEventArgs(2, 4, 0, 0, Click))
+                 cfg.UserGrid.CurrentCell = cfg.UserGrid.Item("FullName", 4)
+             End Sub)
+        CloseSettings(cfg)
+        Assert.Equal("97531", OnUi(Function() cfg.UserGrid.Item("Password", 4).Value))
         SetUser(4, False, "", "")
     End Sub
 
@@ -270,6 +280,18 @@ Public Class SettingsTests
         Assert.NotNull(SentAfter("Inputs.Dat", before(3)))
         Assert.Equal("False", SentAfter("ConfigAcces", before(4) + 1).Split(ChrW(255))(3))
         Assert.True(IO.File.Exists(DataFile("CL_Lokaal.Dat")))
+    End Sub
+
+    <Fact>
+    Public Sub SettingsClickedInsideTheSecondsTickOpenOnceItReturns()
+        ServerSaysActive()
+        Dim main = Client.Main(), cfg = Client.Config()
+        ClickInsideTick(main.SecondsTimer, main.ConfigButton)
+        Assert.True(WaitFor(Function() cfg.Visible))
+        ' The seconds tick goes on while they are open: the clock and the keep-alive with it.
+        Dim shown = OnUi(Function() main.Tijd.Text)
+        Assert.True(WaitFor(Function() main.Tijd.Text <> shown, 5000))
+        CloseSettings(cfg)
     End Sub
 
     <Fact>
@@ -362,6 +384,17 @@ Public Class SettingsTests
         End Try
         Assert.Equal("ntp.test", OnUi(Function() cfg.TimeserverTxt.Text))
         Assert.Contains("Clock: time set to 10:11:12", out.ToString())
+        ' With DCF the server sends its Dutch "dd-MM-yy  HH:mm:ss" text.
+        OnUi(Sub()
+                 cfg.TimeserverActive.Checked = False
+                 cfg.DCFActive.Checked = True
+             End Sub)
+        Try
+            Client.FromServer("TimeString", "15-12-26  09:08:07")
+            Assert.True(WaitFor(Function() cfg.LastDCFSynch.Text = "15-12-26  09:08:07"))
+        Finally
+            OnUi(Sub() cfg.DCFActive.Checked = False)
+        End Try
     End Sub
 
     <Fact>

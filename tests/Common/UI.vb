@@ -133,6 +133,16 @@ Public Module UI
         Return CType(f.GetValue(target), T)
     End Function
 
+    ''' <summary>Clicks target inside the next tick of timer, as a DoEvents there hands the click on.</summary>
+    Public Sub ClickInsideTick(timer As System.Windows.Forms.Timer, target As Object)
+        Dim clickOnce As EventHandler = Nothing
+        clickOnce = Sub()
+                        RemoveHandler timer.Tick, clickOnce
+                        Raise(target, "OnClick")
+                    End Sub
+        OnUi(Sub() AddHandler timer.Tick, clickOnce)
+    End Sub
+
     ''' <summary>Raises an event on a control through its protected On... method.</summary>
     Public Sub Raise(target As Object, onMethod As String, Optional args As EventArgs = Nothing)
         target.GetType().GetMethod(onMethod, Flags).Invoke(target, New Object() {If(args, EventArgs.Empty)})

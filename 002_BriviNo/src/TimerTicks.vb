@@ -1,0 +1,25 @@
+''' <summary>
+''' Under Mono a timer fires no tick while its last tick has not returned. A click handled by
+''' Application.DoEvents inside a tick (the send loops, a tick's own DoEvents) that opens a modal
+''' dialog would stop that timer while the dialog is open: the client's keep-alive, the server's
+''' bells and watchdog counters. Such a click is handled again once the message loop is idle;
+''' DoEvents raises no Idle, so that is outside every tick.
+''' </summary>
+Public Module TimerTicks
+
+    ''' <summary>
+    ''' True when called inside a timer's tick; Click then runs again with the same arguments once
+    ''' the application is idle.
+    ''' </summary>
+    Public Function ClickedInTick(ByVal Click As EventHandler, ByVal sender As Object, ByVal e As EventArgs) As Boolean
+        If Not New StackTrace().GetFrames().Any(Function(Frame) Frame.GetMethod().DeclaringType Is GetType(System.Windows.Forms.Timer)) Then Return False
+        Dim Later As EventHandler = Nothing
+        Later = Sub()
+                    RemoveHandler Application.Idle, Later
+                    Click(sender, e)
+                End Sub
+        AddHandler Application.Idle, Later
+        Return True
+    End Function
+
+End Module
