@@ -156,32 +156,85 @@ Public Class ScheduleTests
         End Get
     End Property
 
+    ''' <summary>Opens the year calendar with its toolbar button, bound to HolydayTable as LoadLestijden binds it.</summary>
+    Private Shared Sub OpenCalendar(f As Config)
+        If OnUi(Function() Calendar.YearDateGrid.DataSource) Is Nothing Then
+            ' A Lestijden.Dat without periods: 7344 lesson times, 8 group descriptions, count 0.
+            Dim file = IO.Path.Combine(Server.Folder, "Lestijden.Dat")
+            IO.File.WriteAllText(file, String.Concat(Enumerable.Repeat("""""" & vbCrLf, 7352)) & "0")
+            OnUi(Sub() f.LoadLestijden())
+            IO.File.Delete(file)
+        End If
+        Assert.NotNull(OnUi(Function() f.YearcalenderButton.Image))
+        ' The calendar is modal: the click waits on another thread until it closes.
+        Dim click As New Threading.Thread(Sub()
+                                              Try
+                                                  OnUi(Sub() Raise(f.YearcalenderButton, "OnClick"))
+                                              Catch
+                                              End Try
+                                          End Sub) With {.IsBackground = True}
+        click.Start()
+        Assert.True(WaitFor(Function() Calendar.Visible))
+    End Sub
+
+    ''' <summary>Types into the calendar's new row, cell by cell.</summary>
+    Private Shared Sub TypePeriod(ParamArray texts() As String)
+        OnUi(Sub()
+                 Dim grid = Calendar.YearDateGrid, row = grid.NewRowIndex
+                 For col = 0 To texts.Length - 1
+                     grid.CurrentCell = grid.Item(col, row)
+                     grid.BeginEdit(True)
+                     grid.EditingControl.Text = texts(col)
+                     grid.EndEdit()
+                 Next
+             End Sub)
+    End Sub
+
+    ''' <summary>Clicks the trash can of the calendar's first period.</summary>
+    Private Shared Sub TrashFirstPeriod()
+        OnUi(Sub() Raise(Calendar.YearDateGrid, "OnCellClick", New DataGridViewCellEventArgs(Calendar.YearDateGrid.Columns("StatPic").Index, 0)))
+    End Sub
+
     <Fact>
     Public Sub S11_NoBellOnHolidayOrInDemoMode()
         Dim f = Wired()
-        Dim row = OnUi(Function()
-                           ' As LoadLestijden binds it.
-                           If Calendar.YearDateGrid.DataSource Is Nothing Then Calendar.YearDateGrid.DataSource = HolydayTable
-                           Dim r = HolydayTable.NewRow
-                           r("Omschrijving") = "Test" : r("Van") = Today : r("Tot") = Today
-                           HolydayTable.Rows.Add(r)
-                           GetType(Config).GetField("SyncDayBlocked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(f, 0)
-                           Return r
-                       End Function)
+        ' A period over today typed into the calendar holds today's bells back once it closes.
+        OpenCalendar(f)
+        TypePeriod("Test", Format(Today, "yyyy-MM-dd"), Format(Today, "yyyy-MM-dd"))
+        OnUi(Sub() Calendar.Close())
+        Assert.True(OnUi(Function() LTBlockedToday))
         Timetable(f, True)
         Pause(3000)
-        Assert.True(OnUi(Function() LTBlockedToday))
+        ' Reopened, it is listed above the new row; its trash can removes it.
+        OpenCalendar(f)
+        Assert.Equal({"Test", "True"}, OnUi(Function() {CStr(Calendar.YearDateGrid.Item(0, 0).Value), CStr(Calendar.YearDateGrid.Rows(1).IsNewRow)}))
+        TrashFirstPeriod()
         OnUi(Sub()
-                 HolydayTable.Rows.Remove(row)
-                 Calendar.TestBlocked()
+                 Calendar.Close()
                  DemoMode = True
                  MinuteChange = ""
              End Sub)
+        Assert.False(OnUi(Function() LTBlockedToday Or HolydayTable.Rows.Count > 0))
         Pause(3000)
         Timetable(f, False)
         OnUi(Sub() DemoMode = False)
         StopBells(f)
         Assert.Empty(ClientPeer.Received("LTList"))
+    End Sub
+
+    <Fact>
+    Public Sub CalendarRefusesAPeriodWithoutDates()
+        OpenCalendar(Server.Form())
+        Dim before = Shown.Count
+        ' A second period typed in without its dates.
+        TypePeriod("Met datum", "2030-01-01", "2030-01-02")
+        TypePeriod("Zonder datum")
+        OnUi(Sub() Calendar.Close())
+        Assert.True(OnUi(Function() Calendar.Visible))
+        Assert.Contains(Shown.Skip(before), Function(m) m.EndsWith("Vul bij elke periode een datum in bij Van en Tot."))
+        TrashFirstPeriod()
+        TrashFirstPeriod()
+        OnUi(Sub() Calendar.Close())
     End Sub
 
     <Fact>
