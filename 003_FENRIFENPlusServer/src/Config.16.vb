@@ -262,6 +262,8 @@ Partial Public Class Config
         ' per table.
         HolydayTable.Columns.Add(New DataColumn("Van", GetType(Date)))
         HolydayTable.Columns.Add(New DataColumn("Tot", GetType(Date)))
+        ' The year calendar holds this table's periods also when no Lestijden.Dat was loaded.
+        YearCalender.YearDateGrid.DataSource = HolydayTable
     End Sub
 
     Private Sub ConvertWavToMP3(ByVal WavFile As String)

@@ -358,6 +358,8 @@ Partial Public Class Config
                     Next
                     YearCalender.YearDateGrid.DataSource = HolydayTable
 
+                    ' Each load adds the trash can column again, so the one before goes first.
+                    If YearCalender.YearDateGrid.Columns.Contains("StatPic") Then YearCalender.YearDateGrid.Columns.Remove("StatPic")
                     Dim iNewColumn As New DataGridViewImageColumn
                     iNewColumn.Image = My.Resources.Trashcan
                     iNewColumn.HeaderText = ""

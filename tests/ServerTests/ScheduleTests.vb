@@ -158,7 +158,7 @@ Public Class ScheduleTests
 
     ''' <summary>Opens the year calendar with its toolbar button, bound to HolydayTable as LoadLestijden binds it.</summary>
     Private Shared Sub OpenCalendar(f As Config)
-        If OnUi(Function() Calendar.YearDateGrid.DataSource) Is Nothing Then
+        If Not OnUi(Function() Calendar.YearDateGrid.Columns.Contains("StatPic")) Then
             ' A Lestijden.Dat without periods: 7344 lesson times, 8 group descriptions, count 0.
             Dim file = IO.Path.Combine(Server.Folder, "Lestijden.Dat")
             IO.File.WriteAllText(file, String.Concat(Enumerable.Repeat("""""" & vbCrLf, 7352)) & "0")
