@@ -156,7 +156,7 @@ Public Class ScheduleTests
         End Get
     End Property
 
-    ''' <summary>Opens the year calendar with its toolbar button, bound to HolydayTable as LoadLestijden binds it.</summary>
+    ''' <summary>Opens the year calendar with its toolbar button, with the trash can column that LoadLestijden adds.</summary>
     Private Shared Sub OpenCalendar(f As Config)
         If Not OnUi(Function() Calendar.YearDateGrid.Columns.Contains("StatPic")) Then
             ' A Lestijden.Dat without periods: 7344 lesson times, 8 group descriptions, count 0.
