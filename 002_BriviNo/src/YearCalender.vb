@@ -47,6 +47,9 @@ Public Class YearCalender
             YearDateGrid.DataSource = Table
             Table = Nothing
         End If
+        ' Mono moves the current cell from the new row it removes to the last period; filled again
+        ' while hidden (a Lestijden.Dat pushed back), that period then became the new row when opened.
+        If Not Visible Then YearDateGrid.CurrentCell = Nothing
         YearDateGrid.AllowUserToAddRows = Visible
     End Sub
 

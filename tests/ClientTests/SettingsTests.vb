@@ -348,6 +348,8 @@ Public Class SettingsTests
                          cal.YearDateGrid.EndEdit()
                      Next
                  Next
+                 ' Return after the last date: the new row is current as the calendar closes.
+                 cal.YearDateGrid.CurrentCell = cal.YearDateGrid.Item(0, cal.YearDateGrid.NewRowIndex)
                  cal.Close()
              End Sub)
         Try
@@ -355,6 +357,21 @@ Public Class SettingsTests
             CloseSettings(cfg)
             Assert.Contains("Voorjaar B21", SentAfter("Lestijden.Dat", n))
             Assert.Contains("Kerst B21", IO.File.ReadAllText(DataFile("CL_Lestijden.Dat")))
+            ' The server sends the file on, back to this client too; reopened, both are listed and one is removed.
+            Dim data = String.Concat(IO.File.ReadAllBytes(DataFile("CL_Lestijden.Dat")).Select(Function(b) ChrW(b)))
+            Client.FromServer("Lestijden.Dat", data.Replace("Voorjaar B21", "Zomer B21"))
+            Assert.True(WaitFor(Function() "Zomer B21".Equals(cal.YearDateGrid.Item(0, 1).Value)))
+            n = Count("Lestijden.Dat")
+            cfg = OpenSettings()
+            Later(Sub() Raise(cfg.YearcalenderButton, "OnClick"))
+            Assert.Same(cal, Showing(Of YearCalender)())
+            Assert.Equal(2, OnUi(Function() cal.YearDateGrid.NewRowIndex))
+            OnUi(Sub()
+                     cal.YearDateGrid.Rows.RemoveAt(0)
+                     cal.Close()
+                 End Sub)
+            CloseSettings(cfg)
+            Assert.DoesNotContain("Kerst B21", SentAfter("Lestijden.Dat", n))
         Finally
             OnUi(Sub()
                      cal.YearDateGrid.Rows.Clear()
