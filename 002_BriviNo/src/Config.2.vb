@@ -195,7 +195,10 @@ Partial Public Class Config
         MergeArray = ArrayMerge(MergeArray, Seperator)
 
         SaveFileDialog1.RestoreDirectory = True
-        SaveFileDialog1.InitialDirectory = LastBackupDir
+        ' While no folder is remembered, the dialog opens in the working folder, where the name
+        ' checks below look; else Mono's dialog opens in the folder it last used or, once that is
+        ' deleted, in a Desktop folder that may not exist, and then refuses to save or open.
+        SaveFileDialog1.InitialDirectory = If(LastBackupDir, CurDir())
         SaveFileDialog1.Filter = "bck files (*.bck)|*.bck|All files (*.*)|*.*"
 
         Try
@@ -283,7 +286,7 @@ Partial Public Class Config
 
         Seperator = {255, 254, 255, 254}
 
-        OpenFileDialog1.InitialDirectory = LastBackupDir
+        OpenFileDialog1.InitialDirectory = If(LastBackupDir, CurDir())
         OpenFileDialog1.Filter = "bck files (*.bck)|*.bck|All files (*.*)|*.*"
         OpenFileDialog1.FileName = ""
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Then

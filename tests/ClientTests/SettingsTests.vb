@@ -300,6 +300,8 @@ Public Class SettingsTests
         CloseSettings(OpenSettings())
         Dim cfg = OpenSettings()
         Dim backup = IO.Path.Combine(Client.DataFolder, "b20.bck")
+        ' Mono's file dialogs remember a folder (~/.mono/mwf_config) that an earlier run deleted.
+        GetType(Form).Assembly.GetType("System.Windows.Forms.MWFConfig").GetMethod("SetValue").Invoke(Nothing, {"FileDialog", "LastFolder", IO.Path.Combine(Client.DataFolder, "deleted")})
         Later(Sub() Raise(cfg.BackupButton, "OnClick"))
         AnswerFileDialog(cfg.SaveFileDialog1, backup)
         Assert.True(WaitFor(Function() IO.File.Exists(backup)))
