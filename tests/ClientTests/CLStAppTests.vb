@@ -3,6 +3,13 @@ Imports CLStApp
 Public Class CLStAppTests
     Private Const RegKey As String = "HKEY_CLASSES_ROOT\SHP8Plus\Registration"
 
+    ' Mono posts every WinForms SynchronizationContext message to the thread of the first control
+    ' made. These tests make forms on the test thread, which runs no message loop: made first, the
+    ' client started later never got its socket callbacks. So the UI thread comes first.
+    Public Sub New()
+        OnUi(Sub() Return)
+    End Sub
+
     <Fact>
     Public Sub CL2_InvalidServerIpTurnsRedWithMessage()
         Dim form As New MainAutoRun
