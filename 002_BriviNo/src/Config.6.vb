@@ -363,7 +363,7 @@ Partial Public Class Config
                             ' s. If neither is checked, it plays at once.
                             Dim endTime As DateTime = startTime.AddMilliseconds(3000)
                             While endTime > Now
-                                Application.DoEvents()
+                                DoEventsOnUi()
                             End While
                         End If
 
@@ -372,7 +372,7 @@ Partial Public Class Config
                             Dim startTime As DateTime = Now
                             Dim endTime As DateTime = startTime.AddMilliseconds(2000)
                             While endTime > Now
-                                Application.DoEvents()
+                                DoEventsOnUi()
                             End While
                         End If
 
@@ -392,7 +392,7 @@ Partial Public Class Config
             ' passed. The player is then stopped.
             While Not CallCancel And i < 1800 And PlayMP3.MP3BackgroundWorker.IsBusy
                 i += 1
-                Application.DoEvents()
+                DoEventsOnUi()
                 Thread.Sleep(50)
             End While
             PlayMP3.PlayerMP3Stop()
@@ -404,7 +404,7 @@ Partial Public Class Config
         ' therefore covers the whole call.
         While Not CallCancel
             i += 1
-            Application.DoEvents()
+            DoEventsOnUi()
             Thread.Sleep(50)
         End While
     End Sub
@@ -442,7 +442,7 @@ Partial Public Class Config
                                 ' Both modes wait the same 1800 ms before each tone.
                                 Dim endTime As DateTime = startTime.AddMilliseconds(1800)
                                 While endTime > Now
-                                    Application.DoEvents()
+                                    DoEventsOnUi()
                                 End While
                             End If
 
@@ -451,7 +451,7 @@ Partial Public Class Config
                                 Dim startTime As DateTime = Now
                                 Dim endTime As DateTime = startTime.AddMilliseconds(1800)
                                 While endTime > Now
-                                    Application.DoEvents()
+                                    DoEventsOnUi()
                                 End While
                             End If
 
@@ -471,7 +471,7 @@ Partial Public Class Config
                 ' slot, because the flag is cleared again for the next one.
                 While Not LestijdCancel And PlayMP3.MP3BackgroundWorker.IsBusy And CountDown < 1800
                     CountDown += 1
-                    Application.DoEvents()
+                    DoEventsOnUi()
                     Thread.Sleep(50)
                 End While
                 PlayMP3.PlayerMP3Stop()

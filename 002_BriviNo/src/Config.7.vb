@@ -30,13 +30,13 @@ Partial Public Class Config
                         If NetwerkRadio.Checked = True Then
                             DateActionStart = Now.AddMilliseconds(3000)
                             Do While DateActionStart > Now
-                                Application.DoEvents()
+                                DoEventsOnUi()
                             Loop
                         End If
                         If SerieleRadio.Checked = True Then
                             DateActionStart = Now.AddMilliseconds(2000)
                             Do While DateActionStart > Now
-                                Application.DoEvents()
+                                DoEventsOnUi()
                             Loop
                         End If
                         ' The row's OtherSoundVolume value is passed to PlayerMP3 as its third
@@ -59,7 +59,7 @@ Partial Public Class Config
             ' ends earlier when the tone stops or CalamiteitenCancel is set.
             Do While CalamiteitenCancel <> True And Cancel < 1800 And PlayMP3.MP3BackgroundWorker.IsBusy = True
                 Cancel = Cancel + 1
-                Application.DoEvents()
+                DoEventsOnUi()
                 System.Threading.Thread.Sleep(50)
             Loop
             PlayerMP3Stop()
@@ -69,7 +69,7 @@ Partial Public Class Config
         ' tone has ended or when no pre-tone was played.
         Do While CalamiteitenCancel <> True
             Cancel = Cancel + 1
-            Application.DoEvents()
+            DoEventsOnUi()
             System.Threading.Thread.Sleep(50)
         Loop
 
@@ -133,13 +133,13 @@ Endsub:
             If NetwerkRadio.Checked = True Then
                 DateActionStart = Now.AddMilliseconds(3000)
                 Do While DateActionStart > Now
-                    Application.DoEvents()
+                    DoEventsOnUi()
                 Loop
             End If
             If SerieleRadio.Checked = True Then
                 DateActionStart = Now.AddMilliseconds(2000)
                 Do While DateActionStart > Now
-                    Application.DoEvents()
+                    DoEventsOnUi()
                 Loop
             End If
             ' The BHV tone row is CurrentBhv + 4; for example, CurrentBhv 1 reads row 5 of
@@ -155,7 +155,7 @@ Endsub:
         ' Same cap as the calamity tone: 1800 × 50 ms is about 90 seconds.
         Do While BhvCancel <> True And Cancel < 1800 And PlayMP3.MP3BackgroundWorker.IsBusy = True
             Cancel = Cancel + 1
-            Application.DoEvents()
+            DoEventsOnUi()
             System.Threading.Thread.Sleep(50)
         Loop
         PlayerMP3Stop()
@@ -164,7 +164,7 @@ Endsub:
         ' switched off.
         Do While BhvCancel <> True
             Cancel = Cancel + 1
-            Application.DoEvents()
+            DoEventsOnUi()
             System.Threading.Thread.Sleep(50)
         Loop
 

@@ -43,7 +43,7 @@ Public Module PlayMP3
         ' cancel is repeated, as DoEvents may let another caller start a sound meanwhile.
         Do While Worker.IsBusy
             Worker.CancelAsync()
-            Application.DoEvents()
+            DoEventsOnUi()
             Thread.Sleep(10)
         Loop
         Worker.RunWorkerAsync(New Object() {File, SoundCard, Volume, PlayLoop})

@@ -22,4 +22,13 @@ Public Module TimerTicks
         Return True
     End Function
 
+    ''' <summary>
+    ''' Application.DoEvents on the UI thread; on a worker's (thread pool) thread nothing, as on
+    ''' Windows for a thread without windows. Under Mono DoEvents there pumps the one X11
+    ''' connection and can take an event that the UI thread waits for: both then wait for ever.
+    ''' </summary>
+    Public Sub DoEventsOnUi()
+        If Not Threading.Thread.CurrentThread.IsThreadPoolThread Then Application.DoEvents()
+    End Sub
+
 End Module

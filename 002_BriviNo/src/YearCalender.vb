@@ -65,7 +65,9 @@ Public Class YearCalender
                 YearDateGrid.Rows.RemoveAt(Index)
             ElseIf Not (IsDate(Row.Cells(1).Value) AndAlso IsDate(Row.Cells(2).Value)) Then
                 YearDateGrid.CurrentCell = Row.Cells(1)
-                MsgBox("Vul bij elke periode een datum in bij Van en Tot.", MsgBoxStyle.Exclamation)
+                ' Not shown inside a timer's tick (that timer would stop while it is open): the
+                ' close is then tried again once idle.
+                If Not ClickedInTick(AddressOf Close, sender, e) Then MsgBox("Vul bij elke periode een datum in bij Van en Tot.", MsgBoxStyle.Exclamation)
                 e.Cancel = True
                 Exit Sub
             End If

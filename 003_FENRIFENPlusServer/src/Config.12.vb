@@ -247,10 +247,10 @@ Partial Public Class Config
                 SendToInt2("BUSYLEDSON") 'BusyLedON
             End If
         Else
-            ' Waits 500 ms before the LEDs go off while still pumping messages. Other handlers,
-            ' including another SendBusy, can run during this wait.
+            ' Waits 500 ms before the LEDs go off, on the UI thread still pumping messages: other
+            ' handlers, including another SendBusy, can run during this wait.
             Dim W As Date = Now.AddMilliseconds(500)
-            Do While W > Now : Application.DoEvents() : Loop
+            Do While W > Now : DoEventsOnUi() : Loop
             If SerieleRadio.Checked Then
                 SendToInt1("I0500030C00000AO") 'BusyLedOFF
                 SendToInt2("I0500030C00000AO") 'BusyLedOFF

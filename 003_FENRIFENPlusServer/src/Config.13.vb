@@ -386,9 +386,9 @@ Partial Public Class Config
                     SendSelfTest(MyIPCombo.Text, Convert.ToInt32(DataServerPort.Text))
                     Dim dt1 As DateTime = Now()
                     Dim dt2 As DateTime = dt1.AddMilliseconds(2000)
-                    ' Busy-waits 2 s while pumping messages instead of sleeping.
+                    ' Busy-waits 2 s instead of sleeping (no messages pumped on this worker thread).
                     Do While dt2 > Now()
-                        Application.DoEvents()
+                        DoEventsOnUi()
                     Loop
                     If WatchdogCounter1 = 0 Then
                         ' Appends to Log.txt, then End terminates the process at once without
@@ -404,7 +404,7 @@ Partial Public Class Config
                     Dim dt1 As DateTime = Now()
                     Dim dt2 As DateTime = dt1.AddMilliseconds(2000)
                     Do While dt2 > Now()
-                        Application.DoEvents()
+                        DoEventsOnUi()
                     Loop
                     If WatchdogCounter2 = 0 Then
                         My.Computer.FileSystem.WriteAllText(DataDir + "Log.txt", (Format(Now, "dd-MM-yy  HH:mm:ss") & "      WatchdogCounter 2 reset" & vbCrLf), True)
@@ -417,7 +417,7 @@ Partial Public Class Config
                     Dim dt1 As DateTime = Now()
                     Dim dt2 As DateTime = dt1.AddMilliseconds(2000)
                     Do While dt2 > Now()
-                        Application.DoEvents()
+                        DoEventsOnUi()
                     Loop
                     If WatchdogCounter3 = 0 Then
                         My.Computer.FileSystem.WriteAllText(DataDir + "Log.txt", (Format(Now, "dd-MM-yy  HH:mm:ss") & "      WatchdogCounter 3 reset" & vbCrLf), True)

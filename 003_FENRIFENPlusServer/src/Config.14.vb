@@ -259,12 +259,12 @@ Partial Public Class Config
                         End Try
 
                         ' This gives the interfaces 1500 ms to switch before playback starts.
-                        ' DoEvents keeps the loop responsive while it busy-waits.
+                        ' It busy-waits (no messages pumped on this worker thread).
                         If NetwerkRadio.Checked = True Then
                             Tijd = Now
                             ExpireTime = Tijd.AddMilliseconds(1500)
                             Do While ExpireTime > Now
-                                Application.DoEvents()
+                                DoEventsOnUi()
                             Loop
                         End If
 
@@ -272,7 +272,7 @@ Partial Public Class Config
                             Tijd = Now
                             ExpireTime = Tijd.AddMilliseconds(1500)
                             Do While ExpireTime > Now
-                                Application.DoEvents()
+                                DoEventsOnUi()
                             Loop
                         End If
 
@@ -293,7 +293,7 @@ Partial Public Class Config
                 Dim Cnt As Integer = 0
                 Do Until Variables.LestijdCancel = True Or Cnt >= 1800
                     Cnt += 1
-                    System.Windows.Forms.Application.DoEvents()
+                    DoEventsOnUi()
                     Thread.Sleep(50)
                 Loop
                 PlayMP3.PlayerMP3Stop()
@@ -317,7 +317,7 @@ Partial Public Class Config
                 Tijd = Now
                 ExpireTime = Tijd.AddMilliseconds(1000)
                 Do While ExpireTime > Now
-                    Application.DoEvents()
+                    DoEventsOnUi()
                 Loop
 
             End If

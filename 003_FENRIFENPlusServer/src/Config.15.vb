@@ -74,7 +74,7 @@ Partial Public Class Config
                             startTime = Now
                             stopTime = startTime.AddMilliseconds(1500)
                             Do While stopTime > Now
-                                Application.DoEvents()
+                                DoEventsOnUi()
                             Loop
                         End If
 
@@ -82,7 +82,7 @@ Partial Public Class Config
                             startTime = Now
                             stopTime = startTime.AddMilliseconds(1500)
                             Do While stopTime > Now
-                                Application.DoEvents()
+                                DoEventsOnUi()
                             Loop
                         End If
 
@@ -100,7 +100,7 @@ Partial Public Class Config
             ' time. If no player was started, IsBusy is False and the loop ends at once.
             Do While CallCancel = False And Loopie < 1800 And PlayMP3.MP3BackgroundWorker.IsBusy = True
                 Loopie += 1
-                Application.DoEvents()
+                DoEventsOnUi()
                 Threading.Thread.Sleep(50)
             Loop
             PlayMP3.PlayerMP3Stop()
@@ -145,7 +145,7 @@ Partial Public Class Config
         ' The call stays open here until CallCancel is set elsewhere. There is no time limit.
         Do While CallCancel = False
             Loopie += 1
-            Application.DoEvents()
+            DoEventsOnUi()
             Threading.Thread.Sleep(50)
         Loop
 
@@ -170,7 +170,7 @@ Partial Public Class Config
         startTime = Now
         stopTime = startTime.AddMilliseconds(1000)
         Do While stopTime > Now
-            Application.DoEvents()
+            DoEventsOnUi()
         Loop
         ' Cleared so the next call does not start with this call's cancel still set.
         CallCancel = False
@@ -234,7 +234,7 @@ Partial Public Class Config
                             startTime = Now
                             stopTime = startTime.AddMilliseconds(1500)
                             Do While stopTime > Now
-                                Application.DoEvents()
+                                DoEventsOnUi()
                             Loop
                         End If
 
@@ -242,7 +242,7 @@ Partial Public Class Config
                             startTime = Now
                             stopTime = startTime.AddMilliseconds(1500)
                             Do While stopTime > Now
-                                Application.DoEvents()
+                                DoEventsOnUi()
                             Loop
                         End If
                     Catch ex As Exception
@@ -263,7 +263,7 @@ Partial Public Class Config
             Next
             Do While CalamiteitenCancel = False And Loopie < 1800 And PlayMP3.MP3BackgroundWorker.IsBusy = True
                 Loopie += 1
-                Application.DoEvents()
+                DoEventsOnUi()
                 Threading.Thread.Sleep(50)
             Loop
             PlayMP3.PlayerMP3Stop()
@@ -307,7 +307,7 @@ Partial Public Class Config
         ' There is no time limit.
         Do While CalamiteitenCancel = False
             Loopie += 1
-            Application.DoEvents()
+            DoEventsOnUi()
             Threading.Thread.Sleep(50)
         Loop
 

@@ -129,11 +129,11 @@ Partial Public Class Config
 
 
                     Dim endTime As Date
-                    ' Waits 30 ms while pumping messages, so more of a frame is in the receive
-                    ' buffer before ReadExisting.
+                    ' Busy-waits 30 ms (no messages pumped on this worker thread), so more of a
+                    ' frame is in the receive buffer before ReadExisting.
                     endTime = Now.AddMilliseconds(30) 'Vertragen voor voldoende bytes in ontvangstbuffer 
                     While endTime > Now
-                        Application.DoEvents()
+                        DoEventsOnUi()
                     End While
 
                     ResultBuffer = ResultBuffer + SerialPort1.ReadExisting()
@@ -216,7 +216,7 @@ NextPoll1:
                     ' This interface waits 20 ms instead of 30.
                     endTime = Now.AddMilliseconds(20) 'Vertragen voor voldoende bytes in ontvangstbuffer 
                     While endTime > Now
-                        Application.DoEvents()
+                        DoEventsOnUi()
                     End While
 
 

@@ -43,8 +43,9 @@ Partial Public Class Config
     End Sub
 
     ''' <summary>
-    ''' One connection per message: connects within ConnectTimeout ms (pumping messages), waits
-    ''' 50 ms, writes the text in the system code page and closes. False when it could not send.
+    ''' One connection per message: connects within ConnectTimeout ms (pumping messages on the UI
+    ''' thread), waits 50 ms, writes the text in the system code page and closes. False when it
+    ''' could not send.
     ''' </summary>
     Public Function SendTCPClient(ByVal IP As String, ByVal Port As Integer, ByVal Text As String) As Boolean
         StillSending = True
@@ -54,14 +55,14 @@ Partial Public Class Config
             clientSocket.BeginConnect(IP, Port, Nothing, clientSocket)
             Dim dt As DateTime = Now.AddMilliseconds(ConnectTimeout)
             Do While dt > Now And Not clientSocket.Connected
-                Application.DoEvents()
+                DoEventsOnUi()
             Loop
             If Not clientSocket.Connected Then Return False
             Dim serverStream As NetworkStream = clientSocket.GetStream()
             Dim outStream As Byte() = Encoding.Default.GetBytes(Text)
             dt = Now.AddMilliseconds(50)
             Do While dt > Now
-                Application.DoEvents()
+                DoEventsOnUi()
             Loop
             serverStream.Write(outStream, 0, outStream.Length)
             serverStream.Flush()

@@ -284,6 +284,19 @@ Public Class MainTests
     End Sub
 
     <Fact>
+    Public Sub CalamityWorkerPumpsNoMessagesOnItsThread()
+        Dim cfg = Client.Config()
+        ' The calamity worker, until cancelled.
+        Dim run = PumpsOnPoolThread(Sub() CallMember(cfg, "CalamiteitenBackgroundWorker_DoWork", Nothing, New ComponentModel.DoWorkEventArgs(Nothing)))
+        Assert.True(Threading.SpinWait.SpinUntil(Function()
+                                                     Dim ended = run.Wait(500)
+                                                     CalamiteitenCancel = True
+                                                     Return ended
+                                                 End Function, 30000))
+        Assert.False(run.Result)
+    End Sub
+
+    <Fact>
     Public Sub B9_AlarmChoiceConfirmSendsSetAlarmAndResets()
         Dim form = Online()
         Dim n = Count()

@@ -143,6 +143,20 @@ Public Module UI
         OnUi(Sub() AddHandler timer.Tick, clickOnce)
     End Sub
 
+    ''' <summary>
+    ''' Runs work on a pool thread, as a BackgroundWorker runs its DoWork; True when the work pumped
+    ''' messages there (a message for a window of that thread then ran).
+    ''' </summary>
+    Public Function PumpsOnPoolThread(work As Action) As Tasks.Task(Of Boolean)
+        Return Tasks.Task.Run(Function()
+                                  Dim pumped = False, c As New Control, handle = c.Handle
+                                  c.BeginInvoke(New MethodInvoker(Sub() pumped = True))
+                                  work()
+                                  c.Dispose()
+                                  Return pumped
+                              End Function)
+    End Function
+
     ''' <summary>Raises an event on a control through its protected On... method.</summary>
     Public Sub Raise(target As Object, onMethod As String, Optional args As EventArgs = Nothing)
         target.GetType().GetMethod(onMethod, Flags).Invoke(target, New Object() {If(args, EventArgs.Empty)})

@@ -308,4 +308,15 @@ Public Class AnnouncementRuleTests
         Assert.Equal({"", ""}, Rig.Busy(Client, True, "y").Split(ChrW(255)).Skip(7).ToArray())
         OnUi(Sub() f.SendBusy(False, "", ""))
     End Sub
+
+    <Fact>
+    Public Sub BellWorkerPumpsNoMessagesOnItsThread()
+        Dim f = Server.Form()
+        ' The bell worker's run with no bell left (Busy off). Pumping messages on its thread would
+        ' under Mono take X11 events that the UI thread may wait for.
+        Dim run = PumpsOnPoolThread(Sub() CallMember(f, "LestijdenBackgroundWorker_DoWork", Nothing, New ComponentModel.DoWorkEventArgs(Nothing)))
+        Assert.True(run.Wait(30000))
+        Assert.NotNull(Rig.Busy(Client, False))
+        Assert.False(run.Result)
+    End Sub
 End Class

@@ -224,14 +224,25 @@ Public Class ScheduleTests
 
     <Fact>
     Public Sub CalendarRefusesAPeriodWithoutDates()
-        OpenCalendar(Server.Form())
+        Dim f = Server.Form()
+        OpenCalendar(f)
         Dim before = Shown.Count
         ' A second period typed in without its dates.
         TypePeriod("Met datum", "2030-01-01", "2030-01-02")
         TypePeriod("Zonder datum")
-        OnUi(Sub() Calendar.Close())
+        ' Closed inside SerialTimer's tick, as the server's clicks mostly come: the message is not
+        ' shown there (that timer and the watchdog's counter would stop while it is open) but once
+        ' the tick has returned, and the calendar stays open.
+        Dim inTick = -1, closeOnce As EventHandler = Nothing
+        closeOnce = Sub()
+                        RemoveHandler f.SerialTimer.Tick, closeOnce
+                        Calendar.Close()
+                        inTick = Shown.Count - before
+                    End Sub
+        OnUi(Sub() AddHandler f.SerialTimer.Tick, closeOnce)
+        Assert.True(WaitFor(Function() Shown.Skip(before).Any(Function(m) m.EndsWith("Vul bij elke periode een datum in bij Van en Tot."))))
+        Assert.Equal(0, inTick)
         Assert.True(OnUi(Function() Calendar.Visible))
-        Assert.Contains(Shown.Skip(before), Function(m) m.EndsWith("Vul bij elke periode een datum in bij Van en Tot."))
         TrashFirstPeriod()
         TrashFirstPeriod()
         OnUi(Sub() Calendar.Close())
