@@ -195,10 +195,10 @@ Partial Public Class Config
         MergeArray = ArrayMerge(MergeArray, Seperator)
 
         SaveFileDialog1.RestoreDirectory = True
-        ' While no folder is remembered, the dialog opens in the working folder, where the name
-        ' checks below look; else Mono's dialog opens in the folder it last used or, once that is
-        ' deleted, in a Desktop folder that may not exist, and then refuses to save or open.
-        SaveFileDialog1.InitialDirectory = If(LastBackupDir, CurDir())
+        ' While no existing folder is remembered, the dialog opens in the working folder, where the
+        ' name checks below look; else Mono's dialog opens in the folder it last used or, once that
+        ' is deleted, in a Desktop folder that may not exist, and then refuses to save or open.
+        SaveFileDialog1.InitialDirectory = If(IO.Directory.Exists(LastBackupDir), LastBackupDir, CurDir())
         SaveFileDialog1.Filter = "bck files (*.bck)|*.bck|All files (*.*)|*.*"
 
         Try
@@ -249,10 +249,10 @@ Partial Public Class Config
             Return False
         End Try
 
-        ' InStrRev gives 0 when there is no backslash. The folder is remembered, in memory and in
-        ' BackupDir.txt, only after a save through the dialog.
-        If InStrRev(SaveFileDialog1.FileName, "\") <> Nothing And SaveDefault = False Then
-            LastBackupDir = Microsoft.VisualBasic.Left(SaveFileDialog1.FileName, InStrRev(SaveFileDialog1.FileName, "\"))
+        ' InStrRev gives 0 when there is no path separator. The folder is remembered, in memory and
+        ' in BackupDir.txt, only after a save through the dialog.
+        If InStrRev(SaveFileDialog1.FileName, IO.Path.DirectorySeparatorChar) <> Nothing And SaveDefault = False Then
+            LastBackupDir = Microsoft.VisualBasic.Left(SaveFileDialog1.FileName, InStrRev(SaveFileDialog1.FileName, IO.Path.DirectorySeparatorChar))
             My.Computer.FileSystem.WriteAllText(Application.StartupPath & "\BackupDir.txt", LastBackupDir, False)
         End If
         Return True
@@ -286,7 +286,7 @@ Partial Public Class Config
 
         Seperator = {255, 254, 255, 254}
 
-        OpenFileDialog1.InitialDirectory = If(LastBackupDir, CurDir())
+        OpenFileDialog1.InitialDirectory = If(IO.Directory.Exists(LastBackupDir), LastBackupDir, CurDir())
         OpenFileDialog1.Filter = "bck files (*.bck)|*.bck|All files (*.*)|*.*"
         OpenFileDialog1.FileName = ""
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Then

@@ -305,6 +305,8 @@ Public Class SettingsTests
         Later(Sub() Raise(cfg.BackupButton, "OnClick"))
         AnswerFileDialog(cfg.SaveFileDialog1, backup)
         Assert.True(WaitFor(Function() IO.File.Exists(backup)))
+        ' The chosen folder is where the next backup and restore start.
+        Assert.True(WaitFor(Function() Variables.LastBackupDir = Client.DataFolder & IO.Path.DirectorySeparatorChar))
         IO.File.Delete(DataFile("CL_Clients.Dat"))
         Later(Sub() Raise(cfg.RestoreButton, "OnClick"))
         AnswerFileDialog(cfg.OpenFileDialog1, backup)
