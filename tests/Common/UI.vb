@@ -135,12 +135,17 @@ Public Module UI
 
     ''' <summary>Clicks target inside the next tick of timer, as a DoEvents there hands the click on.</summary>
     Public Sub ClickInsideTick(timer As System.Windows.Forms.Timer, target As Object)
-        Dim clickOnce As EventHandler = Nothing
-        clickOnce = Sub()
-                        RemoveHandler timer.Tick, clickOnce
-                        Raise(target, "OnClick")
-                    End Sub
-        OnUi(Sub() AddHandler timer.Tick, clickOnce)
+        InsideTick(timer, Sub() Raise(target, "OnClick"))
+    End Sub
+
+    ''' <summary>Runs action once, inside the next tick of timer.</summary>
+    Public Sub InsideTick(timer As System.Windows.Forms.Timer, action As Action)
+        Dim once As EventHandler = Nothing
+        once = Sub()
+                   RemoveHandler timer.Tick, once
+                   action()
+               End Sub
+        OnUi(Sub() AddHandler timer.Tick, once)
     End Sub
 
     ''' <summary>

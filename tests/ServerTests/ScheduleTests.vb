@@ -233,13 +233,11 @@ Public Class ScheduleTests
         ' Closed inside SerialTimer's tick, as the server's clicks mostly come: the message is not
         ' shown there (that timer and the watchdog's counter would stop while it is open) but once
         ' the tick has returned, and the calendar stays open.
-        Dim inTick = -1, closeOnce As EventHandler = Nothing
-        closeOnce = Sub()
-                        RemoveHandler f.SerialTimer.Tick, closeOnce
-                        Calendar.Close()
-                        inTick = Shown.Count - before
-                    End Sub
-        OnUi(Sub() AddHandler f.SerialTimer.Tick, closeOnce)
+        Dim inTick = -1
+        InsideTick(f.SerialTimer, Sub()
+                                      Calendar.Close()
+                                      inTick = Shown.Count - before
+                                  End Sub)
         Assert.True(WaitFor(Function() Shown.Skip(before).Any(Function(m) m.EndsWith("Vul bij elke periode een datum in bij Van en Tot."))))
         Assert.Equal(0, inTick)
         Assert.True(OnUi(Function() Calendar.Visible))
