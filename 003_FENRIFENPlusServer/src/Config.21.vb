@@ -86,6 +86,10 @@ Partial Public Class Config
         LoadUsers()
         LoadInputs()
         LoadClients()
+        ' Under Mono the check box in cell (0,0) of this EditOnEnter grid is in edit mode since the
+        ' rows were made, holding False; the first click elsewhere would commit it over the loaded
+        ' value. The stale edit is dropped, as the client does before its settings open.
+        ClientGrid.CancelEdit()
         LoadABGrid()
         LoadGroups()
         LoadLestijden()

@@ -23,4 +23,15 @@ Public Class StartTests
                  cal.Close()
              End Sub)
     End Sub
+    <Fact>
+    Public Sub ClientGridFirstClickKeepsActive()
+        Dim f = Server.Form()
+        ' Client 1 active as loaded; the first click into the grid goes to another cell.
+        OnUi(Sub()
+                 f.ClientGrid.Item("CLActive", 0).Value = True
+                 f.TabControl1.SelectedTab = f.AlgemeenTab
+                 f.ClientGrid.CurrentCell = f.ClientGrid.Item("CLIPAdres", 1)
+             End Sub)
+        Assert.True(OnUi(Function() CBool(f.ClientGrid.Item("CLActive", 0).Value)))
+    End Sub
 End Class
