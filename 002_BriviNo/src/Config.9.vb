@@ -146,6 +146,8 @@ Partial Public Class Config
     End Sub
 
     Private Sub ToolStripButton1_Click(sender As System.Object, e As System.EventArgs) Handles YearcalenderButton.Click
+        ' Not opened inside SecondsTimer's tick, so the keep-alive goes on while it is open.
+        If ClickedInTick(AddressOf ToolStripButton1_Click, sender, e) Then Exit Sub
         YearCalender.ShowDialog()
         ' ShowDialog is modal, so TestBlocked runs only after the calendar closes.
         YearCalender.TestBlocked()

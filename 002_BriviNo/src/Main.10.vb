@@ -121,6 +121,8 @@ Partial Public Class Main
 
             If userok Then
                 Password.ShowDialog()
+                ' A fresh pad (empty PIN, PINOK reset on Load) next time.
+                Password.Dispose()
             End If
             If PINOK Or (Not userok) Then
                 ' SecondsTimer is paused while the open message goes to the server. It is

@@ -71,7 +71,9 @@ Partial Public Class Main
     End Sub
 
     Private Sub CloseButon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButon.Click
-
+        ' Not handled inside a timer's tick: under Mono the DoEvents that the tick goes on with
+        ' takes the quit message that closing this window posts, and the program never ends.
+        If ClickedInTick(AddressOf CloseButon_Click, sender, e) Then Exit Sub
 
         If MessageboxShow("Wilt u het cliënt programma FENRIFEN Plus beeindigen?", True, False, True) = "Ja" Then
             If CalamiteitenOn Or CallOn Or AlarmOn Or LestijdOn Then

@@ -68,9 +68,9 @@ Public Class Password
             Next
 
             If (TextBox1.Text = "PIN" Or TextBox1.Text = "") And Active = False Then PINOK = True
-            ' Closed first, so the modal loop ends and re-enables the main window (Mono does not on Dispose alone).
+            ' Closed only: the caller disposes the pad once its modal loop has ended. Disposed here,
+            ' inside a timer tick that pumps messages on, Mono's loop lost the form and never ended.
             Me.Close()
-            Me.Dispose()
         End If
 
         If Len(sender.name) = 5 Then
@@ -156,7 +156,6 @@ Public Class Password
             If (TextBox1.Text = "PIN" Or TextBox1.Text = "") And Active = False Then PINOK = True
 
             Me.Close()
-            Me.Dispose()
         End If
     End Sub
 

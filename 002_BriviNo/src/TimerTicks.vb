@@ -7,15 +7,22 @@
 ''' </summary>
 Public Module TimerTicks
 
+    ''' <summary>True while a click waits for the idle message loop.</summary>
+    Private Waiting As Boolean
+
     ''' <summary>
     ''' True when called inside a timer's tick; Click then runs again with the same arguments once
-    ''' the application is idle.
+    ''' the application is idle. A further click while one waits is dropped, as a window that is
+    ''' about to show a dialog takes no second click: run later, it would open that dialog again.
     ''' </summary>
     Public Function ClickedInTick(ByVal Click As EventHandler, ByVal sender As Object, ByVal e As EventArgs) As Boolean
         If Not New StackTrace().GetFrames().Any(Function(Frame) Frame.GetMethod().DeclaringType Is GetType(System.Windows.Forms.Timer)) Then Return False
+        If Waiting Then Return True
+        Waiting = True
         Dim Later As EventHandler = Nothing
         Later = Sub()
                     RemoveHandler Application.Idle, Later
+                    Waiting = False
                     Click(sender, e)
                 End Sub
         AddHandler Application.Idle, Later

@@ -72,11 +72,11 @@ Public Class SettingsTests
              End Sub)
     End Sub
 
-    Private Shared Sub TypePin(pwd As Password, pin As String)
+    Private Shared Sub TypePin(pwd As Password, pin As String, Optional enter As Boolean = True)
         For Each c In pin
             Raise(pwd.Controls("Knop" & c), "OnMouseUp", Click)
         Next
-        Raise(pwd.Controls("KnopEnter"), "OnMouseUp", Click)
+        If enter Then Raise(pwd.Controls("KnopEnter"), "OnMouseUp", Click)
     End Sub
 
     ''' <summary>Settings button on the main window; no active user with a PIN, so no PIN asked.</summary>
@@ -121,6 +121,36 @@ Public Class SettingsTests
             Dim acces = SentAfter("ConfigAcces", n).Split(ChrW(255))
             Assert.Equal({"ConfigAcces", "True", "Jan"}, {acces(0), acces(3), acces(4)})
             CloseSettings(cfg)
+        Finally
+            SetUser(0, False, "", "")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PinPadHandledInsideTheSecondsTickOpensSettingsOnce()
+        ServerSaysActive()
+        Dim main = Client.Main(), cfg = Client.Config()
+        SetUser(0, True, "Jan", "9999")
+        Try
+            ' Configuratie clicked twice inside one tick (a busy seconds tick hands both on).
+            InsideTick(main.SecondsTimer, Sub()
+                                              Raise(main.ConfigButton, "OnClick")
+                                              Raise(main.ConfigButton, "OnClick")
+                                          End Sub)
+            Dim pwd = Showing(Of Password)()
+            OnUi(Sub() TypePin(pwd, "9999", False))
+            ' Enter, handled by the tick's send loop, which goes on pumping messages: the pad's loop
+            ' ends all the same and the settings open.
+            InsideTick(main.SecondsTimer, Sub()
+                                              Raise(pwd.Controls("KnopEnter"), "OnMouseUp", Click)
+                                              cfg.SendClientActive(cfg.MainServerIP.Text, cfg.MainServerPort.Text, True, False)
+                                          End Sub)
+            Assert.True(WaitFor(Function() cfg.Visible))
+            CloseSettings(cfg)
+            Pause(1000)
+            ' No second pad, and no dialog's loop left running under the main window's.
+            Assert.False(OnUi(Function() Application.OpenForms.OfType(Of Password)().Any(Function(f) f.Visible)))
+            Assert.DoesNotContain("ShowDialog", OnUi(Function() New StackTrace().ToString()))
         Finally
             SetUser(0, False, "", "")
         End Try
@@ -295,6 +325,35 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub CalendarClickedInsideTheSecondsTickOpensOnceItReturns()
+        Dim main = Client.Main(), cfg = OpenSettings()
+        ClickInsideTick(main.SecondsTimer, cfg.YearcalenderButton)
+        Dim cal = Showing(Of YearCalender)()
+        Assert.NotNull(cal)
+        ' The seconds tick goes on while it is open: the clock and the keep-alive with it.
+        Dim clock = OnUi(Function() main.Tijd.Text)
+        Assert.True(WaitFor(Function() main.Tijd.Text <> clock, 5000))
+        ' A period without dates: closing shows the message once, and the calendar stays open.
+        Dim before = Shown.Count
+        OnUi(Sub()
+                 cal.YearDateGrid.CurrentCell = cal.YearDateGrid.Item(0, cal.YearDateGrid.NewRowIndex)
+                 cal.YearDateGrid.BeginEdit(True)
+                 cal.YearDateGrid.EditingControl.Text = "Zonder datum"
+                 cal.YearDateGrid.EndEdit()
+                 cal.Close()
+             End Sub)
+        Assert.True(WaitFor(Function() Shown.Count > before))
+        Pause(1000)
+        Assert.Equal({"Vul bij elke periode een datum in bij Van en Tot."}, Shown.Skip(before).Select(Function(m) m.Substring(m.IndexOf(": ") + 2)).ToArray())
+        Assert.True(OnUi(Function() cal.Visible))
+        OnUi(Sub()
+                 cal.YearDateGrid.Rows.RemoveAt(0)
+                 cal.Close()
+             End Sub)
+        CloseSettings(cfg)
+    End Sub
+
+    <Fact>
     Public Sub B20_BackupThenRestoreWritesChosenParts()
         ' Settings closed once, so the data files exist.
         CloseSettings(OpenSettings())
@@ -450,9 +509,13 @@ Public Class SettingsTests
 
         ' Answered No, the client stays; answered Yes, it tells the server ClientFalse (the close
         ' itself is cancelled here so that the other tests keep their client).
+        ' Clicked inside the seconds tick, the question waits until the tick has returned (the tick's
+        ' DoEvents would take the quit message that closing posts): the clock goes on meanwhile.
         Dim n = Count("ClientActive")
-        Later(Sub() Raise(main.CloseButon, "OnClick"))
+        ClickInsideTick(main.SecondsTimer, main.CloseButon)
         Dim ask = Showing(Of MessBox)()
+        Dim clock = OnUi(Function() main.Tijd.Text)
+        Assert.True(WaitFor(Function() main.Tijd.Text <> clock, 5000))
         OnUi(Sub() Raise(ask.NoButton, "OnMouseDown", Click))
         Assert.True(WaitFor(Function() Not ask.Visible AndAlso main.Visible))
         Dim keep As FormClosingEventHandler = Sub(s, e) e.Cancel = True
