@@ -108,8 +108,11 @@ Partial Public Class Config
 
         StartupFlag = False
 
-        ' These were skipped while StartupFlag was set: the rows shown follow the active
-        ' interfaces and the loaded MaxGrp and MaxLT.
+        ' These were skipped while StartupFlag was set: the rooms are numbered for the loaded
+        ' MaxAB, as the client numbers them (without ABData2.Dat they had no numbers, and a room
+        ' table saved so went to the clients), and the rows shown follow the active interfaces and
+        ' the loaded MaxGrp and MaxLT.
+        MaxAB_SelectedIndexChanged(Nothing, Nothing)
         ShowABRows()
         MaxGrp_SelectedIndexChanged(Nothing, Nothing)
         MaxLT_SelectedIndexChanged(Nothing, Nothing)

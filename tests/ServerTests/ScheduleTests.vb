@@ -250,8 +250,6 @@ Public Class ScheduleTests
     Public Sub S12_BlockSelectSavedAndSentOn()
         Dim f = Wired()
         Dim visible = OnUi(Function()
-                               ' A room of interface 1, as ABData2.Dat gives it, when none is loaded.
-                               If f.LokalenGrid.Item(0, 0).Value Is Nothing Then f.LokalenGrid.Item(0, 0).Value = "1_00_01"
                                f.ShowABRows()
                                Return f.LokalenGrid.Rows.Cast(Of DataGridViewRow).Count(Function(r) r.Visible)
                            End Function)

@@ -7,6 +7,8 @@ Public Class StartTests
         Assert.True(OnUi(Function() f.Server1.Socket IsNot Nothing))
         Assert.True(OnUi(Function() f.SecondTimer.Enabled And f.ReceiveTimer.Enabled))
         Assert.True(OnUi(Function() f.LokalenGrid.Columns.Contains("Bhv3")))
+        ' The rooms are numbered as the client numbers them, with or without ABData2.Dat.
+        Assert.Equal({"1_00_1", "1_00_9", "1_01_1"}, OnUi(Function() {f.LokalenGrid.Item("NrCol", 0).Value, f.LokalenGrid.Item("NrCol", 8).Value, f.LokalenGrid.Item("NrCol", 9).Value}))
     End Sub
 
     <Fact>
