@@ -337,6 +337,10 @@ Public Class ScheduleTests
             answer.Start()
             OnUi(Sub() f.NTPListBox.Items.Insert(0, ntpIp))
             Try
+                ' A ClockSync taken in while a broadcast runs loses both its TimeStrings, as
+                ' SendTCPToAll drops while busy: the server first handles the messages the test
+                ' before left (S13's card status frames) and ends its broadcast.
+                Assert.True(WaitFor(Function() NetwStringQueue.Count = 0 And Ser1Queue.Count = 0 And Not SendToAllBusy))
                 Server.FromClient("ClockSync", "127.0.0.10", 43000)
                 Assert.True(WaitFor(Function() f.LastSync.Text = Format(instant.ToLocalTime(), "dd-MM-yy  HH:mm:ss")))
                 Assert.True(WaitFor(Function() ClientPeer.Received("TimeString").Any(Function(m) Args(m) = instant.ToLocalTime().ToString() And m.Split(ChrW(255))(4) = ntpIp)))
