@@ -68,8 +68,8 @@ Public Class Password
             Next
 
             If (TextBox1.Text = "PIN" Or TextBox1.Text = "") And Active = False Then PINOK = True
-            ' Closed only: the caller disposes the pad once its modal loop has ended. Disposed here,
-            ' inside a timer tick that pumps messages on, Mono's loop lost the form and never ended.
+            ' Closed only: the caller disposes the pad once its modal loop has ended (under Mono a
+            ' pad disposed inside a timer tick that pumps on leaves that loop without its form).
             Me.Close()
         End If
 

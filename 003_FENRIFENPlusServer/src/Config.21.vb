@@ -109,9 +109,9 @@ Partial Public Class Config
         StartupFlag = False
 
         ' These were skipped while StartupFlag was set: the rooms are numbered for the loaded
-        ' MaxAB, as the client numbers them (without ABData2.Dat they had no numbers, and a room
-        ' table saved so went to the clients), and the rows shown follow the active interfaces and
-        ' the loaded MaxGrp and MaxLT.
+        ' MaxAB as the client numbers them (also without ABData2.Dat, so that the room table the
+        ' server saves and sends on holds them), and the rows shown follow the active interfaces
+        ' and the loaded MaxGrp and MaxLT.
         MaxAB_SelectedIndexChanged(Nothing, Nothing)
         ShowABRows()
         MaxGrp_SelectedIndexChanged(Nothing, Nothing)
