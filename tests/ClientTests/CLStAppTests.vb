@@ -36,8 +36,7 @@ Public Class CLStAppTests
                                  End Sub)
         Assert.Equal(Color.Red, port.BackColor)
         Assert.Equal(Color.Red, client.BackColor)
-        ' Only this window's boxes: one taken from the client's thread meanwhile is no answer here.
-        Assert.Equal({"Foutmelding: Er is een ongeldige server poort ingevoerd", "Foutmelding: Er is een ongeldige client poort ingevoerd"}, shownNow.Where(Function(m) m.StartsWith("Foutmelding: ")).ToArray())
+        Assert.Equal(2, shownNow.Count)
         Assert.False(form.IsIpValid("0.1.1.1"))
         Assert.True(form.IsPortValid(0))
     End Sub

@@ -14,6 +14,8 @@ Public Module UI
 
     ''' <summary>Title and text of every message box closed so far.</summary>
     Public Shown As New List(Of String)
+    ''' <summary>The message boxes recorded in Shown.</summary>
+    Private ReadOnly Answered As New HashSet(Of Form)
     ''' <summary>The answer given to the message boxes.</summary>
     Public Answer As DialogResult = DialogResult.OK
 
@@ -41,10 +43,19 @@ Public Module UI
     End Sub
 
     Private Sub CloseMessageBoxes()
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+        ' The list is process-wide, and the UI thread's closer and Answering's may both meet a box:
+        ' each box is recorded once. When another thread's form opened or closed while the list
+        ' was read, the next tick looks again.
+        Dim forms As List(Of Form)
+        Try
+            forms = Application.OpenForms.Cast(Of Form)().ToList()
+        Catch ex As InvalidOperationException
+            Return
+        End Try
+        For Each f As Form In forms
             If f.GetType().Name.Contains("MessageBox") Then
                 SyncLock Shown
-                    Shown.Add(f.Text & ": " & CStr(f.GetType().GetField("msgbox_text", Flags).GetValue(f)))
+                    If Answered.Add(f) Then Shown.Add(f.Text & ": " & CStr(f.GetType().GetField("msgbox_text", Flags).GetValue(f)))
                 End SyncLock
                 f.DialogResult = Answer
                 f.Close()
