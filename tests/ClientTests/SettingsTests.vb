@@ -83,6 +83,9 @@ Public Class SettingsTests
     Private Shared Function OpenSettings() As Config
         ServerSaysActive()
         Dim main = Client.Main(), cfg = Client.Config()
+        ' Hidden by their closing, the settings' dialog loop of the last opening may not have ended
+        ' yet; a click before then finds them still shown modally and opens nothing.
+        Assert.True(WaitFor(Function() Not cfg.Modal))
         Later(Sub() Raise(main.ConfigButton, "OnClick"))
         Assert.True(WaitFor(Function() cfg.Visible))
         Return cfg

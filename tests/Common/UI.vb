@@ -23,23 +23,32 @@ Public Module UI
 
     Private Sub Start()
         If Host IsNot Nothing Then Return
-        Dim ready As New ManualResetEvent(False)
+        Dim ready As New ManualResetEvent(False), failure As Exception = Nothing
+        ' The test host lets an exception end a thread silently: the failure (the X display that
+        ' could not be opened) is thrown here instead of leaving every test waiting.
         Dim t As New Thread(Sub()
-                                Host = New Form
-                                Dim handle = Host.Handle
-                                Dim closer As New System.Windows.Forms.Timer With {.Interval = 100}
-                                AddHandler closer.Tick, Sub()
-                                                            CloseMessageBoxes()
-                                                            AnswerDialogs()
-                                                        End Sub
-                                closer.Start()
-                                ready.Set()
+                                Try
+                                    Dim form As New Form, handle = form.Handle
+                                    Dim closer As New System.Windows.Forms.Timer With {.Interval = 100}
+                                    AddHandler closer.Tick, Sub()
+                                                                CloseMessageBoxes()
+                                                                AnswerDialogs()
+                                                            End Sub
+                                    closer.Start()
+                                    Host = form
+                                Catch ex As Exception
+                                    failure = ex
+                                    Return
+                                Finally
+                                    ready.Set()
+                                End Try
                                 Application.Run()
                             End Sub)
         t.IsBackground = True
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
         ready.WaitOne()
+        If failure IsNot Nothing Then Throw New Exception("the UI thread did not start: " & failure.Message, failure)
     End Sub
 
     Private Sub CloseMessageBoxes()

@@ -101,6 +101,15 @@ Public Class ScheduleTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' This minute's pass has run and the next is at least 10 s away. The minute pass empties the
+    ''' lesson-time queue, so a bell queued (manually or by an input) just before it, and not yet
+    ''' taken by the worker, does not ring.
+    ''' </summary>
+    Private Shared Function MinutePassed() As Boolean
+        Return MinuteChange = Format(Now, "mm") And Now.Second < 50
+    End Function
+
     ''' <summary>Ends a running bell (its wait) and waits for the worker to finish.</summary>
     Private Shared Sub StopBells(f As Config)
         Assert.True(WaitFor(Function()
@@ -121,6 +130,7 @@ Public Class ScheduleTests
         Assert.True(second And ended)
         Assert.Equal({"1", "2"}, ClientPeer.Received("LTList").Select(Function(m) Args(m).Split(ChrW(9))(0)).ToArray())
         Fresh()
+        Assert.True(WaitFor(AddressOf MinutePassed))
         Server.FromClient("ManLT", "127.0.0.10", 43000, "LT2")
         Dim manual = ClientPeer.WaitFor("LTList", 15000)
         StopBells(f)
@@ -140,10 +150,9 @@ Public Class ScheduleTests
                  f.SoundsGrid.EndEdit()
              End Sub)
         Assert.Equal("440Hz 4sec", OnUi(Function() f.SoundsGrid.Item("SoundDescryption", 1).Value))
-        ' A card status makes interface 1 active, so the bell sends it the tone; the first
-        ' minute pass after the start (which empties the lesson-time queue) is over.
+        ' A card status makes interface 1 active, so the bell sends it the tone.
         FromInterface(f, Frame("0503010D0004000000"))
-        Assert.True(WaitFor(Function() Int1Active And MinuteChange <> ""))
+        Assert.True(WaitFor(Function() Int1Active And MinutePassed()))
         Server.FromClient("ManLT", "127.0.0.10", 43000, "LT2")
         Dim tone = IntPeer.WaitFor("S0030500", 15000)
         StopBells(f)
@@ -276,6 +285,7 @@ Public Class ScheduleTests
         FromInterface(f, Frame("0503010D0004000000"))
         Assert.Equal("100000000000000", Awaited("CardStatus1"))
         ' Inputs: input 1 closed.
+        Assert.True(WaitFor(AddressOf MinutePassed))
         FromInterface(f, Frame("050301010001000000"))
         ' The periodic client update may send the state from before the frame first.
         Assert.True(WaitFor(Function() ClientPeer.Received("InputsStat").Any(Function(m) Args(m).StartsWith("100000000"))))
