@@ -52,9 +52,9 @@ Public Module UI
     End Sub
 
     Private Sub CloseMessageBoxes()
-        ' The list is process-wide, and the UI thread's closer and Answering's may both meet a box:
-        ' each box is recorded once. When another thread's form opened or closed while the list
-        ' was read, the next tick looks again.
+        ' The list is process-wide: each thread closes only its own boxes, as a form may only be
+        ' used from the thread that made it, and each box is recorded once. When another thread's
+        ' form opened or closed while the list was read, the next tick looks again.
         Dim forms As List(Of Form)
         Try
             forms = Application.OpenForms.Cast(Of Form)().ToList()
@@ -62,7 +62,7 @@ Public Module UI
             Return
         End Try
         For Each f As Form In forms
-            If f.GetType().Name.Contains("MessageBox") Then
+            If f.GetType().Name.Contains("MessageBox") AndAlso Not f.InvokeRequired Then
                 SyncLock Shown
                     If Answered.Add(f) Then Shown.Add(f.Text & ": " & CStr(f.GetType().GetField("msgbox_text", Flags).GetValue(f)))
                 End SyncLock
