@@ -138,6 +138,8 @@ Partial Public Class Main
         sender.height = InfoButtonLocatie(1)
         sender.left = InfoButtonLocatie(2)
         sender.top = InfoButtonLocatie(3)
+        ' Not opened inside SecondsTimer's tick, so the clock and keep-alive go on while it is open.
+        If ClickedInTick(AddressOf ManLtButton_Click, sender, e) Then Exit Sub
 
         If AlarmOn Or CalamiteitenOn Then Exit Sub
 
@@ -153,6 +155,7 @@ Partial Public Class Main
     End Sub
 
     Private Sub InfoButton_Click(sender As System.Object, e As System.EventArgs) Handles InfoButton.Click
+        If ClickedInTick(AddressOf InfoButton_Click, sender, e) Then Exit Sub
         About.ShowDialog()
     End Sub
 

@@ -41,6 +41,8 @@ Partial Public Class Main
                     .top = AlarmButtonLocatie(3)
                 End With
             End If
+            ' Not opened inside SecondsTimer's tick, so the clock and keep-alive go on while it is open.
+            If ClickedInTick(AddressOf AlarmButton_Click, sender, e) Then Exit Sub
             Dim Bhv1 As Boolean = False
             Dim Bhv2 As Boolean = False
             Dim Bhv3 As Boolean = False

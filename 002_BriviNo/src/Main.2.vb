@@ -45,6 +45,8 @@ Partial Public Class Main
                      ' Chr(&H81); this maps it back. Both directions must use the same character.
                      LokData = Replace(LokData, CStr(Chr(&H81)), Chr(34))
                      Config.LokalenGrid.Item(kolomnr, RegelNr).Value = CStr(LokData)
+                     ' Mono draws a check box ticked only for a Boolean value.
+                     If Config.LokalenGrid.Columns(kolomnr).GetType.Name = "DataGridViewCheckBoxColumn" Then Config.LokalenGrid.Item(kolomnr, RegelNr).Value = (UCase(LokData) = "TRUE")
                  Next kolomnr
              Next RegelNr
              FileClose(FileNr)
@@ -60,6 +62,8 @@ Partial Public Class Main
                      Input(FileNr, LokData)
                      LokData = Replace(LokData, CStr(Chr(&H81)), Chr(34))
                      Config.LokalenGrid.Item(kolomnr, RegelNr).Value = CStr(LokData)
+                     ' Mono draws a check box ticked only for a Boolean value.
+                     If Config.LokalenGrid.Columns(kolomnr).GetType.Name = "DataGridViewCheckBoxColumn" Then Config.LokalenGrid.Item(kolomnr, RegelNr).Value = (UCase(LokData) = "TRUE")
                  Next kolomnr
              Next RegelNr
              FileClose(FileNr)

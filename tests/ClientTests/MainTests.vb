@@ -349,6 +349,19 @@ Public Class MainTests
     End Sub
 
     <Fact>
+    Public Sub ManualLessonSignalClickedInsideTheSecondsTickOpensOnceItReturns()
+        Dim form = Online()
+        Dim n = Count()
+        ClickInsideTick(form.SecondsTimer, form.ManLtButton)
+        Assert.True(WaitFor(Function() BriviNo.My.MyProject.Forms.LTchoice.Visible))
+        ' The seconds tick goes on while it is open: the clock and the keep-alive with it.
+        Dim clock = OnUi(Function() form.Tijd.Text)
+        Assert.True(WaitFor(Function() form.Tijd.Text <> clock, 5000))
+        Reply({"LTchoice", "LT2Button", "OnClick"})
+        Assert.Equal("LT2", Fields(WaitSent("ManLT", n))(3))
+    End Sub
+
+    <Fact>
     Public Sub B11_LessonGroupButtonTogglesAndPushesConfig()
         Dim form = Online()
         Dim grid = OnUi(Function() Client.Config().LTTableGrid)

@@ -170,6 +170,18 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub B14_RoomsCheckBoxesLoadedAsTicks()
+        Dim main = Client.Main(), grid = Client.Config().LokalenGrid
+        OnUi(Sub()
+                 grid.Item("LokActive", 0).Value = True
+                 main.SaveABGrid(True)
+                 main.LoadABGrid()
+             End Sub)
+        ' Mono draws a check box ticked only for a Boolean.
+        Assert.Equal({CObj(True), False}, OnUi(Function() {grid.Item("LokActive", 0).Value, grid.Item("BlockCol", 0).Value}))
+    End Sub
+
+    <Fact>
     Public Sub B14_RoomLimitRebuildsRows()
         Dim cfg = OpenSettings()
         Dim names = OnUi(Function() Enumerable.Range(0, cfg.LokalenGrid.RowCount).Select(Function(r) cfg.LokalenGrid.Item("DescriptionCol", r).Value).ToList())
