@@ -108,11 +108,11 @@ Partial Public Class Config
 
         StartupFlag = False
 
-        ' These were skipped while StartupFlag was set: the rooms are numbered for the loaded
-        ' MaxAB as the client numbers them (also without ABData2.Dat, so that the room table the
-        ' server saves and sends on holds them), and the rows shown follow the active interfaces
-        ' and the loaded MaxGrp and MaxLT.
-        MaxAB_SelectedIndexChanged(Nothing, Nothing)
+        ' These were skipped while StartupFlag was set: without ABData2.Dat the rooms are numbered
+        ' for the loaded MaxAB as the client numbers them (so that the room table the server saves
+        ' and sends on holds them; a loaded file keeps its own numbers and names, as on the
+        ' client), and the rows shown follow the active interfaces and the loaded MaxGrp and MaxLT.
+        If Not My.Computer.FileSystem.FileExists(DataDir & "ABData2.Dat") Then MaxAB_SelectedIndexChanged(Nothing, Nothing)
         ShowABRows()
         MaxGrp_SelectedIndexChanged(Nothing, Nothing)
         MaxLT_SelectedIndexChanged(Nothing, Nothing)

@@ -234,6 +234,8 @@ Partial Public Class Config
                         Input(F, c)
                         c = Replace(c, Chr(129), Chr(34))
                         LokalenGrid.Item(B, A).Value = c
+                        ' Mono draws a check box ticked only for a Boolean value.
+                        If LokalenGrid.Columns(B).GetType.Name = "DataGridViewCheckBoxColumn" Then LokalenGrid.Item(B, A).Value = (UCase(c) = "TRUE")
                     Next
                 Next
                 ' ---------- Close the file.
@@ -251,6 +253,8 @@ Partial Public Class Config
                             Input(F, c)
                             c = Replace(c, Chr(129), Chr(34))
                             LokalenGrid.Item(J, I).Value = c
+                            ' Mono draws a check box ticked only for a Boolean value.
+                            If LokalenGrid.Columns(J).GetType.Name = "DataGridViewCheckBoxColumn" Then LokalenGrid.Item(J, I).Value = (UCase(c) = "TRUE")
                         Next
                     Next
                     ' ---------- Close the file.
