@@ -11,6 +11,14 @@ Public Class StartedWithFiles
         Dim t As New Threading.Thread(Sub()
                                           Dim f = FENRIFEN_Plus_Server.My.MyProject.Forms.Config
                                           f.DataServerPort.Text = port.ToString
+                                          ' Its timers do not tick without a message loop, so its
+                                          ' watchdog would find its counters at zero and end the
+                                          ' process (End; the test host then hangs): set as its
+                                          ' ticks set them, its first pass only zeroes them and
+                                          ' sleeps 15 s, and the domain is unloaded before that.
+                                          BriviNo.Variables.WatchdogCounter1 = 1
+                                          BriviNo.Variables.WatchdogCounter2 = 1
+                                          BriviNo.Variables.WatchdogCounter3 = 1
                                           f.Show()
                                           rows = Enumerable.Range(0, f.LokalenGrid.RowCount).Select(Function(r) {f.LokalenGrid.Item("NrCol", r).Value, f.LokalenGrid.Item("DescriptionCol", r).Value, f.LokalenGrid.Item("LokActive", r).Value}).ToArray()
                                       End Sub)
@@ -40,8 +48,7 @@ Public Class StartedWithFiles
             Dim domain = AppDomain.CreateDomain("server with files", Nothing, New AppDomainSetup With {.ApplicationBase = dir})
             Dim started = CType(domain.CreateInstanceAndUnwrap(GetType(StartedWithFiles).Assembly.FullName, GetType(StartedWithFiles).FullName), StartedWithFiles)
             Dim rooms = started.Rooms(46000 + CInt(Val(Environment.GetEnvironmentVariable("TEST_PORT_OFFSET"))))
-            ' Its timers do not tick without a message loop, so its watchdog would end the process
-            ' (End) after its first 2 s grace period: the server goes once it is read.
+            ' The server goes once it is read.
             AppDomain.Unload(domain)
             IO.Directory.Delete(dir, True)
             Return rooms
