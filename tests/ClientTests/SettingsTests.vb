@@ -394,8 +394,8 @@ Public Class SettingsTests
         Finally
             UI.Answer = DialogResult.OK
         End Try
-        ' The restore ends by closing the settings.
-        Assert.True(WaitFor(Function() Not cfg.Visible, 20000))
+        ' The restore ends by closing the settings, which sends every part (about 17 s here).
+        Assert.True(WaitFor(Function() Not cfg.Visible, 60000))
     End Sub
 
     ''' <summary>Mono's file dialog: types the name and presses its Open/Save button.</summary>

@@ -153,6 +153,29 @@ Public Module UI
         Return CType(f.GetValue(target), T)
     End Function
 
+    ''' <summary>
+    ''' Clicks target from the idle message loop, outside every tick (OnUi's call can land in a
+    ''' tick's DoEvents, and a click there that opens a dialog waits until the tick has returned),
+    ''' and waits until the click has returned.
+    ''' </summary>
+    Public Sub ClickWhenIdle(target As Object)
+        Dim done As New ManualResetEvent(False), failure As Exception = Nothing
+        Dim once As EventHandler = Nothing
+        once = Sub()
+                   RemoveHandler Application.Idle, once
+                   Try
+                       Raise(target, "OnClick")
+                   Catch ex As Exception
+                       failure = ex
+                   Finally
+                       done.Set()
+                   End Try
+               End Sub
+        OnUi(Sub() AddHandler Application.Idle, once)
+        If Not done.WaitOne(60000) Then Throw New TimeoutException("the click did not return (an unanswered dialog?)")
+        If failure IsNot Nothing Then Throw New Exception("on the UI thread: " & failure.Message, failure)
+    End Sub
+
     ''' <summary>Clicks target inside the next tick of timer, as a DoEvents there hands the click on.</summary>
     Public Sub ClickInsideTick(timer As System.Windows.Forms.Timer, target As Object)
         InsideTick(timer, Sub() Raise(target, "OnClick"))
