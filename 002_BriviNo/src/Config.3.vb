@@ -18,7 +18,7 @@ Partial Public Class Config
         PLCbuf = ""
 Loop1:
         Eindex = 0 : PLCbegin = 0
-        If InStr(ReceiveBuffer, PLCbegin) = 0 Then GoTo exitloop
+        If InStr(ReceiveBuffer, "I") = 0 Then GoTo exitloop
         If InStr(ReceiveBuffer, "O") = 0 Then GoTo exitloop
         PLCbegin = InStr(ReceiveBuffer, "I")
         ' Characters before the first "I" are dropped, so a frame always starts at position 1.
@@ -32,6 +32,7 @@ Loop1:
             ' This exact frame is never queued, but the buffer still advances past it.
             If PLCbuf <> "I010405O" Then ReceiveQueue.Enqueue(PLCbuf)
             ReceiveBuffer = Mid$(ReceiveBuffer, Eindex + 1)
+            If ReceiveQueue.Count = 0 Then GoTo exitloop
 
             ' Peek reads the oldest queued frame, which may be left over from an earlier tick. An
             ' "E" frame stays in the queue and ends this tick.
@@ -268,7 +269,7 @@ exitloop:
             ' overwritten.
             client.ReadAsync(segmentData.Buffer, 0, segmentData.Buffer.Length, AddressOf client_ReadAsyncCompleted, Nothing)
         Catch ex1 As Exception
-
+            client.Close()
         End Try
     End Sub
 
@@ -296,7 +297,7 @@ exitloop:
         Try
             If e.Connection.State = Dart.Sockets.ConnectionState.Closed Then
                 lstConnections.Items.Remove(e.Connection.RemoteEndPoint.ToString)
-                AppendStatus(e.Connection.RemoteEndPoint.ToString + "  Connection off: Connected for " + Format(e.Connection.ConnectTime.Millisecond, "") + " mS" + vbCrLf)
+                AppendStatus(e.Connection.RemoteEndPoint.ToString + "  Connection off: Connected for " + Format((Now - e.Connection.ConnectTime).TotalMilliseconds, "0") + " mS" + vbCrLf)
             Else
                 lstConnections.Items.Add(e.Connection.RemoteEndPoint.ToString)
                 AppendStatus(e.Connection.RemoteEndPoint.ToString + "  Connection on: " + Format(Now, "HH:mm:ss") + vbCrLf)
