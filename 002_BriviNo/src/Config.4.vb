@@ -134,6 +134,9 @@ Partial Public Class Config
         End If
     End Function
 
+    Private Client1SetupFailed As Boolean = False
+    Private Client2SetupFailed As Boolean = False
+
     ''' <summary>
     ''' These capture and codec settings are applied before either client starts. They are outside
     ''' the Try, so a non-numeric AudioRate throws to the caller.
@@ -155,7 +158,7 @@ Partial Public Class Config
                 While dtime1 > Now
                     Application.DoEvents()
                 End While
-                ipClient1.Active = True
+                If Client1SetupFailed = False Then ipClient1.Active = True
             End If
         Catch ex As Exception
         End Try
@@ -166,7 +169,7 @@ Partial Public Class Config
                 While dtime2 > Now
                     Application.DoEvents()
                 End While
-                ipClient2.Active = True
+                If Client2SetupFailed = False Then ipClient2.Active = True
             End If
         Catch ex As Exception
         End Try
@@ -177,6 +180,7 @@ Partial Public Class Config
     ''' IP or data port is empty or the row is inactive.
     ''' </summary>
     Sub StartAudioClient1()
+        Client1SetupFailed = False
         Try
             If AudioStreamingGrid.Item("AudioIntIP", 0).Value = "" Or AudioStreamingGrid.Item("AudioIntDataPort", 0).Value = "" _
             Or AudioStreamingGrid.Item("AudioIntActive", 0).Value = False Then Exit Sub
@@ -193,6 +197,7 @@ Partial Public Class Config
             ' and a non-numeric port gives "LIST00000" via Val.
             SendToInt1("LIST" & Format(Val(AudioStreamingGrid.Item("AudioIntAudioPort", 0).Value), "00000"))
         Catch ex As Exception
+            Client1SetupFailed = True
         End Try
     End Sub
 
@@ -200,6 +205,7 @@ Partial Public Class Config
     ''' Row 1 of AudioStreamingGrid describes interface 2, with the same rules as StartAudioClient1.
     ''' </summary>
     Sub StartAudioClient2()
+        Client2SetupFailed = False
         Try
             If AudioStreamingGrid.Item("AudioIntIP", 1).Value = "" Or AudioStreamingGrid.Item("AudioIntDataPort", 1).Value = "" _
             Or AudioStreamingGrid.Item("AudioIntActive", 1).Value = False Then Exit Sub
@@ -214,6 +220,7 @@ Partial Public Class Config
             End While
             SendToInt2("LIST" & Format(Val(AudioStreamingGrid.Item("AudioIntAudioPort", 1).Value), "00000"))
         Catch ex As Exception
+            Client2SetupFailed = True
         End Try
     End Sub
 
