@@ -385,9 +385,6 @@ Partial Public Class Config
                 End If
             Next
 
-            ' This also clears any cancel that was raised during the delay or while playback was
-            ' starting.
-            CallCancel = False
             ' The pre-tone runs until it ends, the call is cancelled, or 1800 × 50 ms = 90 s have
             ' passed. The player is then stopped.
             While Not CallCancel And i < 1800 And PlayMP3.MP3BackgroundWorker.IsBusy
