@@ -52,9 +52,6 @@ Partial Public Class Config
             Next
 
 
-            ' Any cancel set during the start delay or while the tone starts is cleared again
-            ' here, so only a cancel during playback ends this wait.
-            CalamiteitenCancel = False
             ' The wait is capped at 1800 passes of 50 ms, about 90 seconds plus DoEvents time, and
             ' ends earlier when the tone stops or CalamiteitenCancel is set.
             Do While CalamiteitenCancel <> True And Cancel < 1800 And PlayMP3.MP3BackgroundWorker.IsBusy = True
@@ -449,9 +446,11 @@ Endsub:
             ' SendFault is cleared so the next close starts without a fault.
             SendFault = False
         Catch ex As Exception
+            StillSending = False
             Me.Visible = False
             Main.SecondsTimer.Enabled = True
             SendFault = False
+            MsgBox(ex.Message)
         End Try
         ' These lines run on every path, including after an exception.
         SystemBusy = False
