@@ -217,8 +217,8 @@ Partial Public Class Config
                             Dim DCFtime As Date = Fields(3)
                             If ClientClockSync.Checked = True Then
                                 TimeOfDay = DCFtime
+                                DateString = Format(DCFtime, "MM-dd-yyyy")
                             End If
-                            DateString = Format(DCFtime, "MM-dd-yyyy")
                         End If
                     End If
 
