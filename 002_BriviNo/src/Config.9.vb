@@ -19,7 +19,7 @@ Partial Public Class Config
                 ' are read per type.
                 Commands = Split(Variables.MessageQueue.Dequeue, Chr(255))
                 Comand = ""
-                If Commands.Length > 2 Then
+                If Commands.Length > 3 Then
                     ' These status types are consumed without logging.
                     If InStr(Commands(3), "InputsStat") Then
                     ElseIf InStr(Commands(3), "CardStatus") Then
@@ -162,7 +162,7 @@ Partial Public Class Config
 
         ' The local client's row is found by IP and data port. It is forced back to active, so
         ' this computer cannot remove itself.
-        If ClientGrid("CLActive", e.RowIndex).Value = True And e.ColumnIndex = 0 Then
+        If e.RowIndex >= 0 AndAlso ClientGrid("CLActive", e.RowIndex).Value = True And e.ColumnIndex = 0 Then
             If Trim(ClientGrid("CLIPAdres", e.RowIndex).Value) = MyIPCombo.Text And Trim(ClientGrid("CLDataPort", e.RowIndex).Value) = DataServerPort.Text Then
                 ClientGrid("CLActive", e.RowIndex).Value = True 'need to correct the error introduced by the mouse/endedit
                 ClientGrid.RefreshEdit()
