@@ -174,7 +174,7 @@ Partial Public Class Main
         Dim iLokPic As Integer
         Try
             iLokPic = 1
-            For iLok = loktel To loktel + 30
+            For iLok = loktel To loktel + 29
                 Me.Controls.Item("LokPic" & iLokPic.ToString).BackColor = Color.White
                 ' Slots past the end of VisibleRows are shown as disabled speakers with no name.
                 If iLok > VisibleRows.Count - 1 Then
