@@ -351,6 +351,7 @@ Partial Public Class Main
 
         Loop
         myProcess.WaitForExit()
+        myProcess.Dispose()
 
     End Sub
 
