@@ -48,6 +48,10 @@ Partial Public Class Main
                     ' RenameFile takes a bare file name, not a path.
                     filename = Path.GetFileName(objFile)
 
+                    If My.Computer.FileSystem.FileExists(objFile & "org") = True Then
+                        My.Computer.FileSystem.DeleteFile(objFile & "org")
+                    End If
+
                     My.Computer.FileSystem.RenameFile(objFile, filename & "org")
                 End If
             Next
@@ -358,7 +362,7 @@ Partial Public Class Main
 
                 For Each ip In ipHostInfo.AddressList
 
-                    If IsIpValid(ip.ToString) Then
+                    If IsIpValid(ip.ToString) And Not Config.MyIPCombo.Items.Contains(ip.ToString) Then
                         Config.MyIPCombo.Items.Add(ip.ToString)
                     End If
                 Next
@@ -415,7 +419,7 @@ Partial Public Class Main
             If My.Computer.Ports.SerialPortNames.Contains("COM" & Trim(Str(n))) = True Then
                 For Each objDevice In objSearch.Get()
                     strName = objDevice("Caption")
-                    If InStr(strName, "COM" & Trim(Str(n)), CompareMethod.Text) > 0 Then
+                    If strName IsNot Nothing AndAlso Regex.IsMatch(strName, "COM" & n.ToString & "(?!\d)", RegexOptions.IgnoreCase) Then
                         Device(n) = "COM" + n.ToString + "    " + strName
                     End If
                 Next
