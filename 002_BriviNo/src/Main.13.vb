@@ -40,10 +40,10 @@ Partial Public Class Main
                 For x As Integer = 0 To 99
                     ' This is an ordinal string comparison, so entries must begin with zero-padded
                     ' "HH:mm". An entry in the current minute is not later and is skipped.
-                    If LTGrp(gr, Now.DayOfWeek - 1, x) > Format(Now, "HH:mm") Then
-                        Dim SchedTime As Date = CDate(LTGrp(gr, Now.DayOfWeek - 1, x))
+                    If LTGrp(gr, (Now.DayOfWeek + 6) Mod 7, x) > Format(Now, "HH:mm") Then
+                        Dim SchedTime As Date = CDate(LTGrp(gr, (Now.DayOfWeek + 6) Mod 7, x))
                         Dim nxTime As Date = Format(Now, "HH:mm:ss")
-                        Dim VeldenTijd() As String = Split(LTGrp(gr, Now.DayOfWeek - 1, x), Chr(255))
+                        Dim VeldenTijd() As String = Split(LTGrp(gr, (Now.DayOfWeek + 6) Mod 7, x), Chr(255))
                         Msg = ""
                         ' Seconds until the signal. For example, 08:15:20 to "08:30" gives 880.
                         NextTime = DateDiff(DateInterval.Second, nxTime, SchedTime)
