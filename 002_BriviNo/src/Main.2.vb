@@ -73,6 +73,7 @@ Partial Public Class Main
         End If
 
      Catch ex As Exception
+            FileClose(FileNr)
             MsgBox(ex.Message)
      End Try
 
@@ -119,6 +120,7 @@ Partial Public Class Main
          If Config.SendTCPClient2(Config.MainServerIP.Text, CInt(Config.MainServerPort.Text), LokData) = False Then SendFault = True
 
     Catch ex As Exception
+        FileClose(FileNr)
     End Try
     End Sub
 
