@@ -86,6 +86,7 @@ Partial Public Class Main
 
         Catch ex As Exception
             MsgBox("er is een fout opgetreden bij het verwerken van het bestand CL_GrpData.dat")
+            FileClose(FNum)
         End Try
 
 
@@ -93,11 +94,11 @@ Partial Public Class Main
 
 
     Sub SaveGroups()
+        Dim FNum As Integer = FreeFile()
         Try
             Dim Temp As String = ""
 
 
-            Dim FNum As Integer = FreeFile()
             FileOpen(FNum, DataDir & "CL_GrpData.Dat", OpenMode.Output, OpenAccess.Default, OpenShare.Shared)
             Write(FNum, Config.GrpDescrpGrid.RowCount)
             For i = 0 To Config.GrpDescrpGrid.RowCount - 1
@@ -135,8 +136,8 @@ Partial Public Class Main
 
             End If
         Catch ex As Exception
-
-
+            FileClose(FNum)
+            MsgBox("er is een fout opgetreden bij het opslaan of verzenden van het bestand CL_GrpData.dat")
         End Try
 
 
