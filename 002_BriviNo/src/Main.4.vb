@@ -137,9 +137,10 @@ Partial Public Class Main
             For FileRead = 0 To Bytes.Length - 1
                 tx = tx & Chr(Bytes(FileRead))
             Next
-            ' A non-numeric port makes CInt throw, and the outer handler drops that silently.
+            ' A non-numeric port makes CInt throw, and the outer handler shows that error.
             Config.SendTCPClient2(Config.MainServerIP.Text, CInt(Config.MainServerPort.Text), tx)
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -186,6 +187,7 @@ Partial Public Class Main
             Next
             Config.SendTCPClient2(Config.MainServerIP.Text, CInt(Config.MainServerPort.Text), Tx)
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
