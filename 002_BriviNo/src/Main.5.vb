@@ -24,56 +24,59 @@ Partial Public Class Main
             RS = FreeFile()
             FileOpen(RS, Variables.DataDir & "CL_Lestijden.Dat", OpenMode.Output, OpenAccess.Default, OpenShare.Shared)
 
-            For W As Integer = 0 To 8
-                For V As Integer = 0 To 7 Step 1
-                    For t As Integer = 0 To 101 Step 1
-                        ' Write wraps every string in double quotes, so embedded quotes are
-                        ' swapped for Chr(129) here and swapped back on load; otherwise Input
-                        ' would cut the field short.
-                        StringToWrite = Replace(Variables.LTGrp(W, V, t), Chr(34), Chr(129))
+            Try
+                For W As Integer = 0 To 8
+                    For V As Integer = 0 To 7 Step 1
+                        For t As Integer = 0 To 101 Step 1
+                            ' Write wraps every string in double quotes, so embedded quotes are
+                            ' swapped for Chr(129) here and swapped back on load; otherwise Input
+                            ' would cut the field short.
+                            StringToWrite = Replace(Variables.LTGrp(W, V, t), Chr(34), Chr(129))
+                            If StringToWrite = Nothing Then StringToWrite = ""
+                            Write(RS, StringToWrite)
+                        Next t
+                    Next V
+                Next W
+
+                'dan de teksten
+                StringToWrite = Replace(Config.LTDescr1.Text, Chr(34), Chr(129))
+                If StringToWrite = Nothing Then StringToWrite = ""
+                Write(RS, StringToWrite)
+                StringToWrite = Replace(Config.LTDescr2.Text, Chr(34), Chr(129))
+                If StringToWrite = Nothing Then StringToWrite = ""
+                Write(RS, StringToWrite)
+                StringToWrite = Replace(Config.LTDescr3.Text, Chr(34), Chr(129))
+                If StringToWrite = Nothing Then StringToWrite = ""
+                Write(RS, StringToWrite)
+                StringToWrite = Replace(Config.LTDescr4.Text, Chr(34), Chr(129))
+                If StringToWrite = Nothing Then StringToWrite = ""
+                Write(RS, StringToWrite)
+                StringToWrite = Replace(Config.LTDescr5.Text, Chr(34), Chr(129))
+                If StringToWrite = Nothing Then StringToWrite = ""
+                Write(RS, StringToWrite)
+                StringToWrite = Replace(Config.LTDescr6.Text, Chr(34), Chr(129))
+                If StringToWrite = Nothing Then StringToWrite = ""
+                Write(RS, StringToWrite)
+                StringToWrite = Replace(Config.LTDescr7.Text, Chr(34), Chr(129))
+                If StringToWrite = Nothing Then StringToWrite = ""
+                Write(RS, StringToWrite)
+                StringToWrite = Replace(Config.LTDescr8.Text, Chr(34), Chr(129))
+                If StringToWrite = Nothing Then StringToWrite = ""
+                Write(RS, StringToWrite)
+
+                'en tenslotte de datums in het jaarkalender overzichtstabel
+                Write(RS, YearCalender.YearDateGrid.RowCount.ToString)
+                For W As Integer = 0 To YearCalender.YearDateGrid.RowCount - 1 Step 1
+                    For V As Integer = 0 To 2 Step 1
+                        StringToWrite = Replace(YearCalender.YearDateGrid.Item(V, W).Value, Chr(34), Chr(129))
                         If StringToWrite = Nothing Then StringToWrite = ""
                         Write(RS, StringToWrite)
-                    Next t
-                Next V
-            Next W
+                    Next V
+                Next W
 
-            'dan de teksten
-            StringToWrite = Replace(Config.LTDescr1.Text, Chr(34), Chr(129))
-            If StringToWrite = Nothing Then StringToWrite = ""
-            Write(RS, StringToWrite)
-            StringToWrite = Replace(Config.LTDescr2.Text, Chr(34), Chr(129))
-            If StringToWrite = Nothing Then StringToWrite = ""
-            Write(RS, StringToWrite)
-            StringToWrite = Replace(Config.LTDescr3.Text, Chr(34), Chr(129))
-            If StringToWrite = Nothing Then StringToWrite = ""
-            Write(RS, StringToWrite)
-            StringToWrite = Replace(Config.LTDescr4.Text, Chr(34), Chr(129))
-            If StringToWrite = Nothing Then StringToWrite = ""
-            Write(RS, StringToWrite)
-            StringToWrite = Replace(Config.LTDescr5.Text, Chr(34), Chr(129))
-            If StringToWrite = Nothing Then StringToWrite = ""
-            Write(RS, StringToWrite)
-            StringToWrite = Replace(Config.LTDescr6.Text, Chr(34), Chr(129))
-            If StringToWrite = Nothing Then StringToWrite = ""
-            Write(RS, StringToWrite)
-            StringToWrite = Replace(Config.LTDescr7.Text, Chr(34), Chr(129))
-            If StringToWrite = Nothing Then StringToWrite = ""
-            Write(RS, StringToWrite)
-            StringToWrite = Replace(Config.LTDescr8.Text, Chr(34), Chr(129))
-            If StringToWrite = Nothing Then StringToWrite = ""
-            Write(RS, StringToWrite)
-
-            'en tenslotte de datums in het jaarkalender overzichtstabel
-            Write(RS, YearCalender.YearDateGrid.RowCount.ToString)
-            For W As Integer = 0 To YearCalender.YearDateGrid.RowCount - 1 Step 1
-                For V As Integer = 0 To 2 Step 1
-                    StringToWrite = Replace(YearCalender.YearDateGrid.Item(V, W).Value, Chr(34), Chr(129))
-                    If StringToWrite = Nothing Then StringToWrite = ""
-                    Write(RS, StringToWrite)
-                Next V
-            Next W
-
-            FileClose(RS)
+            Finally
+                FileClose(RS)
+            End Try
 
             ' Waits 500 ms while still processing window messages before the file is read back.
             tijd = Now()
