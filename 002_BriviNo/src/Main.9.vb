@@ -82,7 +82,9 @@ Partial Public Class Main
 
         Naam = Config.OrganisationName.Text
         'Bereken startpunt X voor gecentreerde tekst
+        Dim oldImage As Image = OrganisatiePic.Image
         OrganisatiePic.Image = bMap
+        If oldImage IsNot Nothing AndAlso oldImage IsNot bMap Then oldImage.Dispose()
         If DemoMode Then
             drawBrush.Color = Color.Blue
             drawBrushG.Color = Color.LightBlue
@@ -96,6 +98,10 @@ Partial Public Class Main
         graphic.DrawString(Naam, font, drawBrushG, textWidth + 2, 13)
         'Draw dan in zwart
         graphic.DrawString(Naam, font, drawBrush, textWidth, 12)
+        graphic.Dispose()
+        font.Dispose()
+        drawBrush.Dispose()
+        drawBrushG.Dispose()
 
         OrganisatiePic.Image = bMap
 
@@ -299,7 +305,7 @@ Partial Public Class Main
                     If My.Computer.Ports.SerialPortNames.Contains("COM" + Trim(Str(I))) Then
                         For Each Obj In ObjSearch.Get()
                             Instruc = Obj("Caption")
-                            If InStr(Instruc, "COM" + Trim(Str(I)), CompareMethod.Text) > 0 Then arrInstruc(I) = "COM" + I.ToString + "    " + Instruc
+                            If Instruc IsNot Nothing AndAlso Regex.IsMatch(Instruc, "COM" & I.ToString & "(?!\d)", RegexOptions.IgnoreCase) Then arrInstruc(I) = "COM" + I.ToString + "    " + Instruc
                         Next
                     End If
                 Next
