@@ -270,7 +270,7 @@ Partial Public Class Config
                 AddressOf client_ReadAsyncCompleted, _
                 Nothing)
         Catch ex1 As Exception
-
+            client.Close()
         End Try
 
     End Sub
@@ -305,7 +305,7 @@ Partial Public Class Config
 
         If e.Connection.State = 0 Then
             lstConnections.Items.Remove(e.Connection.RemoteEndPoint.ToString())
-            AppendStatus(e.Connection.RemoteEndPoint.ToString() + "  Connection off: Connected for " + Format(e.Connection.ConnectTime.Millisecond, "") + " mS" + vbCrLf)
+            AppendStatus(e.Connection.RemoteEndPoint.ToString() + "  Connection off: Connected for " + Format(Now.Subtract(e.Connection.ConnectTime).TotalMilliseconds, "0") + " mS" + vbCrLf)
         Else
             lstConnections.Items.Add(e.Connection.RemoteEndPoint.ToString())
             AppendStatus(e.Connection.RemoteEndPoint.ToString() + "  Connection on: " + Format(Now(), "HH:mm:ss") + vbCrLf)
@@ -560,8 +560,11 @@ Partial Public Class Config
 
             For i = 0 To 3
                 If ClientGrid.Item("CLActive", i).Value = True Then
-                    SendTCPClient(ClientGrid.Item("CLIPAdres", i).Value, Convert.ToUInt32(ClientGrid.Item("CLDataPort", i).Value), LocalStr)
-
+                    Try
+                        SendTCPClient(ClientGrid.Item("CLIPAdres", i).Value, Convert.ToUInt32(ClientGrid.Item("CLDataPort", i).Value), LocalStr)
+                    Catch ex As Exception
+                        AppendStatus("ERROR:" & vbCrLf & ex.Message.ToString.Replace(vbCrLf, " ") & vbCrLf)
+                    End Try
                 End If
             Next
             ' Inputs
@@ -569,7 +572,7 @@ Partial Public Class Config
             SendInputs2()
 
         Catch ex As Exception
-
+            AppendStatus("ERROR:" & vbCrLf & ex.Message.ToString.Replace(vbCrLf, " ") & vbCrLf)
         End Try
 
     End Function
