@@ -132,19 +132,25 @@ Partial Public Class Config
     Public Function SendTCPToAll(ByVal Tempstring As String)
         If SendToAllBusy Then Exit Function
         SendToAllBusy = True
+        Dim AllSent As Boolean = True
         Try
             For I As Integer = 0 To 3
                 ' Only the four grid rows 0 to 3 are used. A client gets the message only if it is
                 ' ticked active and its ClientActiveTimer is above zero. An exception on one
-                ' client skips all the clients after it.
-                If ClientGrid.Item("CLActive", I).Value = True And Variables.ClientActiveTimer(I) > 0 Then
-                    SendTCPClient(ClientGrid.Item("CLIPAdres", I).Value, Convert.ToUInt32(ClientGrid.Item("CLDataPort", I).Value), Tempstring)
-                End If
+                ' client does not stop the clients after it.
+                Try
+                    If ClientGrid.Item("CLActive", I).Value = True And Variables.ClientActiveTimer(I) > 0 Then
+                        If Not SendTCPClient(ClientGrid.Item("CLIPAdres", I).Value, Convert.ToUInt32(ClientGrid.Item("CLDataPort", I).Value), Tempstring) Then AllSent = False
+                    End If
+                Catch ex As Exception
+                    AllSent = False
+                End Try
             Next
         Catch ex As Exception
 
         End Try
         SendToAllBusy = False
+        Return AllSent
     End Function
     ''' <summary>
     ''' Same client filter as SendTCPToAll, but with no busy guard, and it sends through
@@ -153,9 +159,12 @@ Partial Public Class Config
     Public Function SendTCPToAll2(ByVal Tempstring As String)
         Try
             For I As Integer = 0 To 3
-                If ClientGrid.Item("CLActive", I).Value = True And Variables.ClientActiveTimer(I) > 0 Then
-                    SendTCPClient2(ClientGrid.Item("CLIPAdres", I).Value, Convert.ToUInt32(ClientGrid.Item("CLDataPort", I).Value), Tempstring)
-                End If
+                Try
+                    If ClientGrid.Item("CLActive", I).Value = True And Variables.ClientActiveTimer(I) > 0 Then
+                        SendTCPClient2(ClientGrid.Item("CLIPAdres", I).Value, Convert.ToUInt32(ClientGrid.Item("CLDataPort", I).Value), Tempstring)
+                    End If
+                Catch ex As Exception
+                End Try
             Next
         Catch ex As Exception
 
@@ -168,7 +177,10 @@ Partial Public Class Config
                 ' Skips the client whose IP and port match the caller. The others need only the
                 ' active tick, not a running ClientActiveTimer.
                 If ClientGrid.Item("CLIPAdres", I).Value = ip And ClientGrid.Item("CLDataPort", I).Value = port Then Continue For
-                If ClientGrid.Item("CLActive", I).Value = True Then SendTCPClient(ClientGrid.Item("CLIPAdres", I).Value, Convert.ToUInt32(ClientGrid.Item("CLDataPort", I).Value), Tempstring)
+                Try
+                    If ClientGrid.Item("CLActive", I).Value = True Then SendTCPClient(ClientGrid.Item("CLIPAdres", I).Value, Convert.ToUInt32(ClientGrid.Item("CLDataPort", I).Value), Tempstring)
+                Catch ex As Exception
+                End Try
             Next
         Catch ex As Exception
 
