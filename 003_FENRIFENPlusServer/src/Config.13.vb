@@ -373,16 +373,16 @@ Partial Public Class Config
     ''' counter must have become nonzero again.
     ''' </summary>
     Private Sub WatchdogBackgroundWorker_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs) Handles WatchdogBackgroundWorker.DoWork
-        Try
-            Do
+        Do
+            Try
                 ' Counter 1 still zero triggers a self-test to the configured address and port,
                 ' followed by a 2 s grace period.
                 If WatchdogCounter1 = 0 Then
                     WatchdogBlock = True
                     ' New lines are prepended, so the newest entry is at the top.
-                    If StartSelftestPeriod = False Then DataRecieveTxt.Text = Format(Now, "dd-MM-yy  HH:mm:ss") & vbTab & "Communicatie test periode gestart" & vbCrLf & DataRecieveTxt.Text
-                    ' A non-numeric port makes Convert.ToInt32 throw. The outer Catch then ends
-                    ' the loop, and the watchdog stops for the rest of the run.
+                    If StartSelftestPeriod = False Then Me.BeginInvoke(New System.Windows.Forms.MethodInvoker(Sub() DataRecieveTxt.Text = Format(Now, "dd-MM-yy  HH:mm:ss") & vbTab & "Communicatie test periode gestart" & vbCrLf & DataRecieveTxt.Text))
+                    ' A non-numeric port makes Convert.ToInt32 throw. The Catch then ends this
+                    ' pass, and the loop goes on.
                     SendSelfTest(MyIPCombo.Text, Convert.ToInt32(DataServerPort.Text))
                     Dim dt1 As DateTime = Now()
                     Dim dt2 As DateTime = dt1.AddMilliseconds(2000)
@@ -426,13 +426,11 @@ Partial Public Class Config
                 Else
                     WatchdogCounter3 = 0
                 End If
-                ' One check cycle takes 15 s plus up to 2 s per counter found at zero.
-                System.Threading.Thread.Sleep(15000)
-            Loop
-
-        Catch oEX As Exception
-
-        End Try
+            Catch oEX As Exception
+            End Try
+            ' One check cycle takes 15 s plus up to 2 s per counter found at zero.
+            System.Threading.Thread.Sleep(15000)
+        Loop
 
     End Sub
 
