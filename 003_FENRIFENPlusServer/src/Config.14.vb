@@ -158,27 +158,27 @@ Partial Public Class Config
         ' While demo mode, a calamity run or any alarm is active, pending lesson times are cleared
         ' rather than held, so they never play late.
         If Variables.DemoMode = True Then
-            Array.Clear(Variables.LTPlayList, 0, 8)
+            Array.Clear(Variables.LTPlayList, 0, 9)
             Exit Sub
         End If
 
         If CalamiteitenBackgroundWorker.IsBusy Then
-            Array.Clear(Variables.LTPlayList, 0, 8)
+            Array.Clear(Variables.LTPlayList, 0, 9)
             Exit Sub
         End If
 
         If Variables.AlarmOn = True Then
-            Array.Clear(Variables.LTPlayList, 0, 8)
+            Array.Clear(Variables.LTPlayList, 0, 9)
             Exit Sub
         End If
 
         If Variables.BHVAlarmOn = True Then
-            Array.Clear(Variables.LTPlayList, 0, 8)
+            Array.Clear(Variables.LTPlayList, 0, 9)
             Exit Sub
         End If
 
         If Variables.StilAlarmOn = True Then
-            Array.Clear(Variables.LTPlayList, 0, 8)
+            Array.Clear(Variables.LTPlayList, 0, 9)
             Exit Sub
         End If
 
