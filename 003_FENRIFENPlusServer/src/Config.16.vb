@@ -113,6 +113,7 @@ Partial Public Class Config
         ' During startup VisibleRows keeps its previous contents, because it is not cleared.
         If StartupFlag = True Then Exit Sub
         VisibleRows.Clear()
+        VisibleRowIndex.Clear()
         Dim RowCount As Integer
         RowCount = 0
         ' RowCount works like a bit mask: 1 means only interface 1 is active, 2 means only
@@ -222,13 +223,13 @@ Partial Public Class Config
 
     Public Function CountSoundCards() As Integer
         ' counts the sound cards in the pc
-        Dim MySoundCards As ManagementObjectSearcher = New ManagementObjectSearcher("SELECT * FROM Win32_SoundDevice")
-        Dim MyCollection As ManagementObjectCollection
-
-        MyCollection = MySoundCards.Get()
-        ' This is the WMI device count, which can differ from the mixer count used to fill
-        ' SoundCardsCombo.
-        Return MyCollection.Count
+        Using MySoundCards As ManagementObjectSearcher = New ManagementObjectSearcher("SELECT * FROM Win32_SoundDevice")
+            Using MyCollection As ManagementObjectCollection = MySoundCards.Get()
+                ' This is the WMI device count, which can differ from the mixer count used to fill
+                ' SoundCardsCombo.
+                Return MyCollection.Count
+            End Using
+        End Using
 
     End Function
 
