@@ -147,7 +147,10 @@ Partial Public Class Config
         If Not Char.IsControl(e.KeyChar) Then
             ' Measures the text before the new character is added, so the last accepted
             ' character can push it just past 120 pixels.
-            Dim sizes As Size = TextRenderer.MeasureText(sender.Text, New Font("Microsoft Sans Serif", 11, System.Drawing.FontStyle.Bold))
+            Dim sizes As Size
+            Using measureFont As New Font("Microsoft Sans Serif", 11, System.Drawing.FontStyle.Bold)
+                sizes = TextRenderer.MeasureText(sender.Text, measureFont)
+            End Using
 
 
             If (sizes.Width > 120) And e.KeyChar <> Chr(Keys.Back) Then
@@ -412,7 +415,7 @@ Partial Public Class Config
     End Sub
     Private Sub Int2InputsGrid_CellValueChanged(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Int2InputsGrid.CellValueChanged
         If StartupFlag = True Then Exit Sub
-        If Int2InputsGrid.Columns(e.ColumnIndex).Name = "Int1ContactType" Then
+        If Int2InputsGrid.Columns(e.ColumnIndex).Name = "Int2ContactType" Then
             SendGetInputs2()
         End If
         If Int2InputsGrid.Columns(e.ColumnIndex).Name = "Int2InputActive" Then
