@@ -123,7 +123,8 @@ Partial Public Class Config
         Do
             Try
 
-                Label37.Text = CStr(SerialPort1.BytesToRead)
+                Dim Waiting As String = CStr(SerialPort1.BytesToRead)
+                Label37.BeginInvoke(New System.Windows.Forms.MethodInvoker(Sub() Label37.Text = Waiting))
 
                 If SerialPort1.BytesToRead > 0 Then
 
@@ -180,11 +181,14 @@ Partial Public Class Config
 
                 End If
 
-                ' Runs on every pass, including empty reads and buffers without both markers. Only
-                ' the saved tail survives, and any other data is dropped.
-                ResultBuffer = OutputBuffer
+                ' Runs on every pass, except while the buffer starts a frame whose end marker has
+                ' not arrived yet. Only the saved tail survives, and any other data is dropped.
+                If Strings.Left(ResultBuffer, 1) <> "I" Or InStr(ResultBuffer, "O") <> 0 Then
+                    ResultBuffer = OutputBuffer
+                End If
 
-                Label33.Text = ResultBuffer
+                Dim Shown As String = ResultBuffer
+                Label33.BeginInvoke(New System.Windows.Forms.MethodInvoker(Sub() Label33.Text = Shown))
 
                 OutputBuffer = ""
 
@@ -247,9 +251,9 @@ NextPoll1:
 
                             For z As Integer = 0 To ss.Length - 2
 
-                                ' This tests the whole buffer, not ss(z). A buffer starting
-                                ' "I0204" skips every frame in this read.
-                                If Strings.Left(ResultBuffer, 5) <> "I0204" Then
+                                ' This tests each frame, so only a frame starting "I0204" is
+                                ' skipped.
+                                If Strings.Left(ss(z), 5) <> "I0204" Then
                                     Ser2Queue.Enqueue(ss(z) + "O")
 
                                     ' A frame with a bad checksum is still queued, and the inputs
@@ -272,7 +276,9 @@ NextPoll1:
                 Else
 
                 End If
-                ResultBuffer = OutputBuffer
+                If Strings.Left(ResultBuffer, 1) <> "I" Or InStr(ResultBuffer, "O") <> 0 Then
+                    ResultBuffer = OutputBuffer
+                End If
                 OutputBuffer = ""
 
             Catch ex As Exception
