@@ -269,6 +269,7 @@ Partial Public Class Config
                         End If
 
                     Catch ex As Exception
+                        DataRecieveTxt.Text = Format(Now, "dd-MM-yy  HH:mm:ss") + Chr(9) + "Fout bij verwerken ABData2.Dat: " + ex.Message + vbNewLine + DataRecieveTxt.Text
                     End Try
                 Else
                 End If
@@ -820,6 +821,7 @@ Partial Public Class Config
                         End If
 
                     Catch ex As Exception
+                        DataRecieveTxt.Text = Format(Now, "dd-MM-yy  HH:mm:ss") + Chr(9) + "Fout bij verwerken Lestijden.Dat: " + ex.Message + vbNewLine + DataRecieveTxt.Text
                     End Try
 
                 Else
@@ -896,7 +898,7 @@ Partial Public Class Config
             End If
 
         Catch ex As Exception
-
+            DataRecieveTxt.Text = Format(Now, "dd-MM-yy  HH:mm:ss") + Chr(9) + "Fout bij verwerken netwerkbericht: " + ex.Message + vbNewLine + DataRecieveTxt.Text
         End Try
             Exit While
         End While
