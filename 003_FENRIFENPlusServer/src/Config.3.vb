@@ -93,7 +93,7 @@ Partial Public Class Config
         Else
             Int = 2
             ' Renumbered per interface, for example input 11 becomes input 3 of interface 2, which
-            ' is grid row 2. The reset branch also uses this renumbered value.
+            ' is grid row 2. The relay routines still get the original input number.
             Input = Input - 8
         End If
 
@@ -141,7 +141,7 @@ Partial Public Class Config
             End If
 
 
-            Str = SetRelaysInputRS232_1(Input, True) + "HAGO" + SetRelaysInputRS232_2(Input, True)
+            Str = SetRelaysInputRS232_1(If(Int = 1, Input, Input + 8), True) + "HAGO" + SetRelaysInputRS232_2(If(Int = 1, Input, Input + 8), True)
 
             OutArray = Split(Str, "HAGO", , CompareMethod.Binary)
 
@@ -234,7 +234,7 @@ Partial Public Class Config
 
             ' Ending the alarm sends the relay reset first and clears the busy message, then waits
             ' 1.5 s before switching both interfaces off.
-            Str = ResetRelaysInputRS232_1(Input) & "HAGO" & ResetRelaysInputRS232_2(Input)
+            Str = ResetRelaysInputRS232_1(If(Int = 1, Input, Input + 8)) & "HAGO" & ResetRelaysInputRS232_2(If(Int = 1, Input, Input + 8))
 
             OutArray = Split(Str, "HAGO", , CompareMethod.Binary)
 
