@@ -266,6 +266,8 @@ Partial Public Class Config
             End If
             Call ShowABRows()
         Catch E
+            DataRecieveTxt.Text = Format(Now, "dd-MM-yy  HH:mm:ss") + Chr(9) + "ABData2.Dat: " + E.Message + vbNewLine + DataRecieveTxt.Text
+            FileClose(F)
         End Try
     End Sub
 
@@ -295,6 +297,8 @@ Partial Public Class Config
             ' ---------- Close the file.
             FileClose(F)
         Catch E
+            DataRecieveTxt.Text = Format(Now, "dd-MM-yy  HH:mm:ss") + Chr(9) + "ABData2.Dat: " + E.Message + vbNewLine + DataRecieveTxt.Text
+            FileClose(F)
         End Try
     End Sub
 
@@ -311,20 +315,25 @@ Partial Public Class Config
         ' ---------- Open the file.
         If My.Computer.FileSystem.FileExists(DataDir + "GrpData.Dat") = True Then
             FileOpen(F, DataDir + "GrpData.Dat", OpenMode.Input)
-            ' ---------- Get the data.
-            Input(F, c)
-            GrpDescrpGrid.RowCount = Val(c)
-            ' The saved row count also sets MaxGrp (not the room limit MaxAB).
-            MaxGrp.Text = c
-            For A = 0 To GrpDescrpGrid.RowCount - 1
-                For B = 0 To GrpDescrpGrid.Columns.Count - 1
-                    Input(F, c)
-                    c = Replace(c, Chr(129), Chr(34))
-                    GrpDescrpGrid.Item(B, A).Value = c
+            Try
+                ' ---------- Get the data.
+                Input(F, c)
+                GrpDescrpGrid.RowCount = Val(c)
+                ' The saved row count also sets MaxGrp (not the room limit MaxAB).
+                MaxGrp.Text = c
+                For A = 0 To GrpDescrpGrid.RowCount - 1
+                    For B = 0 To GrpDescrpGrid.Columns.Count - 1
+                        Input(F, c)
+                        c = Replace(c, Chr(129), Chr(34))
+                        GrpDescrpGrid.Item(B, A).Value = c
+                    Next
                 Next
-            Next
-            ' ---------- Close the file.
-            FileClose(F)
+                ' ---------- Close the file.
+                FileClose(F)
+            Catch EX As Exception
+                DataRecieveTxt.Text = Format(Now, "dd-MM-yy  HH:mm:ss") + Chr(9) + "GrpData.Dat: " + EX.Message + vbNewLine + DataRecieveTxt.Text
+                FileClose(F)
+            End Try
         End If
     End Sub
 End Class
