@@ -85,7 +85,7 @@ Partial Public Class Config
                         End If
                         ' Only the first six characters of the chosen entry, trimmed, become the
                         ' port name. Row 0 drives SerialPort1 and row 1 SerialPort2. Any failure
-                        ' in this block is swallowed and leaves this port unopened without
+                        ' in this block is logged and leaves this port unopened without
                         ' stopping the second port.
                         SerialPort1.PortName = Trim(Strings.Left(RS232Grid.Item("RSPort", 0).Value, 6))
                         If RS232Grid.Item("RS232Active", 0).Value = True Then
@@ -97,7 +97,7 @@ Partial Public Class Config
                             End If
                         End If
                     Catch ex As Exception
-
+                        If RS232Grid.Item("RS232Active", 0).Value = True Then DataRecieveTxt.Text = Format(Now, "dd-MM-yy  HH:mm:ss") + Chr(9) + SerialPort1.PortName + ": " + ex.Message + vbNewLine + DataRecieveTxt.Text
                     End Try
                     Try
                         If SerialPort2.IsOpen = True Then
@@ -111,7 +111,7 @@ Partial Public Class Config
                             End If
                         End If
                     Catch ex As Exception
-
+                        If RS232Grid.Item("RS232Active", 1).Value = True Then DataRecieveTxt.Text = Format(Now, "dd-MM-yy  HH:mm:ss") + Chr(9) + SerialPort2.PortName + ": " + ex.Message + vbNewLine + DataRecieveTxt.Text
                     End Try
                 End If
 
@@ -279,8 +279,9 @@ Partial Public Class Config
                 FileClose(filenumber)
             Catch ex As Exception
                 ' Any error closes the file and leaves the controls not yet reached with their
-                ' earlier values. Nothing is reported.
+                ' earlier values. The error is logged.
                 FileClose(filenumber)
+                DataRecieveTxt.Text = Format(Now, "dd-MM-yy  HH:mm:ss") + Chr(9) + "Config.Dat: " + ex.Message + vbNewLine + DataRecieveTxt.Text
 
             End Try
 
@@ -383,7 +384,7 @@ Partial Public Class Config
                 LoadArrayToLTGrid()
             End If
         Catch ex As Exception
-
+            DataRecieveTxt.Text = Format(Now, "dd-MM-yy  HH:mm:ss") + Chr(9) + "Lestijden.Dat: " + ex.Message + vbNewLine + DataRecieveTxt.Text
         End Try
     End Sub
 
