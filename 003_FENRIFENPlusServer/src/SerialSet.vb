@@ -862,10 +862,11 @@ Public Class SerialSet
         If Config.SerialPort1.IsOpen = False Then
             Exit Sub
         End If
-        ' Only the bit bytes are cleared here. The Relais1 to RelaisVTR flags keep their values,
-        ' so their getters can report relays as on after this frame has switched them off.
+        ' The bit bytes and the Relais1 to RelaisVTR flags are cleared together,
+        ' so their getters match the relays this frame switches off.
         RelaisBits1 = &H0
         RelaisBits2 = &H0
+        Relais1 = False : Relais2 = False : Relais3 = False : Relais4 = False : Relais5 = False : Relais6 = False : Relais7 = False : Relais8 = False : RelaisVTR = False
         ' The timer is stopped around the write and restarted only after Write returns.
         Config.SerialTimer.Enabled = False
         ' This is the fixed frame RS232RelaySend would build with both relay bytes at zero. The
@@ -882,6 +883,7 @@ Public Class SerialSet
         End If
         RelaisBits1_2 = &H0
         RelaisBits2_2 = &H0
+        Relais1_2 = False : Relais2_2 = False : Relais3_2 = False : Relais4_2 = False : Relais5_2 = False : Relais6_2 = False : Relais7_2 = False : Relais8_2 = False : RelaisVTR_2 = False
         Config.SerialTimer2.Enabled = False
         ComBuffer = "I05030A0000000CO"
         Config.SerialPort2.Write(ComBuffer)
