@@ -420,7 +420,10 @@ Partial Public Class Config
         ' Serif. The width is measured before the new character, so the last accepted one can pass
         ' the limit. Control keys such as Backspace always pass.
         If Not Char.IsControl(e.KeyChar) Then
-            Dim s As Size = TextRenderer.MeasureText(sender.Text, New Font("Microsoft Sans Serif", 11, FontStyle.Bold))
+            Dim s As Size
+            Using measureFont As New Font("Microsoft Sans Serif", 11, FontStyle.Bold)
+                s = TextRenderer.MeasureText(sender.Text, measureFont)
+            End Using
 
             If s.Width > 120 And e.KeyChar <> ChrW(Keys.Back) Then
                 e.Handled = True

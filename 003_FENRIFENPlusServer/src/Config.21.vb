@@ -164,7 +164,10 @@ Partial Public Class Config
     ''' </summary>
     Private Sub TextBox_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
         If Not Char.IsControl(e.KeyChar) Then
-            Dim MySize As Size = TextRenderer.MeasureText(sender.text, New Font("Microsoft Sans Serif", 8.25!))
+            Dim MySize As Size
+            Using measureFont As New Font("Microsoft Sans Serif", 8.25!)
+                MySize = TextRenderer.MeasureText(sender.text, measureFont)
+            End Using
             If MySize.Width > 200 And e.KeyChar <> ChrW(Keys.Back) Then
                 e.Handled = True
             End If
@@ -216,7 +219,10 @@ Partial Public Class Config
     ''' </summary>
     Private Sub TextBox_KeyPress2(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         If Not Char.IsControl(e.KeyChar) Then
-            Dim s As Size = TextRenderer.MeasureText(sender.text, New Font("Arial Narrow", 9.0!))
+            Dim s As Size
+            Using measureFont As New Font("Arial Narrow", 9.0!)
+                s = TextRenderer.MeasureText(sender.text, measureFont)
+            End Using
             If s.Width > 45 And e.KeyChar <> ChrW(Keys.Back) Then
                 e.Handled = True
             End If
