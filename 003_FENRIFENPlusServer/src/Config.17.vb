@@ -421,12 +421,12 @@ Partial Public Class Config
         If Int2InputsGrid.Columns(e.ColumnIndex).Name = "Int2InputActive" Then
             If Int2InputsGrid.Item("Int2InputActive", e.RowIndex).Value = False Then
 
-                If Int2InputsGrid.Item("Int2InputFunction", e.RowIndex).Value = "Muziek" Then SetMuziek(False, e.RowIndex + 1)
-                If Int2InputsGrid.Item("Int2InputFunction", e.RowIndex).Value = "Ontruiming" Then SetOntruiming(False, e.RowIndex + 1)
-                If Int2InputsGrid.Item("Int2InputFunction", e.RowIndex).Value = "Stil alarm" Then SetStilAlarm(False, e.RowIndex + 1)
-                If Int2InputsGrid.Item("Int2InputFunction", e.RowIndex).Value = "BHV 1" Then SetBHV(False, e.RowIndex + 1)
-                If Int2InputsGrid.Item("Int2InputFunction", e.RowIndex).Value = "BHV 2" Then SetBHV(False, e.RowIndex + 1)
-                If Int2InputsGrid.Item("Int2InputFunction", e.RowIndex).Value = "BHV 3" Then SetBHV(False, e.RowIndex + 1)
+                If Int2InputsGrid.Item("Int2InputFunction", e.RowIndex).Value = "Muziek" Then SetMuziek(False, e.RowIndex + 9)
+                If Int2InputsGrid.Item("Int2InputFunction", e.RowIndex).Value = "Ontruiming" Then SetOntruiming(False, e.RowIndex + 9)
+                If Int2InputsGrid.Item("Int2InputFunction", e.RowIndex).Value = "Stil alarm" Then SetStilAlarm(False, e.RowIndex + 9)
+                If Int2InputsGrid.Item("Int2InputFunction", e.RowIndex).Value = "BHV 1" Then SetBHV(False, e.RowIndex + 9)
+                If Int2InputsGrid.Item("Int2InputFunction", e.RowIndex).Value = "BHV 2" Then SetBHV(False, e.RowIndex + 9)
+                If Int2InputsGrid.Item("Int2InputFunction", e.RowIndex).Value = "BHV 3" Then SetBHV(False, e.RowIndex + 9)
 
             End If
 
