@@ -44,11 +44,11 @@ Public Module Client
 
     ' A 0.1 s silent wav for the start to convert, and Lame.exe (Debian's lame) in the working
     ' folder, where the start finds it, as the README's start command links it beside the program.
+    ' A sound of that name converted at an earlier start is still there.
     Private Sub AddCustomSound()
-        For Each old In {".mp3", ".wavorg"}
-            IO.File.Delete(IO.Path.ChangeExtension(CustomSound, old))
-        Next
+        IO.File.Delete(IO.Path.ChangeExtension(CustomSound, ".mp3"))
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(CustomSound))
+        IO.File.WriteAllText(IO.Path.ChangeExtension(CustomSound, ".wavorg"), "earlier")
         Using w As New IO.BinaryWriter(IO.File.Create(CustomSound))
             w.Write(Text.Encoding.ASCII.GetBytes("RIFF")) : w.Write(36 + 1600) : w.Write(Text.Encoding.ASCII.GetBytes("WAVEfmt "))
             w.Write(16) : w.Write(CShort(1)) : w.Write(CShort(1)) : w.Write(8000) : w.Write(16000) : w.Write(CShort(2)) : w.Write(CShort(16))

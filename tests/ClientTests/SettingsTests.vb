@@ -509,7 +509,8 @@ Public Class SettingsTests
     <Fact>
     Public Sub B24_CustomWavConvertedToMp3AtStart()
         Client.Main()
-        Assert.True(IO.File.Exists(IO.Path.ChangeExtension(Client.CustomSound, ".wavorg")))
+        ' The start replaced the earlier sound's wavorg (it threw, and the program was gone).
+        Assert.Equal(44L + 1600, New IO.FileInfo(IO.Path.ChangeExtension(Client.CustomSound, ".wavorg")).Length)
         Assert.True(WaitFor(Function() IO.File.Exists(IO.Path.ChangeExtension(Client.CustomSound, ".mp3"))))
     End Sub
 

@@ -184,6 +184,32 @@ Public Class AnnouncementTests
     End Sub
 
     <Fact>
+    Public Sub S7_EvacuationFromInput11SwitchesTheRoomsOfInput11()
+        Dim f = Server.Form()
+        Dim row = OnUi(Function()
+                           ' A room on interface 1, card 0, relay 9, that follows input 11 (input 3 of
+                           ' interface 2).
+                           Dim r = f.LokalenGrid.RowCount - 1
+                           f.LokalenGrid.Item("NrCol", r).Value = "1_00_9"
+                           f.LokalenGrid.Item("LokActive", r).Value = True
+                           f.LokalenGrid.Item("Input11", r).Value = True
+                           f.ShowABRows()
+                           Return r
+                       End Function)
+        Try
+            OnUi(Sub() f.SetOntruiming(True, 11))
+            Assert.NotNull(Int1.WaitFor("I0600030A0000010EO", 5000))
+        Finally
+            OnUi(Sub()
+                     f.SetOntruiming(False, 11)
+                     f.LokalenGrid.Item("Input11", row).Value = False
+                     f.LokalenGrid.Item("NrCol", row).Value = ""
+                     f.ShowABRows()
+                 End Sub)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub S8_BhvAlarmOnWithItsToneAndOff()
         Dim f = Server.Form()
         OnUi(Sub()

@@ -139,6 +139,42 @@ Public Class ScheduleTests
     End Sub
 
     <Fact>
+    Public Sub S11_BellsQueuedInDemoModeAreDroppedInEveryZone()
+        Dim f = Server.Form()
+        ' Zones 1 and 8 queued while the server runs without a licence.
+        LTPlayList(1) = "Toon 1" : LTPlayList(8) = "Toon 1"
+        CallMember(f, "LestijdenBackgroundWorker_DoWork", Nothing, New ComponentModel.DoWorkEventArgs(Nothing))
+        Assert.Null(LTPlayList(1))
+        Assert.Null(LTPlayList(8))
+    End Sub
+
+    <Fact>
+    Public Sub S11_AClientWithAMistypedPortDoesNotStopTheClientsAfterIt()
+        Dim f = Wired()
+        Dim was = OnUi(Function() {f.ClientGrid.Item("CLActive", 0).Value, f.ClientGrid.Item("CLDataPort", 0).Value, ClientActiveTimer(0)})
+        OnUi(Sub()
+                 f.ClientGrid.Item("CLActive", 0).Value = True
+                 f.ClientGrid.Item("CLDataPort", 0).Value = "43O00"
+                 ClientActiveTimer(0) = 100000
+             End Sub)
+        Try
+            ' A broadcast asked for while another runs is dropped.
+            Assert.True(WaitFor(Function() OnUi(Function()
+                                                    If SendToAllBusy Then Return False
+                                                    f.SendLT("1")
+                                                    Return True
+                                                End Function)))
+            Assert.NotNull(ClientPeer.WaitFor("LTList", 5000))
+        Finally
+            OnUi(Sub()
+                     f.ClientGrid.Item("CLActive", 0).Value = was(0)
+                     f.ClientGrid.Item("CLDataPort", 0).Value = was(1)
+                     ClientActiveTimer(0) = CInt(was(2))
+                 End Sub)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub S15_ChosenToneGivesItsDescriptionAndItsNumberInTheBell()
         Dim f = Wired()
         OnUi(Sub()

@@ -20,7 +20,8 @@ Public Class StartedWithFiles
                                           BriviNo.Variables.WatchdogCounter2 = 1
                                           BriviNo.Variables.WatchdogCounter3 = 1
                                           f.Show()
-                                          rows = Enumerable.Range(0, f.LokalenGrid.RowCount).Select(Function(r) {f.LokalenGrid.Item("NrCol", r).Value, f.LokalenGrid.Item("DescriptionCol", r).Value, f.LokalenGrid.Item("LokActive", r).Value}).ToArray()
+                                          ' A start that threw before its end left its timers off.
+                                          If f.ReceiveTimer.Enabled Then rows = Enumerable.Range(0, f.LokalenGrid.RowCount).Select(Function(r) {f.LokalenGrid.Item("NrCol", r).Value, f.LokalenGrid.Item("DescriptionCol", r).Value, f.LokalenGrid.Item("LokActive", r).Value}).ToArray()
                                       End Sub)
         t.SetApartmentState(Threading.ApartmentState.STA)
         t.Start()
@@ -28,7 +29,7 @@ Public Class StartedWithFiles
         Return rows
     End Function
 
-    ''' <summary>Six rooms over both interfaces, all Actief, row 1_00_9 named Aula.</summary>
+    ''' <summary>Six rooms over both interfaces, all Actief, row 1_00_9 named Aula; a groups file cut short.</summary>
     Public Shared ReadOnly Loaded As New Lazy(Of Object()())(
         Function()
             Dim columns = OnUi(Function() Server.Form().LokalenGrid.ColumnCount)
@@ -45,6 +46,7 @@ Public Class StartedWithFiles
                 text &= vbCrLf & String.Join(",", cells.Select(Function(c) """" & c & """"))
             Next
             IO.File.WriteAllText(IO.Path.Combine(dir, "ABData2.Dat"), text)
+            IO.File.WriteAllText(IO.Path.Combine(dir, "GrpData.Dat"), "15" & vbCrLf & """Groep 1""")
             Dim domain = AppDomain.CreateDomain("server with files", Nothing, New AppDomainSetup With {.ApplicationBase = dir})
             Dim started = CType(domain.CreateInstanceAndUnwrap(GetType(StartedWithFiles).Assembly.FullName, GetType(StartedWithFiles).FullName), StartedWithFiles)
             Dim rooms = started.Rooms(46000 + CInt(Val(Environment.GetEnvironmentVariable("TEST_PORT_OFFSET"))))
@@ -74,6 +76,12 @@ Public Class StartTests
         Dim rooms = StartedWithFiles.Loaded.Value
         Assert.Equal({"1_00_1", "1_00_2", "1_00_9", "2_00_1", "2_00_2", "2_00_9"}, rooms.Select(Function(r) CStr(r(0))))
         Assert.Equal("Aula", rooms(2)(1))
+    End Sub
+
+    <Fact>
+    Public Sub StartGoesOnPastAGroupsFileCutShort()
+        ' The start threw out of its Load (the program was gone) before it read the rooms.
+        Assert.NotNull(StartedWithFiles.Loaded.Value)
     End Sub
 
     <Fact>
