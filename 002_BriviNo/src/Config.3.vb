@@ -41,19 +41,19 @@ Loop1:
 
                 S = ReceiveQueue.Dequeue
 
-                Dim grie As String
-                Dim pul As String
-                Dim knip As String
+                Dim MSL As String
+                Dim MSH As String
+                Dim SH As String
 
-                grie = Mid$(S, 12, 2)
-                pul = Mid$(S, 14, 2)
-                knip = Mid$(S, 16, 2)
-                Dim Can As String = Mid$(S, 18, 2)
+                MSL = Mid$(S, 12, 2)
+                MSH = Mid$(S, 14, 2)
+                SH = Mid$(S, 16, 2)
+                Dim SL As String = Mid$(S, 18, 2)
                 ' The four two-digit hex fields are joined in reverse order, so the field at
                 ' position 18 becomes the most significant byte. For example, characters 12 to 19
                 ' "01020304" give "04030201", which is &H04030201. A top byte of 80 or higher
                 ' parses as a negative number.
-                Dim CanBin As Integer = Convert.ToInt32(Can & knip & pul & grie, 16)
+                Dim CanBin As Integer = Convert.ToInt32(SL & SH & MSH & MSL, 16)
 
                 Dim CanBin2 As String = Main.IntToBin(CanBin)
                 ' The result is padded to 32 characters. Taking the leftmost 30 and then the
