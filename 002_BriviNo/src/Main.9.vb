@@ -10,28 +10,25 @@ Partial Public Class Main
         Dim MSBData As String = Nothing
         Dim AdresVal As Integer = 0
         Dim Result As String
-        Dim Response As String
-        Dim Bldwn As String
+        Dim LSBData As String
 
         'Bouw het 7 byte stuurbericht voor het zetten van een adres naar 8 relais per relaismodule
-        Response = Nothing : Bldwn = Nothing : AdresHex = Nothing                                        'Maak alle variabelen leeg
+        LSBData = Nothing : AdresHex = Nothing                                        'Maak alle variabelen leeg
         AdresHex = Hex$(Adres)                                                          'Haal HEX waarde uit adresnummer
         AdresHex = AdresHex.PadLeft(2, "0")                                             'Voeg eventueel eencijferig HEX suplus Nul toe
         ' Only one bit above the low byte is carried, so 256 and 511 both send 01 here.
         If Databyte > 255 Then MSBData = "01" Else MSBData = "00"
-        Bldwn = Hex$(Databyte And 255)
-        Bldwn = Bldwn.PadLeft(2, "0")                                                   'Maak de DataStuurwaarde van het LSB gedeelte
-        Response = ""
+        LSBData = Hex$(Databyte And 255)
+        LSBData = LSBData.PadLeft(2, "0")                                                   'Maak de DataStuurwaarde van het LSB gedeelte
         AdresVal = 0
         ' Frame layout: "I", length 06, two-digit hex address, 030A00, low data byte, then 01 when
         ' Databyte exceeds 255, else 00. Adres must stay within 0..255 to keep the address at two
         ' digits.
-        Result = "I06" + AdresHex + "030A00" + Bldwn + MSBData                          'Maak de volledige Adresopdracht voor de schakelmodule op adres...
+        Result = "I06" + AdresHex + "030A00" + LSBData + MSBData                          'Maak de volledige Adresopdracht voor de schakelmodule op adres...
         ' The checksum is the XOR of every hex pair after the leading "I", starting at character
         ' 2. Example: Adres 5 and Databyte 3 give I0605030A000300; 06 xor 05 xor 03 xor 0A xor 00
         ' xor 03 xor 00 = 09, so the result is I0605030A00030009O.
         For a1 = 2 To Result.Length - 1 Step 2
-            Response = Mid(Result, a1, 2)
             AdresVal = AdresVal Xor Val("&H" + Mid(Result, a1, 2))
         Next
         Result = Result + Hex$(AdresVal).PadLeft(2, "0") + "O"
@@ -43,24 +40,21 @@ Partial Public Class Main
         Dim AdresHex As String
         Dim AdresVal As Integer = 0
         Dim Result As String
-        Dim Response As String
-        Dim Bldwn As String
+        Dim LSBData As String
 
-        Response = Nothing : Bldwn = Nothing : AdresHex = Nothing
+        LSBData = Nothing : AdresHex = Nothing
         AdresHex = Hex$(Adres)
         AdresHex = AdresHex.PadLeft(2, "0")
-        Bldwn = Hex$(DataByte And 255)
-        Bldwn = Bldwn.PadLeft(2, "0")
-        Response = ""
+        LSBData = Hex$(DataByte And 255)
+        LSBData = LSBData.PadLeft(2, "0")
         AdresVal = 0
         ' Same frame rules as SetRelais, but with length 05, command 030B00 and no high byte. The
         ' string DataByte is turned into a number by And 255. The whole frame is returned, with
         ' checksum and "O", not only the checksum.
-        Result = "I05" + AdresHex + "030B00" + Bldwn
+        Result = "I05" + AdresHex + "030B00" + LSBData
         ' The pairs run from character 2 to the end of the data byte, so the "I" never enters the
         ' checksum.
         For a1 = 2 To Result.Length - 1 Step +2
-            Response = Mid(Result, a1, 2)
             AdresVal = AdresVal Xor Val("&H" + Mid(Result, a1, 2))
         Next
         Result = Result + Hex$(AdresVal).PadLeft(2, "0") + "O"
