@@ -438,13 +438,13 @@ Partial Public Class Config
     ''' </summary>
     Function SetRelaisOn(ByVal Adres As Integer, ByVal Databyte As Integer) As String
 
-        Dim Command, Com As String
+        Dim Command As String
 
         Dim Checksum As Integer = 0
-        Dim HextDatabyte As String = Hex(Adres)
+        Dim AdresHex As String = Hex(Adres)
         Dim index As Integer
 
-        HextDatabyte = HextDatabyte.PadLeft(2, "0")
+        AdresHex = AdresHex.PadLeft(2, "0")
         Dim OutPut As String = Nothing
         ' For values above 255 the output field is "01", and only the low eight bits go into the
         ' data field. For example, 261 gives data "05" and output "01".
@@ -461,13 +461,12 @@ Partial Public Class Config
         ' The frame is "I" followed by seven hex pairs: 06, address, 03, 0A, 00, data, output.
         ' Then come the checksum pair and "O". Adres must stay within 0 to 255 so the address is
         ' exactly two hex digits and the pairs stay aligned.
-        Command = "I06" + HextDatabyte + "030A00" + HexData + OutPut
+        Command = "I06" + AdresHex + "030A00" + HexData + OutPut
         ' Mid is 1-based, so starting at 2 skips the leading "I" and XORs the seven pairs.
         ' Example: Adres 3, Databyte 5 gives 06^03^03^0A^00^05^00 = 09, so the command is
         ' "I0603030A00050009O".
         For index = 2 To Command.Length - 1 Step +2
 
-            Com = Mid(Command, index, 2)
             Checksum = Checksum Xor Val("&H" + Mid(Command, index, 2))
 
         Next

@@ -7,7 +7,6 @@ Partial Public Class Config
         Dim Hex As String
         Dim Hex2 As String
         Dim CheckSum As Integer
-        Dim Subs As String
         Dim Tmp As String
         Dim Var1 As Integer
         Dim BigChar As String
@@ -31,7 +30,6 @@ Partial Public Class Config
         ' following two-character hex pair as one byte. For Adres 1 and Databyte 3 the pairs are
         ' 06,01,03,0A,00,03,00, which XOR to 0D, so the result is "I0601030A0003000DO".
         For Var1 = 2 To Tmp.Length - 1 Step 2
-            Subs = Mid(Tmp, Var1, 2)
             CheckSum = CheckSum Xor Conversion.Val("&H" & (Mid(Tmp, Var1, 2)))
         Next
         Tmp = Tmp + Conversion.Hex(CheckSum).PadLeft(2, "0") + "O"
