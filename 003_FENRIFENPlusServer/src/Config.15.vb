@@ -342,17 +342,17 @@ Partial Public Class Config
             If CallOn = False And CalAlarmOn = False And SoundCardCount <> CountSoundCards() Then
                 End
             End If
-            Dim VraagVersion As Integer
+            Dim Dag As Integer
             Dim FoutInt1 As Boolean
             If LTBlockedToday = False Then
                 If MinuteChange <> (Format(TimeOfDay, "mm")) Then
                     ' This turns Weekday's Sunday=1 into Monday=1 through Sunday=7. LTGrp is then
                     ' indexed 0 for Monday to 6 for Sunday.
-                    VraagVersion = Weekday(Now, FirstDayOfWeek.Sunday)
-                    If VraagVersion = 1 Then
-                        VraagVersion = 7
+                    Dag = Weekday(Now, FirstDayOfWeek.Sunday)
+                    If Dag = 1 Then
+                        Dag = 7
                     Else
-                        VraagVersion = VraagVersion - 1
+                        Dag = Dag - 1
                     End If
                     Array.Clear(LTPlayList, 0, 8)
                     For X = 1 To 8 'Zones
@@ -364,11 +364,11 @@ Partial Public Class Config
                         ' most 100 per day.
                         For Y = 0 To 99
 
-                            If LTGrp(X, VraagVersion - 1, Y) = Nothing Then
+                            If LTGrp(X, Dag - 1, Y) = Nothing Then
                                 Exit For
-                            ElseIf LTGrp(X, VraagVersion - 1, Y).ToString = "" Then
+                            ElseIf LTGrp(X, Dag - 1, Y).ToString = "" Then
                                 Exit For
-                            ElseIf LTGrp(X, VraagVersion - 1, Y) = Format(Now, "HH:mm") Then
+                            ElseIf LTGrp(X, Dag - 1, Y) = Format(Now, "HH:mm") Then
                                 FoutInt1 = False
                                 If X = 1 And LTTableGrid.Item("LTTableActive", 0).Value = True Then
                                     LTPlayList(1) = SoundsGrid.Item("SoundsCombo", 0).Value
