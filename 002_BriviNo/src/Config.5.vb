@@ -137,7 +137,7 @@ Partial Public Class Config
             Tijdpakker.Visible = False
             Exit Sub
         End If
-        Dim EmptyCell As Boolean
+        Dim FilledCell As Boolean
 
         ' A time may occur only once per day column; the row being edited is skipped so entering
         ' its own value again is allowed.
@@ -149,9 +149,9 @@ Partial Public Class Config
                 Exit Sub
             End If
         Next
-        ' EmptyCell ends up True when the cell already held a time; only filling a blank cell
+        ' FilledCell ends up True when the cell already held a time; only filling a blank cell
         ' advances the current cell to the next row.
-        If LestijdGrid.Item(LestijdGrid.CurrentCell.ColumnIndex, LestijdGrid.CurrentCell.RowIndex).Value <> "" Then EmptyCell = True
+        If LestijdGrid.Item(LestijdGrid.CurrentCell.ColumnIndex, LestijdGrid.CurrentCell.RowIndex).Value <> "" Then FilledCell = True
         ' Writing into the bottom row first adds a row, so an empty row is available for the next
         ' entry; SorteerLT trims any surplus.
         If LestijdGrid.CurrentCell.RowIndex = LestijdGrid.RowCount - 1 Then
@@ -159,7 +159,7 @@ Partial Public Class Config
             LestijdGrid.Item(LestijdGrid.CurrentCell.ColumnIndex, LestijdGrid.CurrentCell.RowIndex - 1).Value = Tijdpakker.Text
         Else
             LestijdGrid.Item(LestijdGrid.CurrentCell.ColumnIndex, LestijdGrid.CurrentCell.RowIndex).Value = Tijdpakker.Text
-            If EmptyCell = False Then LestijdGrid.CurrentCell = LestijdGrid.Item(LestijdGrid.CurrentCell.ColumnIndex, LestijdGrid.CurrentCell.RowIndex + 1)
+            If FilledCell = False Then LestijdGrid.CurrentCell = LestijdGrid.Item(LestijdGrid.CurrentCell.ColumnIndex, LestijdGrid.CurrentCell.RowIndex + 1)
         End If
         Tijdpakker.Visible = False
         LTChanged = True

@@ -303,7 +303,7 @@ Partial Public Class Config
             Tijdpakker.Visible = False
             Exit Sub
         End If
-        Dim EmptyCell As Boolean
+        Dim FilledCell As Boolean
         For i = 0 To LestijdGrid.RowCount - 1
             If LestijdGrid.Item(LestijdGrid.CurrentCell.ColumnIndex, i).Value = Tijdpakker.Text Then
                 If LestijdGrid.CurrentCell.RowIndex = i Then Continue For
@@ -312,13 +312,13 @@ Partial Public Class Config
                 Exit Sub
             End If
         Next
-        If LestijdGrid.Item(LestijdGrid.CurrentCell.ColumnIndex, LestijdGrid.CurrentCell.RowIndex).Value <> "" Then EmptyCell = True
+        If LestijdGrid.Item(LestijdGrid.CurrentCell.ColumnIndex, LestijdGrid.CurrentCell.RowIndex).Value <> "" Then FilledCell = True
         If LestijdGrid.CurrentCell.RowIndex = LestijdGrid.RowCount - 1 Then
             LestijdGrid.RowCount += 1
             LestijdGrid.Item(LestijdGrid.CurrentCell.ColumnIndex, LestijdGrid.CurrentCell.RowIndex - 1).Value = Tijdpakker.Text
         Else
             LestijdGrid.Item(LestijdGrid.CurrentCell.ColumnIndex, LestijdGrid.CurrentCell.RowIndex).Value = Tijdpakker.Text
-            If EmptyCell = False Then LestijdGrid.CurrentCell = LestijdGrid.Item(LestijdGrid.CurrentCell.ColumnIndex, LestijdGrid.CurrentCell.RowIndex + 1)
+            If FilledCell = False Then LestijdGrid.CurrentCell = LestijdGrid.Item(LestijdGrid.CurrentCell.ColumnIndex, LestijdGrid.CurrentCell.RowIndex + 1)
         End If
         Tijdpakker.Visible = False
         SorteerLT()
