@@ -153,16 +153,16 @@ Partial Public Class Config
                     My.Computer.FileSystem.WriteAllBytes(DataDir + "Clients.Dat", result2, False)
                     LoadClients()
 
-                    Dim Cors2 As String = "Clients.Dat" + Chr(255) + MyIPCombo.Text + Chr(255) + DataServerPort.Text + Chr(255)
+                    Dim FileMessage As String = "Clients.Dat" + Chr(255) + MyIPCombo.Text + Chr(255) + DataServerPort.Text + Chr(255)
                     result2 = My.Computer.FileSystem.ReadAllBytes(DataDir + "Clients.Dat")
                     For i As Integer = 0 To result2.Length - 1
-                        Cors2 = Cors2 + Chr(result2(i))
+                        FileMessage = FileMessage + Chr(result2(i))
                     Next
                     If SendToAllBusy = True Then
                         TestIfSendToAllBusy()
                     Else
                     End If
-                    SendTCPToAll2(Cors2)
+                    SendTCPToAll2(FileMessage)
 
                     If NetwStringQueue.Count > 0 Then
                         Continue While
@@ -176,17 +176,17 @@ Partial Public Class Config
                     My.Computer.FileSystem.WriteAllBytes(DataDir + "Config.Dat", result2, False)
                     LoadConfig()
 
-                    Dim Cors2 As String = "Config.Dat" + Chr(255) + MyIPCombo.Text + Chr(255) + DataServerPort.Text + Chr(255)
+                    Dim FileMessage As String = "Config.Dat" + Chr(255) + MyIPCombo.Text + Chr(255) + DataServerPort.Text + Chr(255)
 
                     result2 = My.Computer.FileSystem.ReadAllBytes(DataDir + "Config.Dat")
                     For i As Integer = 0 To result2.Length - 1
-                        Cors2 = Cors2 + Chr(result2(i))
+                        FileMessage = FileMessage + Chr(result2(i))
                     Next
                     If SendToAllBusy = True Then
                         TestIfSendToAllBusy()
                     Else
                     End If
-                    SendTCPToAll2(Cors2)
+                    SendTCPToAll2(FileMessage)
 
                     If NetwStringQueue.Count > 0 Then
                         Continue While
@@ -255,13 +255,13 @@ Partial Public Class Config
                         Do While timename2 > Now
                             Application.DoEvents()
                         Loop
-                        Dim Cors2 As String = "ABData2.Dat" + Chr(255) + MyIPCombo.Text + Chr(255) + DataServerPort.Text + Chr(255)
+                        Dim FileMessage As String = "ABData2.Dat" + Chr(255) + MyIPCombo.Text + Chr(255) + DataServerPort.Text + Chr(255)
 
                         For i As Integer = 0 To result2.Length - 1
-                            Cors2 = Cors2 + Chr(result2(i))
+                            FileMessage = FileMessage + Chr(result2(i))
                         Next
 
-                        SendTCPToAllExcept(Cors2, s_Items(1), s_Items(2))
+                        SendTCPToAllExcept(FileMessage, s_Items(1), s_Items(2))
 
                         If NetwStringQueue.Count > 0 Then
                             Continue While
@@ -291,17 +291,17 @@ Partial Public Class Config
                     Do While timename2 > Now
                         Application.DoEvents()
                     Loop
-                    Dim Cors2 As String = "AudioStreaming.Dat" + Chr(255) + MyIPCombo.Text + Chr(255) + DataServerPort.Text + Chr(255)
+                    Dim FileMessage As String = "AudioStreaming.Dat" + Chr(255) + MyIPCombo.Text + Chr(255) + DataServerPort.Text + Chr(255)
 
                     For i As Integer = 0 To result2.Length - 1
-                        Cors2 = Cors2 + Chr(result2(i))
+                        FileMessage = FileMessage + Chr(result2(i))
                     Next
                     If SendToAllBusy = True Then
                         TestIfSendToAllBusy()
                     Else
 
                     End If
-                    SendTCPToAll2(Cors2)
+                    SendTCPToAll2(FileMessage)
 
                     If NetwStringQueue.Count > 0 Then
                         Continue While
@@ -317,12 +317,12 @@ Partial Public Class Config
                     My.Computer.FileSystem.WriteAllBytes(DataDir + "GrpData.Dat", result2, False)
                     LoadGroups()
 
-                    Dim Cors2 As String = "GrpData.Dat" + Chr(255) + MyIPCombo.Text + Chr(255) + DataServerPort.Text + Chr(255)
+                    Dim FileMessage As String = "GrpData.Dat" + Chr(255) + MyIPCombo.Text + Chr(255) + DataServerPort.Text + Chr(255)
                     result2 = My.Computer.FileSystem.ReadAllBytes(DataDir + "GrpData.Dat")
                     For i As Integer = 0 To result2.Length - 1
-                        Cors2 = Cors2 + Chr(result2(i))
+                        FileMessage = FileMessage + Chr(result2(i))
                     Next
-                    SendTCPToAllExcept(Cors2, s_Items(1), s_Items(2))
+                    SendTCPToAllExcept(FileMessage, s_Items(1), s_Items(2))
                     If NetwStringQueue.Count > 0 Then
                         Continue While
                     Else
@@ -337,17 +337,17 @@ Partial Public Class Config
                     My.Computer.FileSystem.WriteAllBytes(DataDir + "Users.Dat", result2, False)
                     LoadUsers()
 
-                    Dim Cors2 As String = "Users.Dat" + Chr(255) + MyIPCombo.Text + Chr(255) + DataServerPort.Text + Chr(255)
+                    Dim FileMessage As String = "Users.Dat" + Chr(255) + MyIPCombo.Text + Chr(255) + DataServerPort.Text + Chr(255)
                     result2 = My.Computer.FileSystem.ReadAllBytes(DataDir + "Users.Dat")
                     For i As Integer = 0 To result2.Length - 1
-                        Cors2 = Cors2 + Chr(result2(i))
+                        FileMessage = FileMessage + Chr(result2(i))
                     Next
                     If SendToAllBusy = True Then
                         TestIfSendToAllBusy()
                     Else
 
                     End If
-                    SendTCPToAll2(Cors2)
+                    SendTCPToAll2(FileMessage)
 
                     If NetwStringQueue.Count > 0 Then
                         Continue While
@@ -363,17 +363,17 @@ Partial Public Class Config
                     My.Computer.FileSystem.WriteAllBytes(DataDir + "Inputs.Dat", result2, False)
                     LoadInputs()
 
-                    Dim Cors2 As String = "Inputs.Dat" + Chr(255) + MyIPCombo.Text + Chr(255) + DataServerPort.Text + Chr(255)
+                    Dim FileMessage As String = "Inputs.Dat" + Chr(255) + MyIPCombo.Text + Chr(255) + DataServerPort.Text + Chr(255)
                     result2 = My.Computer.FileSystem.ReadAllBytes(DataDir + "Inputs.Dat")
                     For i As Integer = 0 To result2.Length - 1
-                        Cors2 = Cors2 + Chr(result2(i))
+                        FileMessage = FileMessage + Chr(result2(i))
                     Next
                     If SendToAllBusy = True Then
                         TestIfSendToAllBusy()
                     Else
 
                     End If
-                    SendTCPToAll2(Cors2)
+                    SendTCPToAll2(FileMessage)
 
                     If NetwStringQueue.Count > 0 Then
                         Continue While
@@ -765,15 +765,15 @@ Partial Public Class Config
                 Else
                 End If
                 If s_Items(0) = "SetRadioRelays" Then
-                    Dim Sings() As String
-                    Sings = Split(s_Items(3), "HAGO")
-                    If Sings(0) <> "" Then
-                        SendToInt1(Sings(0))
-                        MusicOnBuf1 = Sings(0)
+                    Dim IntFrames() As String
+                    IntFrames = Split(s_Items(3), "HAGO")
+                    If IntFrames(0) <> "" Then
+                        SendToInt1(IntFrames(0))
+                        MusicOnBuf1 = IntFrames(0)
                     End If
-                    If Sings(1) <> "" Then
-                        SendToInt2(Sings(1))
-                        MusicOnBuf2 = Sings(1)
+                    If IntFrames(1) <> "" Then
+                        SendToInt2(IntFrames(1))
+                        MusicOnBuf2 = IntFrames(1)
                     End If
                     If s_Items(4) = "False" Then
                         MusicOnBuf1 = ""
@@ -803,17 +803,17 @@ Partial Public Class Config
                             Application.DoEvents()
                         Loop
                         LoadLestijden()
-                        Dim Cors2 As String = "Lestijden.Dat" + Chr(255) + MyIPCombo.Text + Chr(255) + DataServerPort.Text + Chr(255)
+                        Dim FileMessage As String = "Lestijden.Dat" + Chr(255) + MyIPCombo.Text + Chr(255) + DataServerPort.Text + Chr(255)
                         result2 = My.Computer.FileSystem.ReadAllBytes(DataDir + "Lestijden.Dat")
                         For i As Integer = 0 To result2.Length - 1
-                            Cors2 = Cors2 + Chr(result2(i))
+                            FileMessage = FileMessage + Chr(result2(i))
                         Next
                         If SendToAllBusy = True Then
                             TestIfSendToAllBusy()
                         Else
 
                         End If
-                        SendTCPToAll2(Cors2)
+                        SendTCPToAll2(FileMessage)
 
                         If NetwStringQueue.Count > 0 Then
                             Continue While
