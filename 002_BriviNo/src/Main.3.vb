@@ -17,7 +17,6 @@ Partial Public Class Main
         Dim FNum As Integer = 1
         Dim b As Integer
         Dim a As Integer
-        Dim Striptt() As Integer
         Dim j As Integer
         Dim k As Integer
 
@@ -48,9 +47,7 @@ Partial Public Class Main
                         Config.GrpDescrpGrid.Item(b, a).Value = Temp
                     Next b
                 Next a
-                ReDim Striptt(0)
-                Striptt(0) = FNum
-                FileClose(Striptt)
+                FileClose(FNum)
                 'filter groups
                 For a = 0 To Config.GrpDescrpGrid.RowCount - 1
                     Me.Controls.Item("Groupnm" & (a + 1).ToString).Text = Config.GrpDescrpGrid.Item("GrpDescr", a).Value
@@ -114,10 +111,7 @@ Partial Public Class Main
             Next i
 
 
-            Dim Striptt() As Integer
-            ReDim Striptt(0)
-            Striptt(0) = FNum
-            FileClose(Striptt)
+            FileClose(FNum)
 
 
             If My.Computer.FileSystem.FileExists(DataDir & "CL_GrpData.Dat") Then
@@ -151,7 +145,6 @@ Partial Public Class Main
         Dim k As Integer
         Dim oldstartup As Boolean
         Dim FNum As Integer = FreeFile()
-        Dim Striptt() As Integer
 
         If My.Computer.FileSystem.FileExists(DataDir & "CL_Config.Dat") Then
             Try
@@ -349,16 +342,12 @@ Partial Public Class Main
 
                 Input(FNum, Temp)
                 ServerSoundcardTxt = Temp
-                ReDim Striptt(0)
-                Striptt(0) = FNum
-                FileClose(Striptt)
+                FileClose(FNum)
 
             Catch ex As Exception
                 MsgBox("er is een fout opgetreden bij het verwerken van het bestand CL_Config.Dat")
                 ' Closes the file also when reading fails part way.
-                ReDim Striptt(0)
-                Striptt(0) = FNum
-                FileClose(Striptt)
+                FileClose(FNum)
             End Try
         End If
     End Sub
