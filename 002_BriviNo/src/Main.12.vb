@@ -27,7 +27,6 @@ Partial Public Class Main
         Dim myFiles As String()
         Dim objFile As String
 
-        Dim fpos1 As Integer
         Dim filename As String
 
         If My.Computer.FileSystem.DirectoryExists(Application.StartupPath & "\Geluiden\Aangepaste Geluiden\") = False Then
@@ -38,7 +37,6 @@ Partial Public Class Main
             ' Path.Combine keeps the paths native (Lame.exe gets them as they are).
             myFiles = Directory.GetFiles(Path.Combine(Application.StartupPath, "Geluiden", "Aangepaste Geluiden"))
 
-            fpos1 = 0
             ' Each .wav is converted, then renamed with "org" appended, e.g. "bel.wav" becomes
             ' "bel.wavorg". It then no longer ends in ".wav", so later starts skip it.
             For Each objFile In myFiles
