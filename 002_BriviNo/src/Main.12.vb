@@ -326,8 +326,9 @@ Partial Public Class Main
         Dim Ngrp As Integer
         Dim wa As Integer
 
-        ' This pass overwrites every description with the row number, including the VTR set above.
-        ' Rows ending in 9 get VTR back; only the inserted rows can end in 9, since wc stops at 8.
+        ' This pass overwrites every description with the row number, including the VTR that
+        ' BuildABRows sets. Rows ending in 9 get VTR back; only the inserted rows can end in 9, since
+        ' BuildABRows' wc stops at 8.
         For wa = 0 To Config.LokalenGrid.RowCount - 1
             Config.LokalenGrid.Item("DescriptionCol", wa).Value = Config.LokalenGrid.Item("NrCol", wa).Value
             If Strings.Right(CStr(Config.LokalenGrid.Item(0, wa).Value), 1) = "9" Then
