@@ -139,12 +139,6 @@ Partial Public Class Config
 
                     ResultBuffer = ResultBuffer + SerialPort1.ReadExisting()
 
-                    Dim StartCount As Integer = 0
-                    Dim SlutCount As Integer = 0
-
-                    StartCount = ResultBuffer.Split("I").Length - 1
-                    SlutCount = ResultBuffer.Split("O").Length - 1
-
                     If InStr(ResultBuffer, "I") <> 0 And InStr(ResultBuffer, "O") <> 0 Then
 
                         'Buffer opbouwen van bestaande buffer en huidige buffer
