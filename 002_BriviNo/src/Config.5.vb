@@ -408,7 +408,7 @@ Partial Public Class Config
 
             ' The cast only holds for the text column, which is why it sits inside the name check.
             Dim tb As TextBox = CType(e.Control, TextBox)
-            CType(e.Control, TextBox).Font = LTTableDiscryption.DefaultCellStyle.Font
+            tb.Font = LTTableDiscryption.DefaultCellStyle.Font
             AddHandler tb.KeyPress, AddressOf TextBox_KeyPress3
             AddHandler tb.KeyPress, AddressOf TextBox_KeyPress3
         End If

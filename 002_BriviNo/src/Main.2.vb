@@ -44,7 +44,7 @@ Partial Public Class Main
                      ' Write encloses strings in double quotes, so the save step stores a quote as
                      ' Chr(&H81); this maps it back. Both directions must use the same character.
                      LokData = Replace(LokData, CStr(Chr(&H81)), Chr(34))
-                     Config.LokalenGrid.Item(kolomnr, RegelNr).Value = CStr(LokData)
+                     Config.LokalenGrid.Item(kolomnr, RegelNr).Value = LokData
                      ' Mono draws a check box ticked only for a Boolean value.
                      If Config.LokalenGrid.Columns(kolomnr).GetType.Name = "DataGridViewCheckBoxColumn" Then Config.LokalenGrid.Item(kolomnr, RegelNr).Value = (UCase(LokData) = "TRUE")
                  Next kolomnr
@@ -61,7 +61,7 @@ Partial Public Class Main
                  For kolomnr = 0 To Config.LokalenGrid.Columns.Count - 4
                      Input(FileNr, LokData)
                      LokData = Replace(LokData, CStr(Chr(&H81)), Chr(34))
-                     Config.LokalenGrid.Item(kolomnr, RegelNr).Value = CStr(LokData)
+                     Config.LokalenGrid.Item(kolomnr, RegelNr).Value = LokData
                      ' Mono draws a check box ticked only for a Boolean value.
                      If Config.LokalenGrid.Columns(kolomnr).GetType.Name = "DataGridViewCheckBoxColumn" Then Config.LokalenGrid.Item(kolomnr, RegelNr).Value = (UCase(LokData) = "TRUE")
                  Next kolomnr

@@ -135,7 +135,7 @@ Partial Public Class Config
         If LTTableGrid.Columns(LTTableGrid.CurrentCell.ColumnIndex).Name = "LTTableDiscryption" Then
             Dim tb As TextBox = DirectCast(e.Control, TextBox)
 
-            DirectCast(e.Control, TextBox).Font = LTTableDiscryption.DefaultCellStyle.Font
+            tb.Font = LTTableDiscryption.DefaultCellStyle.Font
             ' The grid reuses its editing control, so removing first keeps the handler from
             ' being attached twice.
             RemoveHandler tb.KeyPress, AddressOf TextBox_KeyPress3
