@@ -114,16 +114,16 @@ Partial Public Class Config
             SendToInt2(AudioIntAllOff)
 
             If ClientCall = 1 Then
-                SendToInt1("I0500030B000409O")
+                SendToInt1(AudioIntMic1)
             End If
             If ClientCall = 2 Then
-                SendToInt1("I0500030B000805O")
+                SendToInt1(AudioIntMic2)
             End If
             If ClientCall = 3 Then
-                SendToInt2("I0500030B000409O")
+                SendToInt2(AudioIntMic1)
             End If
             If ClientCall = 4 Then
-                SendToInt2("I0500030B000805O")
+                SendToInt2(AudioIntMic2)
             End If
         End If
 
@@ -275,16 +275,16 @@ Partial Public Class Config
             SendToInt2(AudioIntAllOff)
 
             If ClientCall = 1 Then
-                SendToInt1("I0500030B000409O")
+                SendToInt1(AudioIntMic1)
             End If
             If ClientCall = 2 Then
-                SendToInt1("I0500030B000805O")
+                SendToInt1(AudioIntMic2)
             End If
             If ClientCall = 3 Then
-                SendToInt2("I0500030B000409O")
+                SendToInt2(AudioIntMic1)
             End If
             If ClientCall = 4 Then
-                SendToInt2("I0500030B000805O")
+                SendToInt2(AudioIntMic2)
             End If
         End If
 
