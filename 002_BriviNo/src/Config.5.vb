@@ -197,7 +197,7 @@ Partial Public Class Config
     End Sub
 
     Private Sub LTKnippen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LTKnippen.Click
-        Dim OKDeleted As Boolean
+        Dim RowInUse As Boolean
         ' Cutting an empty cell clears the clipboard, which also makes a following paste do
         ' nothing, because LTPlakken_Click needs five characters.
         If LestijdGrid.Item(LestijdGrid.CurrentCell.ColumnIndex, LestijdGrid.CurrentCell.RowIndex).Value = "" Then
@@ -209,11 +209,11 @@ Partial Public Class Config
         ' One row is dropped when the row above the last is blank in every column; SorteerLT then
         ' removes any further empty rows.
         If LestijdGrid.RowCount > 1 Then
-            OKDeleted = False
+            RowInUse = False
             For i As Integer = 0 To LestijdGrid.ColumnCount - 1
-                If LestijdGrid.Item(i, LestijdGrid.RowCount - 2).Value <> "" Then OKDeleted = True
+                If LestijdGrid.Item(i, LestijdGrid.RowCount - 2).Value <> "" Then RowInUse = True
             Next
-            If OKDeleted = False And LestijdGrid.RowCount > 1 Then
+            If RowInUse = False And LestijdGrid.RowCount > 1 Then
                 LestijdGrid.RowCount -= 1
             End If
         End If

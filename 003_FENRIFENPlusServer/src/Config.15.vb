@@ -343,7 +343,7 @@ Partial Public Class Config
                 End
             End If
             Dim Dag As Integer
-            Dim FoutInt1 As Boolean
+            Dim BellQueued As Boolean
             If LTBlockedToday = False Then
                 If MinuteChange <> (Format(TimeOfDay, "mm")) Then
                     ' This turns Weekday's Sunday=1 into Monday=1 through Sunday=7. LTGrp is then
@@ -369,45 +369,45 @@ Partial Public Class Config
                             ElseIf LTGrp(X, Dag - 1, Y).ToString = "" Then
                                 Exit For
                             ElseIf LTGrp(X, Dag - 1, Y) = Format(Now, "HH:mm") Then
-                                FoutInt1 = False
+                                BellQueued = False
                                 If X = 1 And LTTableGrid.Item("LTTableActive", 0).Value = True Then
                                     LTPlayList(1) = SoundsGrid.Item("SoundsCombo", 0).Value
-                                    FoutInt1 = True
+                                    BellQueued = True
                                 End If
                                 If X = 2 And LTTableGrid.Item("LTTableActive", 1).Value = True Then
                                     LTPlayList(2) = SoundsGrid.Item("SoundsCombo", 1).Value
-                                    FoutInt1 = True
+                                    BellQueued = True
                                 End If
                                 If X = 3 And LTTableGrid.Item("LTTableActive", 2).Value = True Then
                                     LTPlayList(3) = SoundsGrid.Item("SoundsCombo", 2).Value
-                                    FoutInt1 = True
+                                    BellQueued = True
                                 End If
                                 If X = 4 And LTTableGrid.Item("LTTableActive", 3).Value = True Then
                                     LTPlayList(4) = SoundsGrid.Item("SoundsCombo", 3).Value
-                                    FoutInt1 = True
+                                    BellQueued = True
                                 End If
                                 If X = 5 And LTTableGrid.Item("LTTableActive", 4).Value = True Then
                                     LTPlayList(5) = SoundsGrid.Item("SoundsCombo", 4).Value
-                                    FoutInt1 = True
+                                    BellQueued = True
                                 End If
                                 If X = 6 And LTTableGrid.Item("LTTableActive", 5).Value = True Then
                                     LTPlayList(6) = SoundsGrid.Item("SoundsCombo", 5).Value
-                                    FoutInt1 = True
+                                    BellQueued = True
                                 End If
                                 If X = 7 And LTTableGrid.Item("LTTableActive", 6).Value = True Then
                                     LTPlayList(7) = SoundsGrid.Item("SoundsCombo", 6).Value
-                                    FoutInt1 = True
+                                    BellQueued = True
                                 End If
                                 If X = 8 And LTTableGrid.Item("LTTableActive", 7).Value = True Then
                                     LTPlayList(8) = SoundsGrid.Item("SoundsCombo", 7).Value
-                                    FoutInt1 = True
+                                    BellQueued = True
                                 End If
                                 ' Each entry is the sound name, then Chr(255), the interface 1
                                 ' relay string, two Chr(255) and the interface 2 relay string.
                                 LTPlayList(X) += Chr(255) + SetRelaysLTRS232_1(X) + Chr(255) + Chr(255) + SetRelaysLTRS232_2(X)
                                 ' The worker is started at most once. Zones that match later in
                                 ' the same minute while it runs only add to LTPlayList.
-                                If LestijdenBackgroundWorker.IsBusy = False And FoutInt1 = True Then
+                                If LestijdenBackgroundWorker.IsBusy = False And BellQueued = True Then
                                     LestijdenBackgroundWorker.RunWorkerAsync()
                                 End If
                             End If
