@@ -78,6 +78,23 @@ Public Class AnnouncementTests
         Int1 = p.Item2
     End Sub
 
+    ''' <summary>Makes the last room row a room on interface 1, card 0, relay 9, that follows that input.</summary>
+    Private Shared Sub Relay9Room(f As Config, input As Integer)
+        Dim r = f.LokalenGrid.RowCount - 1
+        f.LokalenGrid.Item("NrCol", r).Value = "1_00_9"
+        f.LokalenGrid.Item("LokActive", r).Value = True
+        f.LokalenGrid.Item("Input" & input, r).Value = True
+        f.ShowABRows()
+    End Sub
+
+    ''' <summary>Undoes Relay9Room.</summary>
+    Private Shared Sub NoRelay9Room(f As Config, input As Integer)
+        Dim r = f.LokalenGrid.RowCount - 1
+        f.LokalenGrid.Item("Input" & input, r).Value = False
+        f.LokalenGrid.Item("NrCol", r).Value = ""
+        f.ShowABRows()
+    End Sub
+
     ' The alarm flags are shared with the other server tests; S1 expects DemoMode back.
     Public Sub Dispose() Implements IDisposable.Dispose
         V.AlarmOn = False : V.BHVAlarmOn = False : V.StilAlarmOn = False : V.CalAlarmOn = False
@@ -186,25 +203,15 @@ Public Class AnnouncementTests
     <Fact>
     Public Sub S7_EvacuationFromInput11SwitchesTheRoomsOfInput11()
         Dim f = Server.Form()
-        Dim row = OnUi(Function()
-                           ' A room on interface 1, card 0, relay 9, that follows input 11 (input 3 of
-                           ' interface 2).
-                           Dim r = f.LokalenGrid.RowCount - 1
-                           f.LokalenGrid.Item("NrCol", r).Value = "1_00_9"
-                           f.LokalenGrid.Item("LokActive", r).Value = True
-                           f.LokalenGrid.Item("Input11", r).Value = True
-                           f.ShowABRows()
-                           Return r
-                       End Function)
+        ' Input 11 is input 3 of interface 2.
+        OnUi(Sub() Relay9Room(f, 11))
         Try
             OnUi(Sub() f.SetOntruiming(True, 11))
             Assert.NotNull(Int1.WaitFor("I0600030A0000010EO", 5000))
         Finally
             OnUi(Sub()
                      f.SetOntruiming(False, 11)
-                     f.LokalenGrid.Item("Input11", row).Value = False
-                     f.LokalenGrid.Item("NrCol", row).Value = ""
-                     f.ShowABRows()
+                     NoRelay9Room(f, 11)
                  End Sub)
         End Try
     End Sub
@@ -243,18 +250,12 @@ Public Class AnnouncementTests
     <Fact>
     Public Sub S9_SilentAlarmFromInputSetsRelay9AndBusy()
         Dim f = Server.Form()
-        Dim row = OnUi(Function()
-                           f.Int1InputsGrid.Item("Int1InputActive", 0).Value = True
-                           f.Int1InputsGrid.Item("Int1InputFunction", 0).Value = "Stil alarm"
-                           V.InputsInt1_NO_NC_Mask = "00000000" : V.InputMask = "0000000000000000"
-                           ' A room on interface 1, card 0, relay 9, that follows input 1.
-                           Dim r = f.LokalenGrid.RowCount - 1
-                           f.LokalenGrid.Item("NrCol", r).Value = "1_00_9"
-                           f.LokalenGrid.Item("LokActive", r).Value = True
-                           f.LokalenGrid.Item("Input1", r).Value = True
-                           f.ShowABRows()
-                           Return r
-                       End Function)
+        OnUi(Sub()
+                 f.Int1InputsGrid.Item("Int1InputActive", 0).Value = True
+                 f.Int1InputsGrid.Item("Int1InputFunction", 0).Value = "Stil alarm"
+                 V.InputsInt1_NO_NC_Mask = "00000000" : V.InputMask = "0000000000000000"
+                 Relay9Room(f, 1)
+             End Sub)
         Try
             Rig.FromInterface("I0500030100010006O")
             Assert.NotNull(Rig.Busy(Client, True, "Stil alarm actief"))
@@ -265,9 +266,7 @@ Public Class AnnouncementTests
             Assert.True(WaitFor(Function() Not V.StilAlarmOn))
         Finally
             OnUi(Sub()
-                     f.LokalenGrid.Item("Input1", row).Value = False
-                     f.LokalenGrid.Item("NrCol", row).Value = ""
-                     f.ShowABRows()
+                     NoRelay9Room(f, 1)
                      f.Int1InputsGrid.Item("Int1InputActive", 0).Value = False
                  End Sub)
         End Try
