@@ -375,10 +375,10 @@ Partial Public Class Config
         'ABdata check, if less then 12500 fields then it is an old style datafile
         OldFiles = Split(System.Text.Encoding.Default.GetString(DefABData), ",")
 
-        ' CL_ABData2.Dat is deleted here whatever LokalenCheck says. When the part is selected,
-        ' the data is then written as CL_ABData.Dat.
+        ' CL_ABData2.Dat is deleted here only when the backup's rooms part is restored. It is then
+        ' written as CL_ABData.Dat.
         If OldFiles.Length < 12500 Then
-            If My.Computer.FileSystem.FileExists(DataDir & "CL_ABData2.Dat") = True Then
+            If My.Computer.FileSystem.FileExists(DataDir & "CL_ABData2.Dat") = True And DefABData.Length > 0 And RestoreConfig.LokalenCheck.Checked = True Then
                 My.Computer.FileSystem.DeleteFile(DataDir & "CL_ABData2.Dat")
             End If
             If DefABData.Length > 0 And RestoreConfig.LokalenCheck.Checked = True Then My.Computer.FileSystem.WriteAllBytes(DataDir & "CL_ABData.Dat", DefABData, False)

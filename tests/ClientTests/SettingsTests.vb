@@ -376,9 +376,13 @@ Public Class SettingsTests
         Dim backup = IO.Path.Combine(Client.DataFolder, "b20.bck")
         ' Mono's file dialogs remember a folder (~/.mono/mwf_config) that an earlier run deleted.
         GetType(Form).Assembly.GetType("System.Windows.Forms.MWFConfig").GetMethod("SetValue").Invoke(Nothing, {"FileDialog", "LastFolder", IO.Path.Combine(Client.DataFolder, "deleted")})
+        ' Made while there is no rooms file, the backup holds no rooms part.
+        Dim rooms = DataFile("CL_ABData2.Dat")
+        IO.File.Delete(rooms)
         Later(Sub() Raise(cfg.BackupButton, "OnClick"))
         AnswerFileDialog(cfg.SaveFileDialog1, backup)
         Assert.True(WaitFor(Function() IO.File.Exists(backup)))
+        OnUi(Sub() Client.Main().SaveABGrid(True))
         ' The chosen folder is where the next backup and restore start.
         Assert.True(WaitFor(Function() Variables.LastBackupDir = Client.DataFolder & IO.Path.DirectorySeparatorChar))
         IO.File.Delete(DataFile("CL_Clients.Dat"))
@@ -391,6 +395,8 @@ Public Class SettingsTests
         Try
             OnUi(Sub() Raise(choice.Button1, "OnClick"))
             Assert.True(WaitFor(Function() IO.File.Exists(DataFile("CL_Clients.Dat")), 20000))
+            ' A part the backup does not hold leaves its file as it was.
+            Assert.True(IO.File.Exists(rooms))
         Finally
             UI.Answer = DialogResult.OK
         End Try
