@@ -301,9 +301,9 @@ Public Class SerialSet
         End Get
         Set(ByVal value As Boolean)
             If value = True Then
-                InputBits1_2 = InputBits1_2 Or &H1
+                InputBits2_2 = InputBits2_2 Or &H1
             Else
-                InputBits1_2 = InputBits1_2 And &HFE
+                InputBits2_2 = InputBits2_2 And &HFE
             End If
             Input_Res2 = value
         End Set
@@ -315,9 +315,9 @@ Public Class SerialSet
         End Get
         Set(ByVal value As Boolean)
             If value = True Then
-                InputBits1_2 = InputBits1_2 Or &H2
+                InputBits2_2 = InputBits2_2 Or &H2
             Else
-                InputBits1_2 = InputBits1_2 And &HFD
+                InputBits2_2 = InputBits2_2 And &HFD
             End If
             Input_Mic12 = value
         End Set
@@ -328,9 +328,9 @@ Public Class SerialSet
         End Get
         Set(ByVal value As Boolean)
             If value = True Then
-                InputBits1_2 = InputBits1_2 Or &H4
+                InputBits2_2 = InputBits2_2 Or &H4
             Else
-                InputBits1_2 = InputBits1_2 And &HFB
+                InputBits2_2 = InputBits2_2 And &HFB
             End If
             Input_Mic22 = value
         End Set

@@ -19,6 +19,12 @@ Public Class SerialSetTests
                  board.Input1 = True
                  Assert.Equal(CByte(&H81), RelaisBits1)
                  Assert.Equal(CByte(&H1), InputBits1)
+                 ' The second board's reserve and microphone inputs go to its second input byte.
+                 InputBits1_2 = 0
+                 InputBits2_2 = 0
+                 board.InputMic1_2 = True
+                 Assert.Equal(CByte(0), InputBits1_2)
+                 Assert.Equal(CByte(&H2), InputBits2_2)
                  board.RS232SetRelais1 = False
                  Assert.Equal(CByte(&H1), RelaisBits1)
                  Assert.True(board.RS232SetRelais8)
