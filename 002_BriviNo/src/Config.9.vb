@@ -114,7 +114,7 @@ Partial Public Class Config
                 End If
 
                 'end call:
-                SendSetCall(MainServerIP.Text, CInt(MainServerPort.Text), Main.ResetRelaysOmroepUSB_1 + "HAGO" + Main.ResetRelaysOmroepRS232_2)
+                SendSetCall(MainServerIP.Text, CInt(MainServerPort.Text), Main.ResetRelaysOmroepUSB_1 + "HAGO" + Main.ResetRelaysOmroepUSB_2)
 
                 If Variables.MusicOn Then 
                     Variables.MusicOn = False
